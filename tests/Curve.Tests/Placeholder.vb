@@ -1,0 +1,4 @@
+Public Class Placeholder
+    <Xunit.Fact> Public Sub Runs()
+    End Sub
+End Class
