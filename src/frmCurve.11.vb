@@ -350,7 +350,7 @@ Partial Public Class frmCurve
             _pendingBytes = Nothing
             mybyte = Nothing
             If GetCountDownCheckBox.Checked = True Then
-                frmSerialMonitor.ShowDialog()
+                frmCountDown.ShowDialog()
             End If
             If IsCommReady = True And (FT_ListDevices(DeviceIndex, DeviceDescription, &H40000001) = 0 Or FT_ListDevices(DeviceIndex, DeviceDescription, &H40000001) = 1) Then
                 Try

@@ -37,12 +37,12 @@ Partial Public Class frmCurve
 
                 'Create Default Folder
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "AppPath", Me.CurrentFilePath)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderType", My.Forms.frmMain.GetFolderBar().Tag.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderType", My.Forms.frmOptions.OptionGroup.Tag.ToString)
 
                 'Create Folder types
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderLocal", My.Forms.frmMain.GetFirstFolderOption().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderRemote", My.Forms.frmMain.GetSecondFolderOption().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderNone", My.Forms.frmMain.GetThirdFolderOption().Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderLocal", My.Forms.frmOptions.FirstOptionCheckBox.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderRemote", My.Forms.frmOptions.SecondOptionCheckBox.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderNone", My.Forms.frmOptions.ThirdOptionCheckBox.Checked.ToString)
 
                 Me.GetGeneralLocationEditor().Text = My.Application.Info.DirectoryPath & "\General\eng03600.dll"
                 Me.GetEngineLocationEditor().Text = My.Application.Info.DirectoryPath & "\Engine\esk03600.dll"
