@@ -1,0 +1,42 @@
+' Stands in for the native calls of frmCurve: the FTDI driver (FTD2XX.DLL FT_ListDevices) and the
+' gdi32 BitBlt screen copy, done with .NET. (Sleep, mouse_event and the never-called user32 calls
+' are answered in frmCurve itself.)
+Public NotInheritable Class NativeMethods
+
+    ''' <summary>FT_DEVICE_NOT_FOUND: the driver's answer when no device has the index asked for.</summary>
+    Public Const FT_DEVICE_NOT_FOUND As Integer = 2
+
+    ''' <summary>
+    ''' FT_ListDevices(index, buffer, FT_LIST_BY_INDEX Or FT_OPEN_BY_SERIAL_NUMBER): puts the serial
+    ''' number of the FTDI device with that index into buffer and returns 0 (FT_OK), or returns
+    ''' FT_DEVICE_NOT_FOUND. The devices are the USB interfaces that Linux's ftdi_sio driver holds,
+    ''' in name order; a system without that driver or device (Windows here, too) shows none.
+    ''' </summary>
+    Public Shared Function FT_ListDevices(index As Integer, ByRef buffer As String, flags As Integer) As Integer
+        Const Driver As String = "/sys/bus/usb/drivers/ftdi_sio"
+        If Not IO.Directory.Exists(Driver) Then Return FT_DEVICE_NOT_FOUND
+        ' Entries such as "1-1.2:1.0" are interfaces; the USB device is the part before the colon.
+        Dim devices As String() = IO.Directory.GetDirectories(Driver).Select(Function(d) IO.Path.GetFileName(d)).
+            Where(Function(n) n.Contains(":")).Select(Function(n) n.Substring(0, n.IndexOf(":"c))).Distinct().OrderBy(Function(n) n).ToArray()
+        If index < 0 OrElse index >= devices.Length Then Return FT_DEVICE_NOT_FOUND
+        Dim serialFile As String = "/sys/bus/usb/devices/" & devices(index) & "/serial"
+        buffer = If(IO.File.Exists(serialFile), IO.File.ReadAllText(serialFile).Trim(), String.Empty)
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' BitBlt with SourceCopy: copies the drawn image of source (its rectangle at xSrc, ySrc) into
+    ''' destination at xDest, yDest. Device-context handles cannot be turned back into the control
+    ''' and the image with .NET, so the caller names them. Returns 1 (done), as BitBlt does.
+    ''' </summary>
+    Public Shared Function BitBlt(destination As Image, xDest As Integer, yDest As Integer, width As Integer, height As Integer, source As Control, xSrc As Integer, ySrc As Integer) As Long
+        Using shot As New Bitmap(Math.Max(source.Width, 1), Math.Max(source.Height, 1))
+            source.DrawToBitmap(shot, New Rectangle(0, 0, shot.Width, shot.Height))
+            Using g As Graphics = Graphics.FromImage(destination)
+                g.DrawImage(shot, New Rectangle(xDest, yDest, width, height), New Rectangle(xSrc, ySrc, width, height), GraphicsUnit.Pixel)
+            End Using
+        End Using
+        Return 1
+    End Function
+
+End Class
