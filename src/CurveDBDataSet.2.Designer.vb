@@ -11,91 +11,91 @@ Partial Public NotInheritable Class CurveDBDataSet
         Inherits Global.System.Data.DataTable
         Implements Global.System.Collections.IEnumerable
         
-        Private _reportColumn1 As Global.System.Data.DataColumn
+        Public ReadOnly Property AutoIDColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn2 As Global.System.Data.DataColumn
+        Public ReadOnly Property UserNameColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn3 As Global.System.Data.DataColumn
+        Public ReadOnly Property DateTimeCompletedColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn4 As Global.System.Data.DataColumn
+        Public ReadOnly Property CustomNameColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn5 As Global.System.Data.DataColumn
+        Public ReadOnly Property DistanceTotalColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn6 As Global.System.Data.DataColumn
+        Public ReadOnly Property TimeTotalColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn7 As Global.System.Data.DataColumn
+        Public ReadOnly Property WorkTotalColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn8 As Global.System.Data.DataColumn
+        Public ReadOnly Property AverageHeartRateColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn9 As Global.System.Data.DataColumn
+        Public ReadOnly Property AverageSpeedColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn10 As Global.System.Data.DataColumn
+        Public ReadOnly Property AveragePowerColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn11 As Global.System.Data.DataColumn
+        Public ReadOnly Property AverageForceColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn12 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakHeartRateColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn13 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakSpeedColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn14 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakPowerColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn15 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakForceColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn16 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakHeartRateTimeColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn17 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakSpeedTimeColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn18 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakPowerTimeColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn19 As Global.System.Data.DataColumn
+        Public ReadOnly Property PeakForceTimeColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn20 As Global.System.Data.DataColumn
+        Public ReadOnly Property NotesColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn21 As Global.System.Data.DataColumn
+        Public ReadOnly Property HeaderPathColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn22 As Global.System.Data.DataColumn
+        Public ReadOnly Property FooterPathColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn23 As Global.System.Data.DataColumn
+        Public ReadOnly Property GraphColumn As Global.System.Data.DataColumn
         
-        Private _reportColumn24 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName1Column As Global.System.Data.DataColumn
         
-        Private _reportColumn25 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName2Column As Global.System.Data.DataColumn
         
-        Private _reportColumn26 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName3Column As Global.System.Data.DataColumn
         
-        Private _reportColumn27 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName4Column As Global.System.Data.DataColumn
         
-        Private _reportColumn28 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName5Column As Global.System.Data.DataColumn
         
-        Private _reportColumn29 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName6Column As Global.System.Data.DataColumn
         
-        Private _reportColumn30 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName7Column As Global.System.Data.DataColumn
         
-        Private _reportColumn31 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName8Column As Global.System.Data.DataColumn
         
-        Private _reportColumn32 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName9Column As Global.System.Data.DataColumn
         
-        Private _reportColumn33 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitName10Column As Global.System.Data.DataColumn
         
-        Private _reportColumn34 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData1Column As Global.System.Data.DataColumn
         
-        Private _reportColumn35 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData2Column As Global.System.Data.DataColumn
         
-        Private _reportColumn36 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData3Column As Global.System.Data.DataColumn
         
-        Private _reportColumn37 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData4Column As Global.System.Data.DataColumn
         
-        Private _reportColumn38 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData5Column As Global.System.Data.DataColumn
         
-        Private _reportColumn39 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData6Column As Global.System.Data.DataColumn
         
-        Private _reportColumn40 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData7Column As Global.System.Data.DataColumn
         
-        Private _reportColumn41 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData8Column As Global.System.Data.DataColumn
         
-        Private _reportColumn42 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData9Column As Global.System.Data.DataColumn
         
-        Private _reportColumn43 As Global.System.Data.DataColumn
+        Public ReadOnly Property SplitData10Column As Global.System.Data.DataColumn
         
         Private _reportsRowChangingHandler As CurveDBDataSet.ReportsRowChangeEventHandler
         
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class CurveDBDataSet
             MyBase.New
             Me.TableName = StringTable.Lookup(-1736412246)
             Me.BeginInit
-            Me.sy
+            Me.InitClass
             Me.EndInit
         End Sub
         
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
             MyBase.New(info, context)
-            Me.sx
+            Me.InitVars
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -145,9 +145,73 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As CurveDBDataSet.ReportsDataTable = CType(MyBase.Clone,CurveDBDataSet.ReportsDataTable)
-            cln.sx
+            cln.InitVars
             Return cln
         End Function
+        
+        '''<summary>Binds the column accessors; on a new table it first adds the columns.</summary>
+        Friend Sub InitVars()
+            Me._AutoIDColumn = CurveDBDataSet.AddColumn(Me, "AutoID", GetType(Integer))
+            Me._UserNameColumn = CurveDBDataSet.AddColumn(Me, "UserName", GetType(String))
+            Me._DateTimeCompletedColumn = CurveDBDataSet.AddColumn(Me, "DateTimeCompleted", GetType(String))
+            Me._CustomNameColumn = CurveDBDataSet.AddColumn(Me, "CustomName", GetType(String))
+            Me._DistanceTotalColumn = CurveDBDataSet.AddColumn(Me, "DistanceTotal", GetType(String))
+            Me._TimeTotalColumn = CurveDBDataSet.AddColumn(Me, "TimeTotal", GetType(String))
+            Me._WorkTotalColumn = CurveDBDataSet.AddColumn(Me, "WorkTotal", GetType(String))
+            Me._AverageHeartRateColumn = CurveDBDataSet.AddColumn(Me, "AverageHeartRate", GetType(String))
+            Me._AverageSpeedColumn = CurveDBDataSet.AddColumn(Me, "AverageSpeed", GetType(String))
+            Me._AveragePowerColumn = CurveDBDataSet.AddColumn(Me, "AveragePower", GetType(String))
+            Me._AverageForceColumn = CurveDBDataSet.AddColumn(Me, "AverageForce", GetType(String))
+            Me._PeakHeartRateColumn = CurveDBDataSet.AddColumn(Me, "PeakHeartRate", GetType(String))
+            Me._PeakSpeedColumn = CurveDBDataSet.AddColumn(Me, "PeakSpeed", GetType(String))
+            Me._PeakPowerColumn = CurveDBDataSet.AddColumn(Me, "PeakPower", GetType(String))
+            Me._PeakForceColumn = CurveDBDataSet.AddColumn(Me, "PeakForce", GetType(String))
+            Me._PeakHeartRateTimeColumn = CurveDBDataSet.AddColumn(Me, "PeakHeartRateTime", GetType(String))
+            Me._PeakSpeedTimeColumn = CurveDBDataSet.AddColumn(Me, "PeakSpeedTime", GetType(String))
+            Me._PeakPowerTimeColumn = CurveDBDataSet.AddColumn(Me, "PeakPowerTime", GetType(String))
+            Me._PeakForceTimeColumn = CurveDBDataSet.AddColumn(Me, "PeakForceTime", GetType(String))
+            Me._NotesColumn = CurveDBDataSet.AddColumn(Me, "Notes", GetType(String))
+            Me._HeaderPathColumn = CurveDBDataSet.AddColumn(Me, "HeaderPath", GetType(String))
+            Me._FooterPathColumn = CurveDBDataSet.AddColumn(Me, "FooterPath", GetType(String))
+            Me._GraphColumn = CurveDBDataSet.AddColumn(Me, "Graph", GetType(String))
+            Me._SplitName1Column = CurveDBDataSet.AddColumn(Me, "SplitName1", GetType(String))
+            Me._SplitName2Column = CurveDBDataSet.AddColumn(Me, "SplitName2", GetType(String))
+            Me._SplitName3Column = CurveDBDataSet.AddColumn(Me, "SplitName3", GetType(String))
+            Me._SplitName4Column = CurveDBDataSet.AddColumn(Me, "SplitName4", GetType(String))
+            Me._SplitName5Column = CurveDBDataSet.AddColumn(Me, "SplitName5", GetType(String))
+            Me._SplitName6Column = CurveDBDataSet.AddColumn(Me, "SplitName6", GetType(String))
+            Me._SplitName7Column = CurveDBDataSet.AddColumn(Me, "SplitName7", GetType(String))
+            Me._SplitName8Column = CurveDBDataSet.AddColumn(Me, "SplitName8", GetType(String))
+            Me._SplitName9Column = CurveDBDataSet.AddColumn(Me, "SplitName9", GetType(String))
+            Me._SplitName10Column = CurveDBDataSet.AddColumn(Me, "SplitName10", GetType(String))
+            Me._SplitData1Column = CurveDBDataSet.AddColumn(Me, "SplitData1", GetType(String))
+            Me._SplitData2Column = CurveDBDataSet.AddColumn(Me, "SplitData2", GetType(String))
+            Me._SplitData3Column = CurveDBDataSet.AddColumn(Me, "SplitData3", GetType(String))
+            Me._SplitData4Column = CurveDBDataSet.AddColumn(Me, "SplitData4", GetType(String))
+            Me._SplitData5Column = CurveDBDataSet.AddColumn(Me, "SplitData5", GetType(String))
+            Me._SplitData6Column = CurveDBDataSet.AddColumn(Me, "SplitData6", GetType(String))
+            Me._SplitData7Column = CurveDBDataSet.AddColumn(Me, "SplitData7", GetType(String))
+            Me._SplitData8Column = CurveDBDataSet.AddColumn(Me, "SplitData8", GetType(String))
+            Me._SplitData9Column = CurveDBDataSet.AddColumn(Me, "SplitData9", GetType(String))
+            Me._SplitData10Column = CurveDBDataSet.AddColumn(Me, "SplitData10", GetType(String))
+        End Sub
+        
+        Private Sub InitClass()
+            Me.InitVars
+            Me.PrimaryKey = New Global.System.Data.DataColumn() {Me._AutoIDColumn}
+            Me._AutoIDColumn.AutoIncrement = true
+            Me._AutoIDColumn.AutoIncrementSeed = 1
+        End Sub
+        
+        Public Function GetRow(ByVal index As Integer) As CurveDBDataSet.ReportsRow
+            Return CType(Me.Rows(index),CurveDBDataSet.ReportsRow)
+        End Function
+        
+        Default Public ReadOnly Property Item(ByVal index As Integer) As CurveDBDataSet.ReportsRow
+            Get
+                Return Me.GetRow(index)
+            End Get
+        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
@@ -566,6 +630,22 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function FindResultsRow(ByVal id As Long) As CurveDBDataSet.ResultsRow
             Return CType(Me.Rows.Find(New Object() {id}),CurveDBDataSet.ResultsRow)
+        End Function
+        
+        Public Function FindByResultID(ByVal id As Long) As CurveDBDataSet.ResultsRow
+            Return Me.FindResultsRow(id)
+        End Function
+        
+        Public Function FindByResultsID(ByVal id As Long) As CurveDBDataSet.ResultsRow
+            Return Me.FindResultsRow(id)
+        End Function
+        
+        Public Function FindByrun(ByVal id As Long) As CurveDBDataSet.ResultsRow
+            Return Me.FindResultsRow(id)
+        End Function
+        
+        Public Function GetMaxIDResults(ByVal id As Long) As CurveDBDataSet.ResultsRow
+            Return Me.FindResultsRow(id)
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

@@ -633,6 +633,14 @@ Partial Public NotInheritable Class CurveDBDataSet
             Return CType(Me.Rows.Find(New Object() {id}),UsersRow)
         End Function
         
+        Public Function FindByUsersID(ByVal id As Integer) As UsersRow
+            Return Me.FindById(id)
+        End Function
+        
+        Public Function IfLoggedInUserSelectedReturnUserName(ByVal id As Integer) As UsersRow
+            Return Me.FindById(id)
+        End Function
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
             Return Me.Rows.GetEnumerator

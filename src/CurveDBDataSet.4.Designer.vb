@@ -150,7 +150,7 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Sub New()
             MyBase.New
-            Me.TableName = "Workouts"
+            Me.TableName = StringTable.Lookup(-1736418130)
             Me.BeginInit
             Me.InitClass
             Me.EndInit
@@ -314,6 +314,26 @@ Partial Public NotInheritable Class CurveDBDataSet
         Public Function FindById(ByVal workoutId As Integer) As WorkoutsRow
             Return CType(Me.Rows.Find(New Object() {workoutId}),WorkoutsRow)
         End Function
+        
+        Public Function FindByWorkoutsID(ByVal workoutId As Integer) As WorkoutsRow
+            Return Me.FindById(workoutId)
+        End Function
+        
+        Public Function FindByWorkoutID(ByVal workoutId As Integer) As WorkoutsRow
+            Return Me.FindById(workoutId)
+        End Function
+        
+        Public Function GetWorkoutsRowByWorkoutsID(ByVal workoutId As Integer) As WorkoutsRow
+            Return Me.FindById(workoutId)
+        End Function
+        
+        Public Function WorkoutsByGroupID(ByVal workoutId As Integer) As WorkoutsRow
+            Return Me.FindById(workoutId)
+        End Function
+        
+        Public Sub AddWorkoutsRow(ByVal row As WorkoutsRow)
+            Me.AddRow(row)
+        End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator

@@ -10,10 +10,10 @@ Partial Public Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property ResultsRow() As ResultsRow
             Get
-                Return CType(Me.GetParentRow(Me.Table.ParentRelations("FK_DataResults_Results")),ResultsRow)
+                Return CType(Me.GetParentRow(Me.Table.ParentRelations(StringTable.Lookup(-1736412653))),ResultsRow)
             End Get
             Set
-                Me.SetParentRow(value, Me.Table.ParentRelations("FK_DataResults_Results"))
+                Me.SetParentRow(value, Me.Table.ParentRelations(StringTable.Lookup(-1736412653)))
             End Set
         End Property
         
@@ -214,20 +214,20 @@ Partial Public Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property UsersRow() As UsersRow
             Get
-                Return CType(Me.GetParentRow(Me.Table.ParentRelations("FK_RefUsersPrograms_Users")),UsersRow)
+                Return CType(Me.GetParentRow(Me.Table.ParentRelations(StringTable.Lookup(-1736412171))),UsersRow)
             End Get
             Set
-                Me.SetParentRow(value, Me.Table.ParentRelations("FK_RefUsersPrograms_Users"))
+                Me.SetParentRow(value, Me.Table.ParentRelations(StringTable.Lookup(-1736412171)))
             End Set
         End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property WorkoutsRow() As WorkoutsRow
             Get
-                Return CType(Me.GetParentRow(Me.Table.ParentRelations("FK_RefUsersPrograms_Workouts")),WorkoutsRow)
+                Return CType(Me.GetParentRow(Me.Table.ParentRelations(StringTable.Lookup(-1736412215))),WorkoutsRow)
             End Get
             Set
-                Me.SetParentRow(value, Me.Table.ParentRelations("FK_RefUsersPrograms_Workouts"))
+                Me.SetParentRow(value, Me.Table.ParentRelations(StringTable.Lookup(-1736412215)))
             End Set
         End Property
         

@@ -161,10 +161,10 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property UsersRow() As UsersRow
             Get
-                Return CType(Me.GetParentRow(Me.Table.ParentRelations("FK_Results_Users")),UsersRow)
+                Return CType(Me.GetParentRow(Me.Table.ParentRelations(StringTable.Lookup(-1736414298))),UsersRow)
             End Get
             Set
-                Me.SetParentRow(value, Me.Table.ParentRelations("FK_Results_Users"))
+                Me.SetParentRow(value, Me.Table.ParentRelations(StringTable.Lookup(-1736414298)))
             End Set
         End Property
         
@@ -470,10 +470,10 @@ Partial Public NotInheritable Class CurveDBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Function GetDataResultsRows() As DataResultsRow()
-            If (Me.Table.ChildRelations("FK_dataResults_Results") Is Nothing) Then
+            If (Me.Table.ChildRelations(StringTable.Lookup(-1736412653)) Is Nothing) Then
                 Return New DataResultsRow(-1) {}
             Else
-                Return CType(MyBase.GetChildRows(Me.Table.ChildRelations("FK_dataResults_Results")),DataResultsRow())
+                Return CType(MyBase.GetChildRows(Me.Table.ChildRelations(StringTable.Lookup(-1736412653))),DataResultsRow())
             End If
         End Function
     End Class
@@ -604,10 +604,10 @@ Partial Public NotInheritable Class CurveDBDataSet
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Property WorkoutsRow() As WorkoutsRow
             Get
-                Return CType(Me.GetParentRow(Me.Table.ParentRelations("FK_Stages_Workouts")),WorkoutsRow)
+                Return CType(Me.GetParentRow(Me.Table.ParentRelations(StringTable.Lookup(-1736419806))),WorkoutsRow)
             End Get
             Set
-                Me.SetParentRow(value, Me.Table.ParentRelations("FK_Stages_Workouts"))
+                Me.SetParentRow(value, Me.Table.ParentRelations(StringTable.Lookup(-1736419806)))
             End Set
         End Property
         

@@ -796,4 +796,10 @@ Partial Public Class CurveDBDataSet
     
     Public Delegate Sub RefUsersProgramsRowChangeEventHandler(ByVal sender As Object, ByVal e As RefUsersProgramsRowChangeEvent2)
     
+    Public Delegate Sub RowChangeEventHandler(ByVal sender As Object, ByVal e As ItemRowChangeEvent)
+    
+    Public Delegate Sub RowDeletingEventHandler(ByVal sender As Object, ByVal e As UsersRowChangeEvent)
+    
+    Public Delegate Sub RowChangingEventHandler(ByVal sender As Object, ByVal e As ItemRowChangingEvent)
+    
 End Class

@@ -154,6 +154,11 @@ Partial Public NotInheritable Class CurveDBDataSet
         Return Me.Relations
     End Function
     
+    '''<summary>The table's column of that name, added with that type when the table lacks it.</summary>
+    Friend Shared Function AddColumn(ByVal table As Global.System.Data.DataTable, ByVal name As String, ByVal type As Global.System.Type) As Global.System.Data.DataColumn
+        Return If(table.Columns(name), table.Columns.Add(name, type))
+    End Function
+    
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
     Protected Overrides Sub InitializeDerivedDataSet()
         Me.BeginInit
@@ -445,35 +450,35 @@ Partial Public NotInheritable Class CurveDBDataSet
         Inherits Global.System.Data.DataTable
         Implements Global.System.Collections.IEnumerable
         
-        Private _dataResultsColumn1 As Global.System.Data.DataColumn
+        Public ReadOnly Property DataResultsIDColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn2 As Global.System.Data.DataColumn
+        Public ReadOnly Property LoggedInUserIDColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn3 As Global.System.Data.DataColumn
+        Public ReadOnly Property TimeColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn4 As Global.System.Data.DataColumn
+        Public ReadOnly Property SpeedColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn5 As Global.System.Data.DataColumn
+        Public ReadOnly Property METsColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn6 As Global.System.Data.DataColumn
+        Public ReadOnly Property TargetSpeedColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn7 As Global.System.Data.DataColumn
+        Public ReadOnly Property HorzForceColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn8 As Global.System.Data.DataColumn
+        Public ReadOnly Property VertForceColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn9 As Global.System.Data.DataColumn
+        Public ReadOnly Property WorkColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn10 As Global.System.Data.DataColumn
+        Public ReadOnly Property PowerColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn11 As Global.System.Data.DataColumn
+        Public ReadOnly Property DistanceColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn12 As Global.System.Data.DataColumn
+        Public ReadOnly Property PaceColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn13 As Global.System.Data.DataColumn
+        Public ReadOnly Property BrakeColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn14 As Global.System.Data.DataColumn
+        Public ReadOnly Property HeartRateColumn As Global.System.Data.DataColumn
         
-        Private _dataResultsColumn15 As Global.System.Data.DataColumn
+        Public ReadOnly Property DumbKeyColumn As Global.System.Data.DataColumn
         
         Private _rowChangingHandler As DataResultsRowChangeHandler
         
@@ -525,6 +530,40 @@ Partial Public NotInheritable Class CurveDBDataSet
             Dim cln As DataResultsDataTable = CType(MyBase.Clone,DataResultsDataTable)
             cln.InitVars
             Return cln
+        End Function
+        
+        '''<summary>Binds the column accessors; on a new table it first adds the columns.</summary>
+        Friend Sub InitVars()
+            Me._DataResultsIDColumn = CurveDBDataSet.AddColumn(Me, "DataResultsID", GetType(Long))
+            Me._LoggedInUserIDColumn = CurveDBDataSet.AddColumn(Me, "LoggedInUserID", GetType(Long))
+            Me._TimeColumn = CurveDBDataSet.AddColumn(Me, "Time", GetType(Single))
+            Me._SpeedColumn = CurveDBDataSet.AddColumn(Me, "Speed", GetType(Single))
+            Me._METsColumn = CurveDBDataSet.AddColumn(Me, "METs", GetType(Single))
+            Me._TargetSpeedColumn = CurveDBDataSet.AddColumn(Me, "TargetSpeed", GetType(Single))
+            Me._HorzForceColumn = CurveDBDataSet.AddColumn(Me, "HorzForce", GetType(Single))
+            Me._VertForceColumn = CurveDBDataSet.AddColumn(Me, "VertForce", GetType(Single))
+            Me._WorkColumn = CurveDBDataSet.AddColumn(Me, "Work", GetType(Single))
+            Me._PowerColumn = CurveDBDataSet.AddColumn(Me, "Power", GetType(Single))
+            Me._DistanceColumn = CurveDBDataSet.AddColumn(Me, "Distance", GetType(Single))
+            Me._PaceColumn = CurveDBDataSet.AddColumn(Me, "Pace", GetType(Single))
+            Me._BrakeColumn = CurveDBDataSet.AddColumn(Me, "Brake", GetType(Byte))
+            Me._HeartRateColumn = CurveDBDataSet.AddColumn(Me, "HeartRate", GetType(Byte))
+            Me._DumbKeyColumn = CurveDBDataSet.AddColumn(Me, "DumbKey", GetType(Integer))
+        End Sub
+        
+        Private Sub InitClass()
+            Me.InitVars
+            Me.PrimaryKey = New Global.System.Data.DataColumn() {Me._DumbKeyColumn}
+            Me._DumbKeyColumn.AutoIncrement = true
+            Me._DumbKeyColumn.AutoIncrementSeed = 1
+        End Sub
+        
+        Public Function GetUserGroupIdColumn() As Global.System.Data.DataColumn
+            Return Me._DataResultsIDColumn
+        End Function
+        
+        Public Function NewDataResultsRow() As DataResultsRow
+            Return CType(Me.NewRow,DataResultsRow)
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
@@ -639,11 +678,11 @@ Partial Public NotInheritable Class CurveDBDataSet
         Inherits Global.System.Data.DataTable
         Implements Global.System.Collections.IEnumerable
         
-        Private _refUsersProgramsColumn1 As Global.System.Data.DataColumn
+        Public ReadOnly Property RefProgramsIDColumn As Global.System.Data.DataColumn
         
-        Private _refUsersProgramsColumn2 As Global.System.Data.DataColumn
+        Public ReadOnly Property UsersIDColumn As Global.System.Data.DataColumn
         
-        Private _refUsersProgramsColumn3 As Global.System.Data.DataColumn
+        Public ReadOnly Property WorkoutsIDColumn As Global.System.Data.DataColumn
         
         Private _rowChangingHandler As RefUsersProgramsRowChangeHandler
         
@@ -695,6 +734,32 @@ Partial Public NotInheritable Class CurveDBDataSet
             Dim cln As RefUsersProgramsDataTable = CType(MyBase.Clone,RefUsersProgramsDataTable)
             cln.InitVars
             Return cln
+        End Function
+        
+        '''<summary>Binds the column accessors; on a new table it first adds the columns.</summary>
+        Friend Sub InitVars()
+            Me._RefProgramsIDColumn = CurveDBDataSet.AddColumn(Me, "RefProgramsID", GetType(Integer))
+            Me._UsersIDColumn = CurveDBDataSet.AddColumn(Me, "UsersID", GetType(Integer))
+            Me._WorkoutsIDColumn = CurveDBDataSet.AddColumn(Me, "WorkoutsID", GetType(Integer))
+        End Sub
+        
+        Private Sub InitClass()
+            Me.InitVars
+            Me.PrimaryKey = New Global.System.Data.DataColumn() {Me._RefProgramsIDColumn}
+            Me._RefProgramsIDColumn.AutoIncrement = true
+            Me._RefProgramsIDColumn.AutoIncrementSeed = 1
+        End Sub
+        
+        Public Function GetUserIdColumn() As Global.System.Data.DataColumn
+            Return Me._UsersIDColumn
+        End Function
+        
+        Public Function GetProgramIdColumn() As Global.System.Data.DataColumn
+            Return Me._WorkoutsIDColumn
+        End Function
+        
+        Public Function NewRefUsersProgramsRow() As RefUsersProgramsRow
+            Return CType(Me.NewRow,RefUsersProgramsRow)
         End Function
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
