@@ -15,7 +15,11 @@ Namespace AxMSCommLib
         Private _commEvent As Short
         Private _portNumber As Short = 1
 
-        ''' <summary>Raised on the control's thread when RThreshold is above 0 and bytes arrive; CommEvent is then 2 (comEvReceive).</summary>
+        ''' <summary>
+        ''' Raised on the control's thread when RThreshold is above 0 and bytes arrive; CommEvent is
+        ''' then 2 (comEvReceive). Sends raise nothing: the control raises comEvSend (1) only with
+        ''' SThreshold above 0, which the program never sets.
+        ''' </summary>
         Public Event OnComm As EventHandler
 
         Public Sub New()
