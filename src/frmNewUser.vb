@@ -1,0 +1,42 @@
+''' <summary>
+''' Adds a user: a Users row saved through the main window's adapter, then its node in the user
+''' tree. While it is open the main window leaves key-fob keys to this dialog.
+''' </summary>
+Public Class frmNewUser
+
+    Private Sub frmNewUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        AppHost.Forms.MainInstance.frmNewUserLoaded = True
+    End Sub
+
+    Private Sub frmNewUser_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        AppHost.Forms.MainInstance.frmNewUserLoaded = False
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The user node is keyed by last and first name, so both are needed.
+        If FirstNameTextBox.Text.Trim = String.Empty Then
+            FirstNameTextBox.Focus()
+            Exit Sub
+        End If
+        If LastNameTextBox.Text.Trim = String.Empty Then
+            LastNameTextBox.Focus()
+            Exit Sub
+        End If
+        Try
+            Dim users As CurveDBDataSet.UsersDataTable = AppHost.Forms.MainInstance.CurveDBDataSet.GetUsersTable()
+            Dim userRow As CurveDBDataSet.UsersRow = users.NewUsersRow()
+            userRow.FirstName = FirstNameTextBox.Text.Trim
+            userRow.LastName = LastNameTextBox.Text.Trim
+            userRow.IdentificationNumber = IdentificationTextBox.Text.Trim
+            userRow.Weight = CInt(WeightNumericUpDown.Value)
+            users.AddUsersRow(userRow)
+            AppHost.Forms.MainInstance.UsersTableAdapter.Update(users)
+            AppHost.Forms.MainInstance.AddUserNode(userRow)
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+        Catch ex As Exception
+            AppHost.Forms.MainInstance._errorLogger.LogError(ex.Message, ex.StackTrace, Me.Name)
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,43 @@
+''' <summary>
+''' The names under which frmCurve's ConfirmWorkoutEdit fills this dialog (as ConvertUnitExForm):
+''' Cur = the current settings, Saved = the result's recorded ones.
+''' </summary>
+Partial Class frmPaceUnitCompare
+    Friend Function txtCurSR() As Label
+        Return lblCurSampPerSec
+    End Function
+    Friend Function txtCurD() As Label
+        Return lblCurDistance
+    End Function
+    Friend Function txtCurS() As Label
+        Return lblCurSpeed
+    End Function
+    Friend Function txtCurW() As Label
+        Return lblCurWork
+    End Function
+    Friend Function txtCurWe() As Label
+        Return lblCurWeight
+    End Function
+    Friend Function txtSavedSR() As Label
+        Return lblRecSampPerSec
+    End Function
+    Friend Function txtSavedD() As Label
+        Return lblRecDistance
+    End Function
+    Friend Function txtSavedS() As Label
+        Return lblRecSpeed
+    End Function
+    Friend Function txtSavedW() As Label
+        Return lblRecWork
+    End Function
+    Friend Function txtSavedwe() As Label
+        Return lblRecWeight
+    End Function
+End Class
+
+''' <summary>
+''' The unit check of a pace workout: frmPaceUnitCompare under the name its caller uses.
+''' </summary>
+Friend Class ConvertUnitExForm
+    Inherits frmPaceUnitCompare
+End Class
