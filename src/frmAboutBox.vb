@@ -11,13 +11,13 @@ Public NotInheritable Class frmAboutBox
 
         ' Ask the instrument for its firmware version
         Try
-            If My.Forms.frmCurve.IsCommReady And Not (My.Forms.frmCurve.tabMain.ActiveTab.Key = "TabKey") Then
+            If My.Forms.frmCurve.IsCommReady And Not (My.Forms.frmCurve.tabMainCtl.ActiveTab.Key = "TabKey") Then
                 ' Sends one character with code 0; RTrim only strips spaces, so the character is
                 ' kept.
-                My.Forms.frmCurve.MSComm1.Output = RTrim(CStr(Chr(CInt("0"))))
+                My.Forms.frmCurve.ForceComm.Output = RTrim(CStr(Chr(CInt("0"))))
                 ' Gives the instrument time to answer before the input buffer is read.
                 frmCurve.Sleep(150)
-                inBuffer = CType(My.Forms.frmCurve.MSComm1.Input, Byte())
+                inBuffer = CType(My.Forms.frmCurve.ForceComm.Input, Byte())
                 ' The firmware text is kept in frmCurve.CurrentFilePath; with no reply it keeps
                 ' its previous value, which the label then shows.
                 If inBuffer IsNot Nothing Then

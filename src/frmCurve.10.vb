@@ -7,34 +7,13 @@ Partial Public Class frmCurve
 
     Private _isDisplayActive As Boolean
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal PpVoid As Integer, ByVal pvArg2 As String, ByVal dwFlags As Integer) As Integer
-
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hdcDestination As IntPtr, ByVal xDest As Integer, ByVal yDest As Integer, _
-        ByVal widthDestination As Integer, ByVal heightDestination As Integer, ByVal hdcSource As IntPtr, ByVal xSource As Integer, ByVal ySource As Integer, ByVal rasterOp As Integer) As Long
-
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
-
     ''' <summary>
     ''' Returns 0 for no user. This covers an empty status text, a name and login with no matching
     ''' row, and any parse error.
     ''' </summary>
     Private Function GetCurrentUserId() As Integer
         'Get the user id of logged in user
-        Dim dvUsers As New System.Data.DataView(Me.GetTreeDataSet().GetUsersTable(), String.Empty, StringTable.Lookup(-1736390008), DataViewRowState.CurrentRows)
+        Dim dvUsers As New System.Data.DataView(Me.CurveDBDataSet.GetUsersTable(), String.Empty, StringTable.Lookup(-1736390008), DataViewRowState.CurrentRows)
         Dim strCurrentLogin, strCurrentName, strInst As String
         Dim drcUserrow As DataRowView()
         Dim uRow As CurveDBDataSet.UsersRow
@@ -155,11 +134,11 @@ Partial Public Class frmCurve
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736383601)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.False
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736381323)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.False
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736381352)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.False
-            Me.GetExplorerBar1().NavigationOverflowButtonAreaUIElement.Enabled = False
-            For Each uegCurrentGroup In Me.GetExplorerBar1().Groups
+            Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Enabled = False
+            For Each uegCurrentGroup In Me.GetExplorerBar().Groups
                 uegCurrentGroup.Enabled = False
             Next
-            Me.GetExplorerBar1().NavigationOverflowButtonAreaUIElement.Invalidate()
+            Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Invalidate()
 
             Me.GetTestLogManager().Enabled = False
 
@@ -179,7 +158,7 @@ Partial Public Class frmCurve
                 Me.GetNumericEditor1().Enabled = False
                 Me.GetNumericEditor2().Enabled = False
                 Me.GetNumericEditor4().Enabled = False
-                Me.GetIntervalEditor().Enabled = False
+                Me.txtboxHR.Enabled = False
             End If
             Me.GetHistoryButton().Enabled = False
             Me.GetSystemSettingsButton().Enabled = False
@@ -200,11 +179,11 @@ Partial Public Class frmCurve
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736383601)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.True
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736381323)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.True
             Me.GetExplorerBar2().Groups(StringTable.Lookup(-1736381428)).Items(StringTable.Lookup(-1736381352)).Settings.Enabled = Infragistics.Win.DefaultableBoolean.True
-            Me.GetExplorerBar1().NavigationOverflowButtonAreaUIElement.Enabled = True
-            For Each uegCurrentGroup In Me.GetExplorerBar1().Groups
+            Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Enabled = True
+            For Each uegCurrentGroup In Me.GetExplorerBar().Groups
                 uegCurrentGroup.Enabled = True
             Next
-            Me.GetExplorerBar1().NavigationOverflowButtonAreaUIElement.Invalidate()
+            Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Invalidate()
 
             Me.GetTestLogManager().Enabled = True
 
@@ -234,7 +213,7 @@ Partial Public Class frmCurve
                     Me.GetNumericEditor4().Enabled = True
                 End If
                 If Me.SecondCheck().CheckState = CheckState.Checked Then
-                    Me.GetIntervalEditor().Enabled = True
+                    Me.txtboxHR.Enabled = True
                 End If
 
             End If
@@ -420,8 +399,8 @@ Partial Public Class frmCurve
                     mybyte = Nothing
                     ' RunWorkerAsync throws if the worker is still running, so it is only started
                     ' when idle.
-                    If Me.GetAmpStartWorker().IsBusy <> True Then
-                        Me.GetAmpStartWorker().RunWorkerAsync()
+                    If Me.BackgroundWorkerStartWorkout.IsBusy <> True Then
+                        Me.BackgroundWorkerStartWorkout.RunWorkerAsync()
                     End If
                     Exit Sub
                 Catch ex As Exception
@@ -495,10 +474,10 @@ Partial Public Class frmCurve
             End If
             ' Controls are disabled before the timer starts, so settings cannot be changed once
             ' ticks begin.
-            Me.GetExplorerBar1().Groups(StringTable.Lookup(-1736378517)).EnsureGroupInView()
+            Me.GetExplorerBar().Groups(StringTable.Lookup(-1736378517)).EnsureGroupInView()
             DisableControls()
             EnableTimer()
-            Me.GetPicRunner().Image = AudioResources.RunnerImage
+            Me.picRunner.Image = AudioResources.RunnerImage
         Catch ex As Exception
             _errorLogger.WriteIt(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
         End Try

@@ -3,7 +3,6 @@ Option Explicit On
 Partial Public Class frmCurve
     Inherits Form
 
-    Private _isPlaying As Boolean
 
 #Region "Save Results"
 
@@ -29,7 +28,7 @@ Partial Public Class frmCurve
 
                 frmFlash.Hide()
 
-                _isPlaying = False
+                _isDisplayActive = False
 
                 DisableTimer()
 
@@ -42,7 +41,7 @@ Partial Public Class frmCurve
 
                 End If
 
-                GetPicRunner.Image = AudioResources.EndImage
+                picRunner.Image = AudioResources.EndImage
 
                 GetGauge5.CircularGauges("GC45Speed").Pointers("GC45Speed").Value = 0.00
 
@@ -128,7 +127,7 @@ Partial Public Class frmCurve
                             ' Taken before _currentResult is cleared below; the report, export and
                             ' graph steps all use this id.
                             resultTableId = CInt(_currentResult.ResultTables)
-                            BackgroundWorkerThreadTextFileSave.RunWorkerAsync()
+                            BackgroundWorkerSave.RunWorkerAsync()
                             frmWaiting.Label1.Text = "Saving Data..."
                             ' ShowDialog throws if the form is already visible, so it is hidden
                             ' first. ShowDialog blocks here until the waiting form closes, so the
@@ -207,7 +206,7 @@ Partial Public Class frmCurve
                             _resultRows = Nothing
                         Else
 
-                            BackgroundWorkerThreadNoSave.RunWorkerAsync()
+                            BackgroundWorkerNoSave.RunWorkerAsync()
                             frmWaiting.Label1.Text = "Disregarding Data..."
                             frmWaiting.Visible = False
                             frmWaiting.ShowDialog()
@@ -412,7 +411,7 @@ Partial Public Class frmCurve
 
         ' Ticks per second come from PACING. Example: 4 gives 250 ms. A PACING of 0 makes the
         ' conversion overflow; the handler logs it and the timer stays off.
-        RefreshTimer.Interval = 1000 / PACING.Value
+        RefreshTimer.Interval = 1000 / txtDataColRate.Value
         RefreshTimer.Enabled = True
 
             Exit Sub
@@ -495,13 +494,13 @@ Partial Public Class frmCurve
             GetGaugePaceDist.NumericIndicators("NISpeedGraph").Value = 0.00
             FirstGauge.NumericIndicators("NISpeedGraph").Value = Double.NaN
             GetGauge4.NumericIndicators("NISpeedGraph").Value = 0.00
-            NumericIndicatorWorkMetric.NumericIndicators("NISpeedGraph").Value = 0.00
+            ledWork.NumericIndicators("NISpeedGraph").Value = 0.00
             GetGauge2.NumericIndicators("NISpeedGraph").Value = 0.00
             HeartRateGauge.NumericIndicators("NISpeedGraph").Value = 0.00
             SecondGauge.NumericIndicators("NISpeedGraph").Value = 0.00
             ThirdGauge.NumericIndicators("NISpeedGraph").Value = 0.00
 
-            StatusStripConnection.Panels("runtime").ProgressBarInfo.Value = 0
+            StatusBar.Panels("runtime").ProgressBarInfo.Value = 0
 
             ResultChart.Series(0).Clear()
             ResultChart.Series(1).Clear()
@@ -600,7 +599,7 @@ Partial Public Class frmCurve
             workText = workText.Remove(0, 2)
             GetGaugeWork.CircularGauges("GC45Speed").Pointers("GC45Speed").Value = CDbl(workText)
             GetGaugeWork.NumericIndicators("NIRWork").Value = CDbl(Format(Data.Offset, "00000.00"))
-            NumericIndicatorWorkMetric.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.Offset, "00000.00"))
+            ledWork.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.Offset, "00000.00"))
 
         Catch Quit As Exception
             _errorLogger.Log(Quit.Message, Quit.StackTrace, "Error")

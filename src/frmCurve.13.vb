@@ -66,8 +66,8 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "Cross Section Database Location", Me.GetDbPasswordTextBox().Text)
 
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", NameLookup.Lookup(-1736394860), Me.GetServerDbRadioButton().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", NameLookup.Lookup(-1736396699), Me.GetLocalDbRadioButton().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396681), Me.GetProfileCheckBox().Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", NameLookup.Lookup(-1736396699), Me.rbLocalDB.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396681), Me.chkLagAlarm.Checked.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396680), Me.GetCountDownCheckBox().Checked.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396713), CInt(Me.GetAutoSaveCheckBox().CheckState))
 
@@ -77,7 +77,7 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411856), Me.Options.ShowLabels.ToString)
 
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736396760), "Tool_ToolX", Me.GetToolbarsManager().Toolbars.ToolbarsManager.LockToolbars.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "App", "MaxBtn", Me.GetNavigationExplorerBar().Groups.ExplorerBar.NavigationMaxGroupHeaders)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "App", "MaxBtn", Me.exbarNavigationBar.Groups.ExplorerBar.NavigationMaxGroupHeaders)
 
 
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Toolbar", "Dock", Me.GetToolbarsManager().Toolbars("Menubar").DockedColumn)

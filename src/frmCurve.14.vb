@@ -22,7 +22,7 @@ Partial Public Class frmCurve
         Dim myDefaultLocation As Point
         Try
             Me.GetToolbarsManager().Toolbars.ToolbarsManager.LockToolbars = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\UltraToolbarsManager", "LockToolbars", String.Empty)
-            Me.GetMainExplorerBar().Groups.ExplorerBar.NavigationMaxGroupHeaders = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\UltraExplorerBar", "NavigationMaxGroupHeaders", String.Empty)
+            Me.exbarNavigationBar.Groups.ExplorerBar.NavigationMaxGroupHeaders = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\UltraExplorerBar", "NavigationMaxGroupHeaders", String.Empty)
 
             myDefaultSize.Height = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\URLListToolbar", "FloatingHeight", String.Empty)
             myDefaultSize.Width = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\URLListToolbar", "FloatingWidth", String.Empty)

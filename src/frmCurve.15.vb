@@ -10,7 +10,7 @@ Partial Public Class frmCurve
             Me.MainToolbarsManager.SaveAsXml(My.Application.Info.DirectoryPath & NameLookup.Lookup(-1736390471), True)
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736396760), NameLookup.Lookup(-1736396782), CStr(Me.MainToolbarsManager.Toolbars.ToolbarsManager.LockToolbars))
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395351), NameLookup.Lookup(-1736396561), Me.NavigationExplorerBar.Groups.ExplorerBar.NavigationMaxGroupHeaders)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395351), NameLookup.Lookup(-1736396561), Me.exbarNavigationBar.Groups.ExplorerBar.NavigationMaxGroupHeaders)
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395499), NameLookup.Lookup(-1736396602), Me.MainToolbarsManager.Toolbars.Item(NameLookup.Lookup(-1736378545)).DockedColumn)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395499), NameLookup.Lookup(-1736396589), CStr(Me.MainToolbarsManager.Toolbars.Item(NameLookup.Lookup(-1736378545)).DockedPosition))
@@ -29,11 +29,11 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395321), NameLookup.Lookup(-1736396434), Me.MainToolbarsManager.Toolbars.Item(NameLookup.Lookup(-1736378605)).FloatingSize.Height)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395321), NameLookup.Lookup(-1736396475), Me.MainToolbarsManager.Toolbars.Item(NameLookup.Lookup(-1736378605)).FloatingSize.Width)
 
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395137), NameLookup.Lookup(-1736396497), Me.MainExplorerBar.Groups.Item(NameLookup.Lookup(-1736384108)).Expanded.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395137), NameLookup.Lookup(-1736396497), Me.exbarWorkoutPane.Groups.Item(NameLookup.Lookup(-1736384108)).Expanded.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395137), NameLookup.Lookup(-1736396488), Me.GetExplorerBar1.Groups.Item(NameLookup.Lookup(-1736384108)).Expanded.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395137), NameLookup.Lookup(-1736396514), Me.GetExplorerBar3.Groups.Item(NameLookup.Lookup(-1736384108)).Expanded.ToString)
 
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396681), Me.OptionCheckBox.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396681), Me.chkLagAlarm.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396680), Me.GetCountDownCheckBox.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396713), CInt(Me.GetAutoSaveCheckBox.CheckState))
 
@@ -135,10 +135,10 @@ Partial Public Class frmCurve
             End If
 
             If Me.GetEnableGroupModeCheckBox.Checked Then
-                Me.SettingsTree.Nodes.Item(NameLookup.Lookup(-1736390409)).Visible = True
+                Me.treeUserTree.Nodes.Item(NameLookup.Lookup(-1736390409)).Visible = True
                 Me.GetGroupModeCheckBox.Visible = True
             Else
-                Me.SettingsTree.Nodes.Item(NameLookup.Lookup(-1736390409)).Visible = False
+                Me.treeUserTree.Nodes.Item(NameLookup.Lookup(-1736390409)).Visible = False
                 Me.GetGroupModeCheckBox.Checked = False
                 Me.GetGroupModeCheckBox.Visible = False
             End If

@@ -10,25 +10,8 @@ Partial Public Class frmCurve
     ''' <summary>
     ''' Title selects the circular scale maximum, and Value selects the linear ranges and decimals.
     ''' </summary>
-    Friend _unitSettings As frmCurve.UnitSettings
-
-    Private Declare Function BitBlt Lib "gdi32.dll" Alias "BitBlt" (ByVal p0 As IntPtr, ByVal p1 As Int32, ByVal p2 As Int32, ByVal p3 As Int32, ByVal p4 As Int32, ByVal p5 As IntPtr, ByVal p6 As Int32, ByVal p7 As Int32, ByVal p8 As Int32) As Long
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")>
-    Private Shared Function DeleteMenu(ByVal p0 As Long, ByVal p1 As Long, ByVal p2 As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")>
-    Private Shared Function GetSystemMenu(ByVal p0 As IntPtr, ByVal p1 As Long) As Long
-    End Function
-
-    Friend Declare Function SendMessageA Lib "user32" Alias "SendMessageA" (ByVal p0 As Int32, ByVal p1 As Int32, ByVal p2 As Int32, ByVal p3 As Int32) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" Alias "Sleep" (ByVal p0 As Integer) As Integer
-
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByVal p0 As Integer, ByRef p1 As String, ByVal p2 As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")>
-    Friend Shared Function mouse_event(ByVal p0 As Integer, ByVal p1 As Integer, ByVal p2 As Integer, ByVal p3 As Integer, ByVal p4 As Integer) As Integer
+    Friend Function _unitSettings() As frmCurve.UnitSettings
+        Return Units
     End Function
 
 #End Region
@@ -285,7 +268,7 @@ Partial Public Class frmCurve
                             report_Nod.Override.NodeAppearance.Image = AudioResources.GetCustomProgramImage()
                         Else
                             ' Other program types use image 4 of the form's image list.
-                            report_Nod.Override.NodeAppearance.Image = Me.GetImageList().Images(4)
+                            report_Nod.Override.NodeAppearance.Image = Me.ImageListUserCollection.Images(4)
                         End If
 
                     Next
@@ -553,7 +536,7 @@ Partial Public Class frmCurve
             Me.GetNavigationTree().ActiveNode = Me.GetNavigationTree().TopNode
             Me.GetNavigationTree().TopNode.Selected = True
             ' Pending edits are ended first so they are part of the table that gets saved.
-            Me.GetProgramsBindingSource().EndEdit()
+            Me.WorkoutsBindingSource.EndEdit()
             GetDataProvider().SaveTable(GetDataSet().GetProgramsTable())
             ' AcceptChanges must come after the save. It drops rows marked Deleted and resets row
             ' states, so a save after it would find no deletions to write.

@@ -36,8 +36,8 @@ Partial Public Class frmCurve
             ThisUser.Delete()
 
             'save user change
-            BSaveUser.EndEdit()
-            Me.UsersTableAdapter_S.Update(CurveDBDataSet1.GetUsersTable())
+            UsersBindingSource.EndEdit()
+            Me.UsersTableAdapter.Update(CurveDBDataSet1.GetUsersTable())
             ' AcceptChanges must come after Update; called first, it would drop the deleted
             ' row from the table and Update would never send the delete to the database.
             CurveDBDataSet1.AcceptChanges()
@@ -87,7 +87,7 @@ Partial Public Class frmCurve
             Else
 
                 'Set menu items enable false. There is no node left in tree
-                Gears.SetContextMenuUltra(UltraTree1, "Curves")
+                fileToolbarsManager.SetContextMenuUltra(UltraTree1, "Curves")
                 Me.UltraExplorerBar2.Groups("ToolBar").Items("New").Settings.Enabled = DefaultableBoolean.False
                 Me.UltraExplorerBar2.Groups("ToolBar").Items("Simulate").Settings.Enabled = DefaultableBoolean.False
                 Me.UltraExplorerBar2.Groups("ToolBar").Items("Item3").Settings.Enabled = DefaultableBoolean.False
@@ -227,7 +227,7 @@ Partial Public Class frmCurve
             If GetTabControl.ActiveTab.Key <> "Tab9" Then
                 UltraExplorerBar1.Groups("GroupBottom").EnsureGroupInView()
             End If
-            UltraTabControl3.Tabs("GroupBottom").Selected = True
+            tabMainCtl.Tabs("GroupBottom").Selected = True
             GetTabControl.Tabs("Tab9").Selected = True
             StatusBar.Panels(3).Text = "Opening Curve :    " & UltraTree1.ActiveNode.Text
             ' The worker is started before the modal progress dialog opens, because ShowDialog
@@ -253,7 +253,7 @@ Partial Public Class frmCurve
 
 
     'User select any curve from Treeview then
-    Private Sub ShowSelectedWorkout(ByVal e As Infragistics.Win.UltraWinTree.UltraTree)
+    Private Sub OpenWorkoutNode(ByVal e As Infragistics.Win.UltraWinTree.UltraTree)
 
         Dim XSY(), XmMeter() As Double
         Dim StageNumbers() As Integer
@@ -277,7 +277,7 @@ Partial Public Class frmCurve
             End If
 
             'Select first tab of Bottom tab control
-            UltraTabControl3.Tabs("GroupBottom").Selected = True
+            tabMainCtl.Tabs("GroupBottom").Selected = True
             'Select workout tab
             GetTabControl.Tabs("Tab10").Selected = True
 
@@ -327,7 +327,7 @@ Partial Public Class frmCurve
                 ' The value goes through a formatted string and back, so it is rounded:
                 ' 12.34567 becomes 12.346. Speed keeps two places, Samples none.
                 PrimaryValues(Count1) = Format(XmDataRow("Meter"), "0.000")
-                LabelValues(Count1) = Format(XmDataRow("sngSpeed"), "0.00")
+                LabelValues(Count1) = Format(CType(XmDataRow, CurveDBDataSet.StagesRow).sngSpeed, "0.00")
                 RawValues(Count1) = Format(CSng(XmDataRow("Samples")), "0")
 
                 Labels(Count1) = XmDataRow("lngSample")
@@ -403,7 +403,7 @@ Partial Public Class frmCurve
                 XSY(NumStages) = 0
             End If
             XmDataRow = XmDataView(NumStages).Row
-            XmMeter(NumStages) = Format(XmDataRow("sngSpeed"), "0.00")
+            XmMeter(NumStages) = Format(CType(XmDataRow, CurveDBDataSet.StagesRow).sngSpeed, "0.00")
 
             ' NumStages is even on every pass, so from the second stage on the first point
             ' repeats the previous x with the new speed and the second point moves x to the

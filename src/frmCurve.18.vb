@@ -6,32 +6,14 @@ Partial Public Class frmCurve
 
 #Region " ReportDisplay Code "
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, _
-             ByRef pvArg2 As String, ByVal dwFlags As Integer) As Integer
 #End Region
 
 #Region " UI Display Code "
 
-    Private _totalWork As Double
 
 #End Region
 
 #Region " Report Code "
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hwnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
 
     Private Sub LoadWorkout(ByVal e As CurveDBDataSet.WorkoutsRow)
         Try
@@ -118,11 +100,11 @@ Partial Public Class frmCurve
                 v = v + 1
             Loop
             v = 0
-            _totalWork = 0
+            _totalSamples = 0
             Do Until v - 1 >= UBound(RawValues)
                 ' The running work total is rounded to four decimals at every step, not only at
                 ' the end.
-                _totalWork = Format(_totalWork + RawValues(v), "###.####")
+                _totalSamples = Format(_totalSamples + RawValues(v), "###.####")
                 v = v + 1
             Loop
 
@@ -339,11 +321,11 @@ Partial Public Class frmCurve
             rw.WorkTotal = dr.WorkTotal & " " & dr.WorkUnits
             rw.Notes = dr.Notes
 
-            GetLabel3.Text = dr.DistanceUnits
+            lblDistSplitUnits.Text = dr.DistanceUnits
 
             ' ShowDialog blocks until the progress form closes. Binding and the average and peak
             ' fields wait for that.
-            ReportWorker.RunWorkerAsync(e)
+            BackgroundWorkerLoadReport.RunWorkerAsync(e)
 
             My.Forms.frmProgress.ShowDialog()
 

@@ -21,42 +21,13 @@ Partial Public Class frmCurve
 
 #Region "Variablendeklarationen"
 
-    Private _chartFourthSeries() As Double
+    Private Function _chartFourthSeries() As Double()
+        Return _chartTargetSpeeds
+    End Function
 
 #End Region
 
 #Region "START PROG (ListBoxEntry Start / Stop)"
-
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" ( _
-                                                                     ByVal pvArg1 As Integer, _
-                                                                      ByVal pvArg2 As String, _
-                                                                      ByVal dwFlags As Integer) As Integer
-
-    Private Declare Function BitBlt Lib "gdi32.dll" ( _
-            ByVal hDestDC As IntPtr, ByVal X As Integer, ByVal Y As Integer, _
-                ByVal nWidth As Integer, ByVal nHeight As Integer, _
-                    ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, _
-                        ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-
-    Friend Declare Function SendMessageA Lib "user32" ( _
-    ByVal hWnd As Int32, ByVal wMsg As Int32, _
-    ByVal wParam As Int32, ByVal lParam As Int32) As Int32
-
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, _
-ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, _
-ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
 
     ''' <summary>
     ''' Neue Kurve starten oder Kurve stoppen
@@ -103,7 +74,7 @@ ByVal dwExtraInfo As Integer) As Integer
                     GetUserNameLabel().Text = "UserName: " + CurveRow.UserName
                     GetServerInfoLabelOne().Text = "CustomName: " + CurveRow.CustomName
 
-                    GetInfoCheckBox().Checked = True
+                    chkGraph1.Checked = True
 
                 Else  'Stop---------------------------------------------------------
 
@@ -119,8 +90,8 @@ ByVal dwExtraInfo As Integer) As Integer
                     GetTGraph2().Series(3).Add(_calorieSeries, _chartFourthSeries)
 
                     'Previous Head
-                    GetPreviousUserNameLabel().Text = "UserName: " + CurveRow.UserName
-                    GetUnitWeightLabel().Text = "CustomName: " + CurveRow.CustomName
+                    lblUserNameG2.Text = "UserName: " + CurveRow.UserName
+                    lblProgramNameG2.Text = "CustomName: " + CurveRow.CustomName
 
                     'Panel enable
                     GetPanelCheckBox().Checked = True
@@ -180,19 +151,19 @@ ByVal dwExtraInfo As Integer) As Integer
 
                 ' Each label moves to its "previous" label before being overwritten, so graph 2's
                 ' header follows the curve that was just shifted into it.
-                GetPreviousUserNameLabel().Text = GetUserNameLabel().Text
+                lblUserNameG2.Text = GetUserNameLabel().Text
                 GetUserNameLabel().Text = "UserName: " + CurveRow.UserName
 
-                GetUnitWeightLabel().Text = GetServerInfoLabelOne().Text
+                lblProgramNameG2.Text = GetServerInfoLabelOne().Text
                 GetServerInfoLabelOne().Text = "CustomName: " + CurveRow.CustomName
 
             End If
 
             'DataList Settings
-            GetShowGridCheck().Checked = Options.ShowGrid
-            GetShowAxesCheck().Checked = Options.ShowAxes
-            GetSnapToGridCheck().Checked = Options.SnapToGrid
-            GetShowLabelsCheck().Checked = Options.ShowLabels
+            chkDistance.Checked = Options.ShowGrid
+            chkSpeed.Checked = Options.ShowAxes
+            chkHeartRate.Checked = Options.SnapToGrid
+            chkTargetSpeed.Checked = Options.ShowLabels
 
             ' Series 0 to 3 follow the ShowGrid, ShowAxes, SnapToGrid and ShowLabels options in
             ' that order, on both graphs.
@@ -310,7 +281,7 @@ ByVal dwExtraInfo As Integer) As Integer
 
         Try
 
-            GetResultsAdapter().FillByResultID(CurveTape, ResultID)
+            DataResultsTableAdapter.FillByResultID(CurveTape, ResultID)
 
             'Indirekt Filtern nach ResultID und sortieren
             CurveTape.DefaultView.Sort = NameLookup.Lookup(-1736411822)
@@ -368,7 +339,7 @@ ByVal dwExtraInfo As Integer) As Integer
 
             ' Clearing first keeps rows of a previously loaded program out of the view.
             GetDataSet().GetProgramOptionsTable().Clear()
-            GetProgramOptionsAdapter().FillByProgramID(GetDataSet().GetProgramOptionsTable(), ProgramID)
+            StagesTableAdapter.FillByProgramID(GetDataSet().GetProgramOptionsTable(), ProgramID)
 
             Dim dv As DataView = New DataView(GetDataSet().GetTables()(NameLookup.Lookup(-1736414285)))
             dv.RowFilter = NameLookup.Lookup(-1736393163) & ProgramID
@@ -424,8 +395,8 @@ ByVal dwExtraInfo As Integer) As Integer
 
         Try
 
-            GetTabControl().Tabs(NameLookup.Lookup(-1736387289)).Visible = True
-            GetTabControl().Tabs(NameLookup.Lookup(-1736387289)).Selected = True
+            tabMainCtl.Tabs(NameLookup.Lookup(-1736387289)).Visible = True
+            tabMainCtl.Tabs(NameLookup.Lookup(-1736387289)).Selected = True
 
             GetExplorerBar().Groups(NameLookup.Lookup(-1736387289)).Visible = True
 
@@ -435,8 +406,8 @@ ByVal dwExtraInfo As Integer) As Integer
             ' After a reset the list always holds exactly one empty step.
             listProgEditor.Items.Clear()
             AddEmptyProgramRow()
-            GetProgramNameEditor().Text = String.Empty
-            GetProgramDescriptionEditor().Text = String.Empty
+            lblEditProgramName.Text = String.Empty
+            lblEditDescription.Text = String.Empty
 
         Catch ex As Exception
             _errorLogger.LogError(ex.Message, ex.StackTrace, NameLookup.Lookup(-1736378785))

@@ -211,7 +211,7 @@ Partial Public Class frmCurve
                 lv.SubItems(1).Text = GetTimePicker().Text
                 lv.SubItems(2).Text = Format(nvActiveVelEditor.Value, StringTable.Lookup(-1736386595))
                 lv.SubItems(3).Text = Format(secondNumericEditor.Value, StringTable.Lookup(-1736386913))
-                lv.SubItems(4).Text = GetTagEditor().Text
+                lv.SubItems(4).Text = cboPEInstruction.Text
             Next lv
 
             UpdateChart()

@@ -8,23 +8,6 @@ Partial Public Class frmCurve
 
 #End Region
 
-   Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByRef pvArg2 As String, ByVal dwFlags As Integer) As Integer
-   Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal xDest As Integer, ByVal yDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-   Friend Declare Function SendMessageA Lib "user32" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-   Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-   <DllImport("user32", EntryPoint:="mouse_event")> _
-   Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-   End Function
-
-   <DllImport("user32", EntryPoint:="DeleteMenu")> _
-   Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-   End Function
-
-   <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-   Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-   End Function
-
 #Region " Control Events - frmCurve "
    Friend Sub SaveWorkout(ByVal workoutName As String, ByVal fobKey As String, ByVal description As String)
       ' variable declarations
@@ -38,8 +21,8 @@ Partial Public Class frmCurve
       ClearAndBindTables()
 
       ' sets the views
-      nameView = New DataView(Curvedataset().GetProgramsTable(), String.Empty, "WorkoutName", DataViewRowState.CurrentRows)
-      keyView = New DataView(Curvedataset().GetProgramsTable(), String.Empty, "FobKey", DataViewRowState.CurrentRows)
+      nameView = New DataView(Curvedataset().GetProgramsTable(), String.Empty, Curvedataset().GetProgramsTable().GetTextColumnOne().ColumnName, DataViewRowState.CurrentRows)
+      keyView = New DataView(Curvedataset().GetProgramsTable(), String.Empty, Curvedataset().GetProgramsTable().GetTextColumnTwelve().ColumnName, DataViewRowState.CurrentRows)
       nameRows = nameView.FindRows(New Object() {workoutName})
       keyRows = Nothing
       keyRows = keyView.FindRows(New Object() {fobKey})
@@ -122,7 +105,7 @@ Partial Public Class frmCurve
                Dim childRows() As DataRow
                ' Only stages loaded by the Fill just above are returned, so the Clear and Fill
                ' must come first or another program's rows could be deleted.
-               childRows = workoutRow.GetChildRows("WorkoutsStages")
+               childRows = workoutRow.GetStagesRows()
                ' itemIndex is reused as a counter here. It is set back to 0 before the stage loop,
                ' which depends on it starting at zero.
                For itemIndex = 0 To childRows.Length - 1
@@ -259,7 +242,7 @@ Partial Public Class frmCurve
             Dim workoutRow As CurveDBDataSet.WorkoutsRow
 
             Try
-               Dim openedIndex As Integer = MainStatusBar().Panels(3).Text.IndexOf("opened")
+               Dim openedIndex As Integer = StatusBar.Panels(3).Text.IndexOf("opened")
                ' Nothing means no stored program has this name, so the keypad is shown to get one
                ' instead of updating.
                Dim workoutsTag As Integer? = WorkoutsTableAdapter().GetWorkoutIdByName(WorkoutNameTextBox().Text)
@@ -288,7 +271,7 @@ Partial Public Class frmCurve
                Dim oldStageRow As CurveDBDataSet.StagesRow
                Dim childRows() As DataRow
                Dim childIndex As Integer
-               childRows = workoutRow.GetChildRows("WorkoutsStages")
+               childRows = workoutRow.GetStagesRows()
                For childIndex = 0 To childRows.Length - 1
                   oldStageRow = CType(childRows(childIndex), CurveDBDataSet.StagesRow)
                   oldStageRow.Delete()
@@ -393,7 +376,7 @@ Partial Public Class frmCurve
          userId = GetCurrentUserId()
 
          ' validates issues which may happen on initialisation
-         If MainStatusBar().Panels(0).Text = "No User" Or userId = 0 Then Exit Sub
+         If StatusBar.Panels(0).Text = "No User" Or userId = 0 Then Exit Sub
 
          ' adds a user program relationship if none exists yet
 
@@ -433,7 +416,7 @@ Partial Public Class frmCurve
             If workoutRow.ProgramType = "Treadmill" Then
                workoutNode.Override.NodeAppearance.Image = AudioResources.TreadmillIcon()
             Else
-               workoutNode.Override.NodeAppearance.Image = NodeImageList().Images(4)
+               workoutNode.Override.NodeAppearance.Image = ImageListUserCollection.Images(4)
             End If
 
          Catch ex As Exception
@@ -595,12 +578,12 @@ Partial Public Class frmCurve
 
          ' takes the name and description from the tree that was used
          If tree Is GetNavigationTree() Then
-            WorkoutNameTextBox().Text = txtUserName().Text
-            DescriptionTextBox().Text = txtUserDescription().Text
+            WorkoutNameTextBox().Text = lblProgSelectedName.Text
+            DescriptionTextBox().Text = lblProgDesc.Text
 
          Else
-            WorkoutNameTextBox().Text = txtProgramNodeName().Text
-            DescriptionTextBox().Text = txtProgramDescription().Text
+            WorkoutNameTextBox().Text = lblDetailsName.Text
+            DescriptionTextBox().Text = lblNotes.Text
          End If
 
       Catch ex As Exception
@@ -614,9 +597,9 @@ Partial Public Class frmCurve
       Try
          '  clears various objects
          GetTimePicker().Text = FormatDuration(0)
-         DateTimeEditor().Value = 0
+         txtPESpeed.Value = 0
          SecondNumericEditor().Value = 0
-         ConnectionStatusLabel().Text = "Disconnected"
+         cboPEInstruction.Text = "Disconnected"
          ' Only the first chart series is cleared.
          GetPeChart().Series(0).Clear()
       Catch ex As Exception

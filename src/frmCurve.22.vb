@@ -17,31 +17,6 @@ Partial Public Class frmCurve
 
     'USE THIS TO STORE MOUSE POSITION X FOR POINTING FINGERS
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByVal pvArg2 As String, ByVal lFlags As Integer) As Integer
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal X As Integer, ByVal Y As Integer, _
-                        ByVal nWidth As Integer, ByVal nHeight As Integer, _
-                        ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, _
-                        ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal iVal As Integer) As Integer 'A declaration statement for the Sleep function.
-
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, _
-ByVal dy As Integer, ByVal cButtons As Integer, _
-ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, _
-    ByVal nPosition As Long, _
-    ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, _
-    ByVal bRevert As Long) As Long
-    End Function
-
     Private Sub DeleteNode(ByVal ariaType As Infragistics.Win.UltraWinTree.UltraTree)
         Dim deleteTrack As UltraTreeNode
         Dim dvprogrm As DataView
@@ -204,7 +179,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Private Sub EnableControls2()
         Try
-            Me.GetEditorChart().Enabled = True
+            Me.btnSave.Enabled = True
 
         Catch ex As Exception
             _errorLogger.LogException(ex.Message, ex.StackTrace, ex.ToString)
@@ -213,7 +188,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Friend Sub DisableControls2()
         Try
-            Me.GetEditorChart().Enabled = False
+            Me.btnSave.Enabled = False
 
         Catch ex As Exception
             _errorLogger.LogException(ex.Message, ex.StackTrace, ex.ToString)
@@ -288,7 +263,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
                 GetDataSet().GetRefUsersProgramsTable().Rows.Add(newrow)
 
-                Me.GetWorkoutsBindingSource().EndEdit()
+                Me.RefUsersProgramsBindingSource.EndEdit()
 
                 'update the refandusers
                 GetProgramsAdapter().Update(GetDataSet().GetRefUsersProgramsTable())
@@ -328,7 +303,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
                     theCurveNode.Override.NodeAppearance.Image = AudioResources.ProgramIcon
                 Else
-                    theCurveNode.Override.NodeAppearance.Image = Me.GetTreeImageList().Images(4)
+                    theCurveNode.Override.NodeAppearance.Image = Me.ImageListUserCollection.Images(4)
                 End If
             Catch ex As Exception
                 _errorLogger.LogException(ex.Message, ex.StackTrace, ex.ToString)
@@ -347,14 +322,14 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
     Friend Sub UpdateLabels()
 
         Try
-            Me.GetLabel13().Text = "Peak Power: " & Me._unitSettings.Title & " w"
+            Me.lblUnitSpeed.Text = "Peak Power: " & Me._unitSettings.Title & " w"
             Me.FirstLabel().Text = "Peak Power: " & Me._unitSettings.Title & " w"
-            Me.GetUnitWeightLabel().Text = "Peak Power: " & Me._unitSettings.Extension & " w"
-            Me.GetLabel26().Text = "Peak Power: " & Me._unitSettings.Title & " w"
-            Me.GetPathLabel().Text = "Peak Power: " & Me._unitSettings.Path & " w"
-            Me.GetLblUnitWork1().Text = "Peak Power: " & Me._unitSettings.Path & " w"
+            Me.lblUnitWeight.Text = "Peak Power: " & Me._unitSettings.Extension & " w"
+            Me.lblUnitSpeed1.Text = "Peak Power: " & Me._unitSettings.Title & " w"
+            Me.lblUnitWork.Text = "Peak Power: " & Me._unitSettings.Path & " w"
+            Me.lblUnitWork1.Text = "Peak Power: " & Me._unitSettings.Path & " w"
             Me.FifteenthLabel().Text = "Peak Power: " & Me._unitSettings.Value & " w"
-            Me.GetLabel25().Text = "Peak Power: " & Me._unitSettings.Value & " w"
+            Me.lblUnitDistance1.Text = "Peak Power: " & Me._unitSettings.Value & " w"
             Me.TwelfthLabel().Text = "Peak Power: " & Me._unitSettings.Caption & " w"
 
 
@@ -465,19 +440,19 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Private Sub OnPanelsToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If Me.GetDistanceCheck().Checked = True Then
+            If Me.chkGraph1.Checked = True Then
 
                 'Enable Limits on graph.
                 Me.GetTGraph1().Visible = True
                 Me.GetServerInfoLabelOne().Visible = True
-                Me.GetUpperPanel().Visible = True
+                Me.GroupBox3.Visible = True
                 Me.GetTGraph1().Refresh()
 
             Else
                 'Disable Limits on graph
                 Me.GetTGraph1().Visible = False
                 Me.GetServerInfoLabelOne().Visible = False
-                Me.GetUpperPanel().Visible = False
+                Me.GroupBox3.Visible = False
             End If
         Catch ex As Exception
             _errorLogger.LogException(ex.Message, ex.StackTrace, ex.ToString)
@@ -487,15 +462,15 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Private Sub OnSecondaryPanelToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If Me.GetLowerCheck().Checked = True Then
+            If Me.chkGraph2.Checked = True Then
                 Me.GetTGraph2().Visible = True
-                Me.GetSecondUnitLabel().Visible = True
-                Me.GetLowerPanel().Visible = True
+                Me.lblProgramNameG2.Visible = True
+                Me.GroupBox5.Visible = True
 
             Else
                 Me.GetTGraph2().Visible = False
-                Me.GetSecondUnitLabel().Visible = False
-                Me.GetLowerPanel().Visible = False
+                Me.lblProgramNameG2.Visible = False
+                Me.GroupBox5.Visible = False
 
             End If
         Catch ex As Exception
@@ -510,7 +485,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
     ''' </summary>
     Private Sub OnSeriesOneToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If Me.GetPowerCheck().Checked = True Then
+            If Me.chkDistance.Checked = True Then
                 Me.GetTGraph1().Series(0).Visible = True
                 Me.GetTGraph2().Series(0).Visible = True
 
@@ -536,7 +511,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
                 Exit Sub
             End If
-            If Me.GetHeartRateCheck().Checked = True Then
+            If Me.chkSpeed.Checked = True Then
 
                 Me.GetTGraph1().Series(1).Visible = True
                 Me.GetTGraph2().Series(1).Visible = True
@@ -557,7 +532,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
 
         Try
-            If Me.GetCadenceCheck().Checked = True Then
+            If Me.chkHeartRate.Checked = True Then
                 Me.GetTGraph1().Series(2).Visible = True
                 Me.GetTGraph2().Series(2).Visible = True
                 Me.Options.SnapToGrid = True
@@ -576,7 +551,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Private Sub OnSeriesFourToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If Me.GetCruiseCheck().Checked = True Then
+            If Me.chkTargetSpeed.Checked = True Then
                 Me.GetTGraph1().Series(3).Visible = True
                 Me.GetTGraph2().Series(3).Visible = True
                 Me.Options.ShowLabels = True

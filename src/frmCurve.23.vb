@@ -21,33 +21,6 @@ Partial Public Class frmCurve
 #Region " Windows Form Designer generated code "
 
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByVal deviceIndex As Integer, ByVal buffer As String, ByVal flags As Integer) As Integer
-
-    Private Declare Function BitBlt Lib "gdi32.dll" Alias "BitBlt" (ByVal destDC As IntPtr, _
-                                                                 ByVal x As Integer, _
-                                                                 ByVal y As Integer, _
-                                                                 ByVal width As Integer, _
-                                                                 ByVal height As Integer, _
-                                                                 ByVal sourceDC As IntPtr, _
-                                                                 ByVal sourceX As Integer, _
-                                                                 ByVal sourceY As Integer, _
-                                                                 ByVal rasterOp As Integer) As Long
-
-    Friend Declare Function SendMessageA Lib "user32" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" Alias "Sleep" (ByVal milliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal flags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal data As Integer, ByVal extraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal position As Long, ByVal flags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal revert As Long) As Long
-    End Function
-
 #End Region
 
 
@@ -177,9 +150,9 @@ Partial Public Class frmCurve
 
             ' This runs after rendering completes, so print layout and full-page zoom are applied
             ' to the finished report.
-            ReportControl.SetDisplayMode(DisplayMode.PrintLayout)
+            ReportViewer1.SetDisplayMode(DisplayMode.PrintLayout)
 
-            ReportControl.ZoomMode = ZoomMode.FullPage
+            ReportViewer1.ZoomMode = ZoomMode.FullPage
 
         Catch ex As Exception
 
@@ -220,9 +193,9 @@ Partial Public Class frmCurve
 
             ' One file dialog serves both editors, and the editor in edit mode receives the chosen
             ' path.
-            If txtProgFileMid.IsInEditMode Then
+            If txtReportHeader.IsInEditMode Then
 
-                txtProgFileMid.Text = openProgFileDialog.FileName
+                txtReportHeader.Text = openProgFileDialog.FileName
 
             Else
 

@@ -16,7 +16,9 @@ Partial Public Class frmCurve
 
 #Region "Declarations"
 
-    Private _totalRaw As Double
+    Private Function _totalRaw() As Double
+        Return _totalSamples
+    End Function
     '---------------------------------------------------------------------
 #End Region    'Variable Declarations region end
 
@@ -145,7 +147,7 @@ Partial Public Class frmCurve
                 '******************
                 If ThirdCheck.CheckState = CheckState.Checked Then
 
-                    CurveProgressPercent = Format(GetGauge3.NumericIndicators(NameLookup.Lookup(-1736382619)).Value / GetNumericEditor4.Value * 100, NameLookup.Lookup(-1736386595))
+                    CurveProgressPercent = Format(ledWork.NumericIndicators(NameLookup.Lookup(-1736382619)).Value / GetNumericEditor4.Value * 100, NameLookup.Lookup(-1736386595))
 
                     If CurveProgressPercent.ToString = Double.NaN.ToString Then
 
@@ -165,7 +167,7 @@ Partial Public Class frmCurve
                         End If
                     End If
 
-                    If GetGauge3.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor4.Text) Then
+                    If ledWork.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor4.Text) Then
 
                         UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
                         If IsCommReady = True Then

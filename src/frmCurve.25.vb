@@ -9,39 +9,18 @@ Partial Public Class frmCurve
 #Region "Declarations"
 
 #Region "New OUtput Variables"
-    Private ProgressEnabled As Boolean
+    Private Function ProgressEnabled() As Boolean
+        Return _isDisplayActive
+    End Function
 #End Region
 
 #End Region
 
 #Region "Windows APIs"
 
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    'Makes a pause: sleep x milisec
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-    'DeleteMenu and GetSystemMenu are for the exit item on the system menu
-    <DllImport("user32", EntryPoint:="DeleteMenu")> Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
-    'used in the click actions by the mouse. 
-    <DllImport("user32", EntryPoint:="mouse_event")> Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal dwData As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
 #End Region
 
 #Region "Scripting APIs"
-
-    Friend Declare Ansi Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByRef pvArg2 As String, ByVal dwFlags As Integer) As Integer
-
-    'Bitblt captures an image of the desktop(or any picturebox or FROM control)
-    '  and copies it to a picturebox or control. (copy source to destination)
-    Private Declare Function BitBlt Lib "gdi32.dll" _
-    (ByVal hDestDC As IntPtr, ByVal x As Integer, _
-    ByVal y As Integer, ByVal nWidth As Integer, _
-    ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, _
-    ByVal xSrc As Integer, ByVal ySrc As _
-    Integer, ByVal dwRop As Integer) As Long
 
 #End Region
 
@@ -430,7 +409,7 @@ Partial Public Class frmCurve
 
     Private Sub OnSecondMaskedBoxEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            ThirdNumericEditor.SelectAll()
+            txtPESpeed.SelectAll()
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
         End Try
@@ -442,8 +421,8 @@ Partial Public Class frmCurve
     'Setup Tab
     Private Sub OnFocusCheckedControl(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If GetFocusCheckBox.Checked = True Then
-                GetFocusTarget.Select()
+            If chkSpeedEnter.Checked = True Then
+                UltraNumericEditor1.Select()
             End If
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
@@ -455,8 +434,8 @@ Partial Public Class frmCurve
             ' Validate and EndEdit push pending edits into the data set before the adapter writes
             ' it. In the other order, the current edit would not be saved.
             Me.Validate()
-            GetBindingSource.EndEdit()
-            GetTableAdapter.Update(GetCurveDBDataSet.GetDataResultsTable())
+            DataResultsBindingSource.EndEdit()
+            DataResultsTableAdapter.Update(CurveDBDataSet.GetDataResultsTable())
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
         End Try
@@ -464,8 +443,8 @@ Partial Public Class frmCurve
 
     Private Sub OnFocusCheckedControlAlt(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If GetFocusCheckBox.Checked = True Then
-                GetFocusTarget.Select()
+            If chkSpeedEnter.Checked = True Then
+                UltraNumericEditor1.Select()
             End If
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
@@ -611,7 +590,7 @@ Partial Public Class frmCurve
 
     Private Sub OnAudioCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If GetAudioCheckBox.Checked = True Then
+            If chkLagAlarm.Checked = True Then
                 AudioEnabled = True
             Else
                 AudioEnabled = False

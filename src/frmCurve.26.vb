@@ -31,48 +31,6 @@ Partial Public Class frmCurve
 
 #Region " Public / Friend / Private Methcod Declarations "
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvarg1 As Integer, ByVal pvarg2 As String, ByVal lflags As Integer) As Integer
-
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Int32, ByVal y As Int32, _
-    ByVal nWidth As Int32, ByVal nHeight As Int32, ByVal hSrcDC As IntPtr, ByVal xSrc As Int32, _
-    ByVal ySrc As Int32, ByVal dwRop As Int32) As Int64
-
-    'send message to form
-    Friend Declare Function SendMessageA Lib "user32" ( _
-    ByVal hwnd As Integer, _
-    ByVal wMsg As Integer, _
-    ByVal wParam As Integer, _
-    ByVal lParam As Integer) As Integer
-
-    'sleep current thread
-    Friend Declare Function Sleep Lib "kernel32.dll" ( _
-    ByVal dwMilliseconds As Integer _
-    ) As Integer
-
-    'mouse_event ' declare the function of 32 bit version of the mouse_event function
-    <DllImport("user32")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, _
-    ByVal dx As Integer, _
-    ByVal dy As Integer, _
-    ByVal cButtons As Integer, _
-    ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32")> _
-    Private Shared Function DeleteMenu( _
-    ByVal hMenu As Long, _
-    ByVal nPosition As Long, _
-    ByVal wFlags As Long _
-    ) As Long
-    End Function
-
-    <DllImport("user32")> _
-    Private Shared Function GetSystemMenu( _
-    ByVal hwnd As IntPtr, _
-    ByVal bRevert As Long _
-    ) As Long
-    End Function
-
 #End Region
 
     ''' <summary>
@@ -140,7 +98,7 @@ Partial Public Class frmCurve
             tchtResults.Series(3).Add(aryfSampleTime, aryfCurveTargetSpeed)
             ' Series 0 is distance, 1 speed, 2 heart rate and 3 target speed. Each is shown or
             ' hidden by its own menu item or check editor, whatever the editor names suggest.
-            If mnuCurveDistance.Checked = False Then
+            If chkDistanceRep.Checked = False Then
                 tchtResults.Series(0).Visible = False
             Else
                 tchtResults.Series(0).Visible = True
@@ -375,7 +333,7 @@ Partial Public Class frmCurve
             tchtResults.Series(1).Add(aryfSampleTime, aryfCurveSpeed)
             tchtResults.Series(2).Add(aryfSampleTime, aryfCurveHR)
             tchtResults.Series(3).Add(aryfSampleTime, aryfCurveTargetSpeed)
-            If mnuCurveDistance.Checked = False Then
+            If chkDistanceRep.Checked = False Then
                 tchtResults.Series(0).Visible = False
             Else
                 tchtResults.Series(0).Visible = True
@@ -464,7 +422,7 @@ Partial Public Class frmCurve
 
             ' The active tree node's DataKey is used as the ResultID. If no row matches, Delete is
             ' called on Nothing and the exception is logged, leaving the database unchanged.
-            TTMdb.GetUserGroupsTable().FindByResultID(CLng(UltraTreeDB.ActiveNode.DataKey)).Delete()
+            TTMdb.GetUserGroupsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey)).Delete()
             Me.ResultsBindingSource.EndEdit()
             Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
             m_tdaDataResults.FillByClear_Table(TTMdb.GetDataResultsTable())
@@ -555,7 +513,7 @@ Partial Public Class frmCurve
 
         Try
 
-            drResult = TTMdb.GetUserGroupsTable().FindByResultID(CLng(UltraTreeDB.ActiveNode.DataKey))
+            drResult = TTMdb.GetUserGroupsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey))
             ' Leaving here keeps the arrays and description of the previously loaded result.
             If drResult Is Nothing Then
                 Exit Sub

@@ -40,12 +40,12 @@ Partial Public Class frmCurve
                             End If
                         Next
 
-                        popWorkoutManagementDetailGridCopy.Text = wNameText
+                        lblProgSelectedName.Text = wNameText
 
                         'rename workout in workout table
                         Dim wWorkoutsRow As CurveDBDataSet.WorkoutsRow = g_CurveDB.GetProgramsTable.FindByWorkoutID(CType(Me.GetNavigationTree.ActiveNode.DataKey, Integer))
                         wWorkoutsRow.WorkoutName = wNameText
-                        Me.GroupsBindingSource.EndEdit()
+                        Me.ResultsBindingSource.EndEdit()
                         Me.WorkoutsTableAdapter.Update(g_CurveDB.GetProgramsTable)
                         ' AcceptChanges commits pending changes in every table of the data set,
                         ' not only the workouts table just saved.
@@ -139,12 +139,12 @@ Partial Public Class frmCurve
                                     End If
                                 Next
 
-                                popWorkoutsManagementGroupWorkouts.Text = wNameText
+                                lblEditProgramName.Text = wNameText
 
                                 'rename workout in workout table
                                 Dim wWorkoutsRow As CurveDBDataSet.WorkoutsRow = g_CurveDB.GetProgramsTable.FindByWorkoutID(CType(Me.ultraTreeWorkoutManagement.ActiveNode.DataKey, Integer))
                                 wWorkoutsRow.WorkoutName = wNameText
-                                Me.GroupsBindingSource.EndEdit()
+                                Me.ResultsBindingSource.EndEdit()
                                 Me.WorkoutsTableAdapter.Update(g_CurveDB.GetProgramsTable)
                                 g_CurveDB.AcceptChanges()
                             Else
@@ -369,7 +369,7 @@ Partial Public Class frmCurve
 
         ' Every power unit except the one tested returns the value unchanged. For the tested unit,
         ' 746 × 0.001341 ≈ 1.0.
-        If (UnitSettings.Units_Power = StringTable.Lookup(-1736399836)) Then
+        If (Units.FileName = StringTable.Lookup(-1736399836)) Then
             returnValue = CSng(value * 0.001341)
         Else
             returnValue = value
@@ -834,7 +834,7 @@ Partial Public Class frmCurve
     Private Sub OnThrottleTimerElapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
         ' Disabling the timer makes it fire once per start, and _isCapturingInput stays True until
         ' this runs.
-        GetKeyFobTimer.Enabled = False
+        tmrKeyFobDetect.Enabled = False
         _isCapturingInput = False
     End Sub
 
@@ -902,11 +902,11 @@ Partial Public Class frmCurve
     ''' </summary>
     Private Sub ToggleEditorControls(ByVal sender As Object, ByVal e As EventArgs)
         If GetServerDbRadioButton.Checked Then
-            GetServerInfoGroupBox.Enabled = True
+            gbxServerInf.Enabled = True
             ' The server name editor is enabled and disabled together with the group box.
             CType(GetServerNameEditor, Control).Enabled = True
         Else
-            GetServerInfoGroupBox.Enabled = False
+            gbxServerInf.Enabled = False
             CType(GetServerNameEditor, Control).Enabled = False
         End If
     End Sub

@@ -122,16 +122,16 @@ Partial Public Class frmCurve
         ' Every adapter must point at the stored connection string before the Fill calls below.
         DataResultsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         RefUsersProgramsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
-        SettingsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
-        UserGroupsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
+        ReportsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
+        ResultsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         WorkoutsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         UsersTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         ProgramsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
 
-        SettingsTableAdapter.Fill(CurveDBDataSet1.GetSettingsTable())
+        ReportsTableAdapter.Fill(CurveDBDataSet1.GetSettingsTable())
         UsersTableAdapter.Fill(CurveDBDataSet1.GetUsersTable())
         ProgramsTableAdapter.Fill(CurveDBDataSet1.GetProgramsTable())
-        UserGroupsTableAdapter.Fill(CurveDBDataSet1.GetUserGroupsTable())
+        ResultsTableAdapter.Fill(CurveDBDataSet1.GetUserGroupsTable())
         RefUsersProgramsTableAdapter.Fill(CurveDBDataSet1.GetRefUsersProgramsTable())
 
         PopulateNodes(Nothing)
@@ -149,14 +149,14 @@ Partial Public Class frmCurve
       LoadSettings()
 
       ' A new programme starts with a weight value of 70.
-      If UnitSettings.Extension = "New Programme" Then
+      If Units.Extension = "New Programme" Then
         GetWeightEditor.Value = 70
       End If
 
       ' A missing or unreadable toolbar file is ignored, and the designer toolbar layout stays in
       ' place.
       Try
-        UltraToolbarsManager1.LoadFromXml(My.Application.Info.DirectoryPath + "\NgsCurve.xml")
+        fileToolbarsManager.LoadFromXml(My.Application.Info.DirectoryPath + "\NgsCurve.xml")
       Catch ex As Exception
       End Try
 
@@ -187,7 +187,7 @@ Partial Public Class frmCurve
 
           ' Both ports are closed on failure so that a later attempt does not find them already
           ' open.
-          If MP1.PortOpen Then MP1.PortOpen = False
+          If OptionsComm.PortOpen Then OptionsComm.PortOpen = False
 
           If MyForce.PortOpen Then MyForce.PortOpen = False
 
@@ -226,7 +226,7 @@ Partial Public Class frmCurve
       If IsCommReady And (FT_ListDevices(DeviceIndex, DeviceDescription, 1073741825) = 0 Or FT_ListDevices(DeviceIndex, DeviceDescription, 1073741825) = 1) Then
         MyForce.Output = RTrim(Chr(CInt("185")))  'enquire the sampling rate
         Sleep(50)
-        MyForce.Output = RTrim(Chr(CInt(Me.SampleRateEditor.Text))) 'send the sample rate to FIFO buffer
+        MyForce.Output = RTrim(Chr(CInt(Me.txtDataColRate.Text))) 'send the sample rate to FIFO buffer
         Sleep(50)
       End If
     Catch ex As Exception
@@ -248,7 +248,7 @@ Partial Public Class frmCurve
         MyForce.Output = RTrim(Chr(CInt("185")))  'enquire the sampling rate
         Sleep(50)
 
-        MyForce.Output = RTrim(Chr(CInt(Me.SampleRateEditor.Text))) 'send the sample rate to FIFO buffer
+        MyForce.Output = RTrim(Chr(CInt(Me.txtDataColRate.Text))) 'send the sample rate to FIFO buffer
 
       End If
 
@@ -429,7 +429,7 @@ Partial Public Class frmCurve
         Case "SS"
           HasPendingEdit = True
           SelectedNodeKey = CInt(ResultsTree.ActiveNode.DataKey)
-          frmSaveSample.ShowDialog()
+          frmNodeEdit.ShowDialog()
 
           Exit Select
         Case "SaveSampleAs"
@@ -471,7 +471,7 @@ Partial Public Class frmCurve
           RemoveSelectedStep()
           Exit Select
         Case "New workout"
-          AddNode(GetNavigationTree)
+          OpenWorkoutNode(GetNavigationTree)
           Exit Select
         Case "Open workout"
           ShowSelectedWorkout(GetNavigationTree)
@@ -489,7 +489,7 @@ Partial Public Class frmCurve
           DeleteNode(GetNavigationTree)
           Exit Select
         Case "New result"
-          AddNode(ResultsTree)
+          OpenWorkoutNode(ResultsTree)
           Exit Select
         Case "Open result"
           ShowSelectedWorkout(ResultsTree)

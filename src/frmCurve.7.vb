@@ -9,34 +9,6 @@ Partial Public Class frmCurve
 
 #Region "Member Functions and Variables"
 
-	''' <summary>
-	''' Declare binds when first called, so a missing FTD2XX.DLL fails only at the first call, not
-	''' when the form loads.
-	''' </summary>
-	Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByRef pvArg2 As String, ByVal dwFlags As Integer) As Integer
-
-	Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As System.Int32) As Long
-
-	Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-
-	Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-	''' <summary>
-	''' A dwFlags value of 2 is MOUSEEVENTF_LEFTDOWN; with dx and dy at zero and no absolute flag,
-	''' the press lands at the current cursor position.
-	''' </summary>
-	<DllImport("user32")> _
-	Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-	End Function
-
-	<DllImport("user32")> _
-	Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-	End Function
-
-	<DllImport("user32")> _
-	Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-	End Function
-
 #End Region
 #Region "Explorer Bar - Events"
 
@@ -122,7 +94,7 @@ Partial Public Class frmCurve
 				Case NameLookup.Lookup(-1736380791)
 					UndoZoom()
 				Case NameLookup.Lookup(-1736380549)
-					PrintPreviewDialogFD.Document = PrintDocumentFD
+					PrintPreviewDialogFD.Document = docToPrint
 					PrintPreviewDialogFD.Document.DefaultPageSettings.Landscape = True
 					' Capture before the preview dialog opens, so the bitmap holds the chart page
 					' rather than the dialog.
@@ -130,7 +102,7 @@ Partial Public Class frmCurve
 					result = PrintPreviewDialogFD.ShowDialog(tabPageGraphFD)
 					' Printing happens only when the preview dialog returns OK.
 					If result = Windows.Forms.DialogResult.OK Then
-						PrintDocumentFD.Print()
+						docToPrint.Print()
 					End If
 				Case "itemChangePassword"
 					My.Forms.frmChangePassword.ShowDialog()
@@ -220,7 +192,7 @@ Partial Public Class frmCurve
 	Private Sub ExportChartToPng()
 		Try
 			BindReportData()
-			If MainCheckEditor.Checked = False Then
+			If chkDistanceRep.Checked = False Then
 				ultraChart.Series(0).Visible = False
 			Else
 				ultraChart.Series(0).Visible = True

@@ -6,27 +6,6 @@ Imports Infragistics.Win.UltraWinTree
 Partial Public Class frmCurve
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Declare Ansi marshals arg2 as an ANSI string, and ByRef lets the native call hand a
-    ''' different string back to the caller.
-    ''' </summary>
-    Friend Declare Ansi Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal arg1 As Integer, ByRef arg2 As String, ByVal flags As Integer) As Integer
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")>
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")>
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")>
-    Private Shared Function GetSystemMenu(ByVal hwnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
-
 #Region "  Tree Generation  "
 
     ''' <summary>
@@ -341,9 +320,9 @@ Partial Public Class frmCurve
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736384172)).Settings.Enabled = DefaultableBoolean.False
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736383846)).Settings.Enabled = DefaultableBoolean.False
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736383803)).Settings.Enabled = DefaultableBoolean.False
-                    txtEditBoxWorkouts.Text = ""
-                    txtEditBoxATs.Text = ""
-                    GetLabel1.Text = ""
+                    lblProgSelectedName.Text = ""
+                    lblProgDesc.Text = ""
+                    lblDateModified.Text = ""
                 Case 1
                     ' Level 1 uses its own context menu, distinct from those used by the
                     ' athletes tree.
@@ -357,11 +336,11 @@ Partial Public Class frmCurve
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736384172)).Settings.Enabled = DefaultableBoolean.True
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736383846)).Settings.Enabled = DefaultableBoolean.True
                     Me.GetExplorerBar1.Groups(NameLookup.Lookup(-1736383657)).Items(NameLookup.Lookup(-1736383803)).Settings.Enabled = DefaultableBoolean.True
-                    txtEditBoxWorkouts.Text = tmpNode.ToString
+                    lblProgSelectedName.Text = tmpNode.ToString
                     ' Both lookups are keyed by node text, matching the level-2 workout branch
                     ' of the athletes tree.
-                    txtEditBoxATs.Text = mdr_Library.AthleteCountBySource(tmpNode.ToString)
-                    GetLabel1.Text = mdr_Library.TheTimeStart(tmpNode.ToString)
+                    lblProgDesc.Text = mdr_Library.AthleteCountBySource(tmpNode.ToString)
+                    lblDateModified.Text = mdr_Library.TheTimeStart(tmpNode.ToString)
 
                     ' Rows.Find on the Programs table's primary key, assigned to a typed row
                     ' through Option Strict Off.

@@ -4,23 +4,6 @@ Partial Public Class frmCurve
 
 	Inherits System.Windows.Forms.Form
 
-	Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByVal pvArg2 As String, ByVal dwFlags As Integer) As Integer
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, _
-                                                    ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer 'wait x number of milliseconds
-	<DllImport("user32")> _
-	Friend Shared Function mouse_event(ByVal dwFlags As Integer, _
-	ByVal dx As Integer, ByVal dy As Integer, _
-	ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-	End Function
-	<DllImport("user32")> _
-	Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-	End Function
-	<DllImport("user32")> _
-	Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-	End Function
-
     Private captureFormValues As Boolean
     Public WithEvents listProgEditor As DragNDrop.DragAndDropListView
 
@@ -446,7 +429,7 @@ Partial Public Class frmCurve
             ' The id goes back to 0 until LoginUser or LoadUserData sets a stored UsersID.
             LoggedInUserId = 0
 
-            GetSettingsTree().CollapseAll()
+            treeUserTree.CollapseAll()
         Catch ex As Exception
             _errorLogger.SaveErrors(ex.Message, ex.StackTrace, c.errorMessageField1)
         End Try
@@ -481,7 +464,7 @@ Partial Public Class frmCurve
 
             curveRow.LastLoggedIn = Format(Now(), c.frmCurveControlSettingsByNameFormat19)
 
-            GetLastLoggedInEditor().Text = curveRow.LastLoggedIn
+            lblUserLastLogIn.Text = curveRow.LastLoggedIn
 
             GetWeightEditor().Value = curveRow.Weight
 
@@ -515,7 +498,7 @@ Partial Public Class frmCurve
             If userTable.Rows.Count = 0 Then
 
                 Dim workoutTable As CurveDBDataSet.WorkoutsDataTable = _
-                GetWorkoutsTableAdapter().GetDataByWorkoutsID(id)
+                WorkoutsTableAdapter.GetDataByWorkoutsID(id)
                 If workoutTable.Rows.Count = 0 Then
                     ' The not-found dialog appears only when not capturing and only if it is not
                     ' already open. Focus then returns to the tab control.
@@ -554,7 +537,7 @@ Partial Public Class frmCurve
                 GetStatusBar().Panels(0).Text = c.frmCurveControlLogicConst10 & userRow.LastName & c.frmCurveControlSettingsById12 & userRow.FirstName
                 userRow.LastLoggedIn = Format(Now(), c.frmCurveControlSettingsByNameFormat19)
                 LoggedInUserId = userRow.UsersID
-                GetLastLoggedInEditor().Text = userRow.LastLoggedIn
+                lblUserLastLogIn.Text = userRow.LastLoggedIn
                 GetWeightEditor().Value = userRow.Weight
 
                 GetUsersBindingSource().EndEdit()

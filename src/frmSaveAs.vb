@@ -33,12 +33,12 @@ Public Class frmSaveAs
         Me.WorkoutNameTextBox.Focus()
     End Sub
     Public Sub SaveAS()
-        Dim dv As New DataView(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable(), String.Empty, "WorkoutName", DataViewRowState.CurrentRows)
+        Dim dv As New DataView(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable(), String.Empty, AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable().GetTextColumnOne().ColumnName, DataViewRowState.CurrentRows)
         Dim Index As Integer = 0
         Dim itm As System.Windows.Forms.ListViewItem, ctr As Integer = AppHost.Forms.MainInstance.listProgEditor.Items.Count
         Dim rw As CurveDBDataSet.WorkoutsRow
         Try
-            AppHost.Forms.MainInstance.ClearMain()
+            AppHost.Forms.MainInstance.ClearAndBindTables()
             If Me.WorkoutNameTextBox.Text = String.Empty Then
                 MsgBox("Please enter a workout name before saving", , )
                 Me.WorkoutNameTextBox.Focus()
@@ -62,7 +62,7 @@ Public Class frmSaveAs
                     rw.Description = Me.DescriptionTextBox.Text
                     rw.CreationDate = Format(Now, "Long Date")
                     rw.ModifyDate = Format(Now, "Long Date")
-                    rw.ProgramType = AppHost.Forms.MainInstance.chkSimulated.Checked
+                    rw.ProgramType = AppHost.Forms.MainInstance.chkTimeDist.Checked
                     AppHost.Forms.MainInstance.WorkoutBindingSource.EndEdit()
                     AppHost.Forms.MainInstance.WorkoutsTableAdapter.Update(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable())
                     AppHost.Forms.MainInstance.CurveDBDataSet.AcceptChanges()
@@ -73,7 +73,7 @@ Public Class frmSaveAs
                     ' loaded for this workout.
                     AppHost.Forms.MainInstance.StagesTableAdapter.Fill(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable(), rw.WorkoutsID)
                     AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.AllowEdit = True
-                    AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = "StagesTag = " & rw.WorkoutsID
+                    AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
                     Dim stageCount As Integer = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.Count
                     ' stageCount is read before the loop because each Delete drops the row from
                     ' the current-rows view, so Count shrinks and index 0 always holds the next
@@ -81,7 +81,7 @@ Public Class frmSaveAs
                     While Index < stageCount
                         AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.Delete(0)
                         Index += 1
-                        AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = "StagesTag = " & rw.WorkoutsID
+                        AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
                     End While
                 End If
             Else 'workout does not exist
@@ -92,7 +92,7 @@ Public Class frmSaveAs
                 rw.Description = Me.DescriptionTextBox.Text
                 rw.CreationDate = Format(Now, "Long Date")
                 rw.ModifyDate = Format(Now, "Long Date")
-                rw.ProgramType = AppHost.Forms.MainInstance.chkSimulated.Checked
+                rw.ProgramType = AppHost.Forms.MainInstance.chkTimeDist.Checked
                 AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable().AddWorkoutsRow(rw)
                 AppHost.Forms.MainInstance.WorkoutBindingSource.EndEdit()
                 AppHost.Forms.MainInstance.WorkoutsTableAdapter.Update(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable())
@@ -122,10 +122,10 @@ Public Class frmSaveAs
             ' new ones.
             AppHost.Forms.MainInstance.StagesTableAdapter.Update(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable())
             AppHost.Forms.MainInstance.CurveDBDataSet.AcceptChanges()
-            AppHost.Forms.MainInstance.CurrentID = rw.WorkoutsID
-            AppHost.Forms.MainInstance.GetStages(rw.WorkoutsID)
-            AppHost.Forms.MainInstance.SaveRegistry(rw)
-            AppHost.Forms.MainInstance.ClearMain()
+            AppHost.Forms.MainInstance.SelectedWorkoutId = rw.WorkoutsID
+            AppHost.Forms.MainInstance.AddUserWorkout(rw.WorkoutsID)
+            AppHost.Forms.MainInstance.AddWorkoutTreeNode(rw)
+            AppHost.Forms.MainInstance.ClearAndBindTables()
             Me.Close()
         Catch ex As Exception
             ' RejectChanges only undoes changes since the last AcceptChanges, so a workout row
@@ -196,8 +196,8 @@ Public Class frmSaveAs
     ''' Saving goes through the main window's CheckWorkout and SaveAs with the three field values.
     ''' </summary>
     Private Sub Save_Button_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save_Button.Click
-        AppHost.Forms.MainInstance.CheckWorkout(Me.WorkoutNameTextBox.Text, Me.txtFobKey.Text, Me.DescriptionTextBox.Text)
-        AppHost.Forms.MainInstance.SaveAs()
+        AppHost.Forms.MainInstance.SaveWorkout(Me.WorkoutNameTextBox.Text, Me.txtFobKey.Text, Me.DescriptionTextBox.Text)
+        Me.SaveAS()
     End Sub
 
     Private Sub frmSaveAs_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
