@@ -421,7 +421,7 @@ Partial Public Class frmCurve
                             XSY(NumStages) = XSY(NumStages - 1)
                         End If
 
-                        XmMeter(NumStages) = Format(SER("sngSpeed"), "0.00")
+                        XmMeter(NumStages) = Format(CType(SER.Row, CurveDBDataSet.StagesRow).sngSpeed, "0.00")
                         StageNumbers(NumStages) = j + 1
 
                     Else
@@ -431,7 +431,7 @@ Partial Public Class frmCurve
                         Else
                             XSY(NumStages) = CumulativeDistance(j + 1)
                         End If
-                        XmMeter(NumStages) = Format(SER("sngSpeed"), "0.00")
+                        XmMeter(NumStages) = Format(CType(SER.Row, CurveDBDataSet.StagesRow).sngSpeed, "0.00")
                         StageNumbers(NumStages) = j + 1
                     End If
 
@@ -444,7 +444,7 @@ Partial Public Class frmCurve
                 Else
                     XSY(NumStages) = CumulativeDistance(j + 1)
                 End If
-                XmMeter(NumStages) = Format(SER("sngSpeed"), "0.00")
+                XmMeter(NumStages) = Format(CType(SER.Row, CurveDBDataSet.StagesRow).sngSpeed, "0.00")
 
                 StageNumbers(NumStages) = j + 1
                 NumStages = NumStages + 1

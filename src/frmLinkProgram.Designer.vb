@@ -95,13 +95,13 @@ Partial Class frmLinkProgram
         '
         'LastNameColumn
         '
-        Me.LastNameColumn.DataPropertyName = "LastName"
+        Me.LastNameColumn.DataPropertyName = Me.UsersDataSet.GetUsersTable().GetEmailColumn().ColumnName
         Me.LastNameColumn.HeaderText = "Last Name"
         Me.LastNameColumn.Name = "LastName"
         '
         'FirstNameColumn
         '
-        Me.FirstNameColumn.DataPropertyName = "FirstName"
+        Me.FirstNameColumn.DataPropertyName = Me.UsersDataSet.GetUsersTable().GetPasswordHashColumn().ColumnName
         Me.FirstNameColumn.HeaderText = "First Name"
         Me.FirstNameColumn.Name = "FirstName"
         '
@@ -114,14 +114,14 @@ Partial Class frmLinkProgram
         '
         'UsersIdColumn
         '
-        Me.UsersIdColumn.DataPropertyName = "UsersID"
+        Me.UsersIdColumn.DataPropertyName = Me.UsersDataSet.GetUsersTable().GetUserIdColumn().ColumnName
         Me.UsersIdColumn.HeaderText = "UsersID"
         Me.UsersIdColumn.Name = "UsersID"
         Me.UsersIdColumn.Visible = False
         '
         'UsersBindingSource
         '
-        Me.UsersBindingSource.DataMember = "Users"
+        Me.UsersBindingSource.DataMember = Me.UsersDataSet.GetUsersTable().TableName
         Me.UsersBindingSource.DataSource = Me.UsersDataSet
         '
         'UsersDataSet

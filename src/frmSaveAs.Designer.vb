@@ -150,7 +150,7 @@ Partial Class frmSaveAs
         '
         'WorkoutNameDataGridViewTextBoxColumn
         '
-        Me.WorkoutNameDataGridViewTextBoxColumn.DataPropertyName = "WorkoutName"
+        Me.WorkoutNameDataGridViewTextBoxColumn.DataPropertyName = Me.CurveDBDataSet.GetProgramsTable().GetTextColumnOne().ColumnName
         Me.WorkoutNameDataGridViewTextBoxColumn.FillWeight = 190.3554!
         Me.WorkoutNameDataGridViewTextBoxColumn.HeaderText = "WorkoutName"
         Me.WorkoutNameDataGridViewTextBoxColumn.Name = "WorkoutNameDataGridViewTextBoxColumn"
@@ -159,7 +159,7 @@ Partial Class frmSaveAs
         '
         'FobKey
         '
-        Me.FobKey.DataPropertyName = "FobKey"
+        Me.FobKey.DataPropertyName = Me.CurveDBDataSet.GetProgramsTable().GetTextColumnTwelve().ColumnName
         Me.FobKey.FillWeight = 8.983795!
         Me.FobKey.HeaderText = "FobKey"
         Me.FobKey.Name = "FobKey"
@@ -169,7 +169,7 @@ Partial Class frmSaveAs
         'DescriptionDataGridViewTextBoxColumn
         '
         Me.DescriptionDataGridViewTextBoxColumn.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.DescriptionDataGridViewTextBoxColumn.DataPropertyName = "Description"
+        Me.DescriptionDataGridViewTextBoxColumn.DataPropertyName = Me.CurveDBDataSet.GetProgramsTable().GetTextColumnFive().ColumnName
         Me.DescriptionDataGridViewTextBoxColumn.FillWeight = 100.6609!
         Me.DescriptionDataGridViewTextBoxColumn.HeaderText = "Description"
         Me.DescriptionDataGridViewTextBoxColumn.Name = "DescriptionDataGridViewTextBoxColumn"
@@ -177,7 +177,7 @@ Partial Class frmSaveAs
         '
         'WorkoutsBindingSource
         '
-        Me.WorkoutsBindingSource.DataMember = "Workouts"
+        Me.WorkoutsBindingSource.DataMember = Me.CurveDBDataSet.GetProgramsTable().TableName
         Me.WorkoutsBindingSource.DataSource = Me.CurveDBDataSet
         '
         'CurveDBDataSet
@@ -191,7 +191,7 @@ Partial Class frmSaveAs
         '
         'StagesBindingSource
         '
-        Me.StagesBindingSource.DataMember = "Stages"
+        Me.StagesBindingSource.DataMember = Me.CurveDBDataSet.GetProgramOptionsTable().TableName
         Me.StagesBindingSource.DataSource = Me.CurveDBDataSet
         '
         'StagesTableAdapter
