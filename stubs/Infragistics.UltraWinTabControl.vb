@@ -152,17 +152,19 @@ Namespace Infragistics.Win.UltraWinTabControl
         ''' <summary>Puts the pages of the visible tabs into the TabControl in order.</summary>
         Friend Sub Sync()
             Dim pages As TabControl.TabPageCollection = _control.TabPages
-            Dim visible As List(Of UltraTab) = _list.FindAll(Function(t) t.Visible)
+            _control.Syncing = True
+            Dim visible As List(Of TabPage) = _list.FindAll(Function(t) t.Visible).ConvertAll(Function(t) CType(t.TabPage, TabPage))
+            For Each page As TabPage In pages.Cast(Of TabPage)().ToList()
+                If Not visible.Contains(page) Then pages.Remove(page)
+            Next
             For i As Integer = 0 To visible.Count - 1
-                Dim page As TabPage = visible(i).TabPage
-                If i >= pages.Count OrElse pages(i) IsNot page Then
-                    If pages.Contains(page) Then pages.Remove(page)
-                    pages.Insert(i, page)
+                If i >= pages.Count OrElse pages(i) IsNot visible(i) Then
+                    If pages.Contains(visible(i)) Then pages.Remove(visible(i))
+                    pages.Insert(i, visible(i))
                 End If
             Next
-            While pages.Count > visible.Count
-                pages.RemoveAt(pages.Count - 1)
-            End While
+            _control.Syncing = False
+            _control.CheckSelection()
         End Sub
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
@@ -231,7 +233,8 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Public Shadows Property SelectedTab As UltraTab
             Get
-                Return _tabs.FindByPage(MyBase.SelectedTab)
+                If SelectedIndex < 0 OrElse SelectedIndex >= TabPages.Count Then Return Nothing
+                Return _tabs.FindByPage(TabPages(SelectedIndex))
             End Get
             Set(ByVal value As UltraTab)
                 If value IsNot Nothing Then MyBase.SelectedTab = value.TabPage
@@ -258,8 +261,15 @@ Namespace Infragistics.Win.UltraWinTabControl
             MyBase.OnSelecting(e)
         End Sub
 
+        Friend Syncing As Boolean
+
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
+            If Not Syncing Then CheckSelection()
+        End Sub
+
+        ''' <summary>Raises SelectedTabChanged when the selected tab is not the last one reported.</summary>
+        Friend Sub CheckSelection()
             Dim tab As UltraTab = SelectedTab
             If tab IsNot _lastSelected Then
                 Dim previous As UltraTab = _lastSelected

@@ -145,15 +145,15 @@ Namespace Infragistics.Win.UltraWinTree
         ''' <summary>Puts the visible nodes into the TreeView's collection in list order.</summary>
         Friend Sub Sync()
             Dim visible As List(Of UltraTreeNode) = _list.FindAll(Function(n) n.Visible)
+            For Each node As TreeNode In _inner.Cast(Of TreeNode)().ToList()
+                If Not visible.Contains(TryCast(node, UltraTreeNode)) Then _inner.Remove(node)
+            Next
             For i As Integer = 0 To visible.Count - 1
                 If i >= _inner.Count OrElse _inner(i) IsNot visible(i) Then
                     If _inner.Contains(visible(i)) Then _inner.Remove(visible(i))
                     _inner.Insert(i, visible(i))
                 End If
             Next
-            While _inner.Count > visible.Count
-                _inner.RemoveAt(_inner.Count - 1)
-            End While
         End Sub
 
         Friend Sub Sort(ByVal type As SortType)
