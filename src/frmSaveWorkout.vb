@@ -66,7 +66,7 @@ Public Class frmSaveWorkout
         AppHost.Computer.Audio.PlaySystemSound(SystemSounds.Asterisk)
 
         ' hide/show save options
-        OptionsButton.Tag = oNGSRegistry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.CurrentUser, "Software\Curve", "SaveOptionsExpanded", String.Empty)
+        OptionsButton.Tag = oNGSRegistry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.CurrentUser, "Software\Curve", "SaveOptionsExpanded", 0)
         NotesEditor.Text = String.Empty
 
         ' Keep these heights and images equal to OptionsButton_Click.
