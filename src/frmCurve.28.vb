@@ -74,22 +74,7 @@ Partial Public Class frmCurve
 
 
 #Region " Dlls "
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal pvArg1 As Integer, ByVal pvArg2 As String, ByVal dwFlags As Integer) As Integer
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Int32) As Integer
 
-    <DllImport("user32", EntryPoint:="mouse_event")> _
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal nevr As Long) As Long
-    End Function
 #End Region
 
 #Region " Delegates "

@@ -24,23 +24,6 @@ Partial Public Class frmCurve
     Private WithEvents docToPrint As System.Drawing.Printing.PrintDocument
     Private WithEvents keyboardHook As KeyboardHook
 
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" Alias "FT_ListDevices" (ByVal arg1 As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.VBByRefStr)> ByRef buffer As String, ByVal flags As Integer) As Integer
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
-
-    <DllImport("user32", EntryPoint:="mouse_event")>
-    Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
-    End Function
-
-    <DllImport("user32", EntryPoint:="DeleteMenu")>
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    End Function
-
-    <DllImport("user32", EntryPoint:="GetSystemMenu")>
-    Private Shared Function GetSystemMenu(ByVal hwnd As IntPtr, ByVal bRevert As Long) As Long
-    End Function
-
     ''' <summary>
     ''' F5 and F7 are handled before the dialog check, so they still work while the new-user or
     ''' save-as form is open.

@@ -542,54 +542,51 @@ Partial Public Class frmCurve
     Friend WithEvents kbHook As KeyboardHook
 
     ''' <summary>
-    ''' A Declare with no Ansi, Unicode or Auto modifier marshals strings as ANSI, so the buffer
-    ''' comes back converted from single-byte text. The DLL is loaded on the first call. A missing
-    ''' FTD2XX.DLL therefore surfaces as DllNotFoundException at that call, not when the form is
-    ''' created.
+    ''' Lists the FTDI devices through the stand-in for the driver (stubs/NativeMethods.vb): the
+    ''' serial number of device deviceNumber comes back in buffer with 0, or FT_DEVICE_NOT_FOUND (2)
+    ''' when there is no such device.
     ''' </summary>
-    Friend Declare Function FT_ListDevices Lib "FTD2XX.DLL" (ByVal deviceNumber As Integer, ByRef buffer As String, ByVal flags As Integer) As Integer
+    Friend Shared Function FT_ListDevices(ByVal deviceNumber As Integer, ByRef buffer As String, ByVal flags As Integer) As Integer
+        Return NativeMethods.FT_ListDevices(deviceNumber, buffer, flags)
+    End Function
 
     ''' <summary>
-    ''' Copies a pixel rectangle from the source device context to the destination one; dwRop
-    ''' selects the raster operation. Both contexts must stay valid for the call and be released by
-    ''' whoever obtained them.
+    ''' Copies the drawn image of tabPageGraphFD into CaptureBitmap, the source and destination of the
+    ''' one caller (CaptureScreenToBitmap, with SourceCopy); .NET cannot turn the device contexts it
+    ''' passes back into them.
     ''' </summary>
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
+    Private Function BitBlt(ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
+        Return NativeMethods.BitBlt(CaptureBitmap, x, y, nWidth, nHeight, tabPageGraphFD, xSrc, ySrc)
+    End Function
 
-    ''' <summary>
-    ''' SendMessage does not return until the target window has processed the message; for a window
-    ''' on the calling thread its window procedure runs inline. The A suffix selects the ANSI entry
-    ''' point explicitly.
-    ''' </summary>
-    Friend Declare Function SendMessageA Lib "user32" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    ''' <summary>Not called; sends nothing.</summary>
+    Friend Shared Function SendMessageA(ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Return 0
+    End Function
 
     ''' <summary>
     ''' Blocks the calling thread for the given milliseconds. On the UI thread no painting, input or
     ''' UI-synchronized events are handled meanwhile.
     ''' </summary>
-    Friend Declare Function Sleep Lib "kernel32.dll" (ByVal dwMilliseconds As Integer) As Integer
+    Friend Shared Function Sleep(ByVal dwMilliseconds As Integer) As Integer
+        System.Threading.Thread.Sleep(dwMilliseconds)
+        Return 0
+    End Function
 
     ''' <summary>
-    ''' Injects synthetic mouse input into the system input stream, so it acts on whatever window is
-    ''' under the cursor, not only on this form.
+    ''' Stands in for the call that injects synthetic mouse input; no input is injected here.
     ''' </summary>
-    <DllImport("user32", EntryPoint:="mouse_event")> _
     Friend Shared Function mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer) As Integer
+        Return 0
     End Function
 
-    ''' <summary>
-    ''' wFlags decides whether nPosition is a command identifier or a zero-based position. Removing
-    ''' an item by position shifts the positions of every item after it.
-    ''' </summary>
-    <DllImport("user32", EntryPoint:="DeleteMenu")> _
+    ''' <summary>Not called; changes no menu.</summary>
     Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+        Return 0
     End Function
 
-    ''' <summary>
-    ''' With bRevert zero this returns the handle of this window's own copy of the system menu for
-    ''' editing; a nonzero value restores the default menu instead.
-    ''' </summary>
-    <DllImport("user32", EntryPoint:="GetSystemMenu")> _
+    ''' <summary>Not called; returns no menu.</summary>
     Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
+        Return 0
     End Function
 End Class
