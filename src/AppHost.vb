@@ -83,9 +83,9 @@ End Class
 Partial Friend Class WinFormsApplication
 
     ''' <summary>
-    ''' The main form, the same instance that AppHost.Forms gives.
+    ''' The main form that this application runs: the frmCurve instance that AppHost.Forms gives.
     ''' </summary>
     Friend Function GetMainForm() As frmCurve
-        Return AppHost.GetForms().GetMainForm()
+        Return CType(Me.MainForm, frmCurve)
     End Function
 End Class

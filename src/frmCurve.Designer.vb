@@ -495,7 +495,8 @@ Partial Public Class frmCurve
         Me.tabMainCtl.Tabs.Add(StringTable.Lookup(-1736388462), "  Graphs  ").TabPage = Me.tabGraphsPage
         Me.tabMainCtl.Tabs.Add(StringTable.Lookup(-1736412246), "  Reports  ").TabPage = Me.tabReportsPage
         Me.tabMainCtl.Tabs.Add(c.cfTab1, "  Options  ").TabPage = Me.tabOptionsPage
-        Me.tabMainCtl.Controls.Add(Me.btnGlobalTabClose)
+        Me.btnGlobalTabClose.Dock = DockStyle.Top
+        Me.pnlRight.Controls.Add(Me.btnGlobalTabClose)
 
         ' The workout tabs on the dashboard: program stages, pace, manual limits.
         Me.tabctrlWorkout.Size = New Size(420, 220)
@@ -812,6 +813,7 @@ Partial Public Class frmCurve
         ' The form, its toolbars, navigation bar and panels.
         Me.pnlRight.Dock = DockStyle.Fill
         Me.pnlRight.Controls.Add(Me.tabMainCtl)
+        Me.tabMainCtl.BringToFront()
         Me.splitter1.Dock = DockStyle.Left
         Me.pnlLeft.Dock = DockStyle.Left
         Me.pnlLeft.Width = 240
