@@ -453,8 +453,6 @@ Partial Public Class frmCurve
 
         Try
             Try
-                Dim Sbc As New SqlClient.SqlBulkCopy(MyForceDBConnectionString)
-                Sbc.DestinationTableName = StringTable.Lookup(-1736412003)
 
 
                 ' Results changes are saved before the data rows are bulk copied.
@@ -462,7 +460,7 @@ Partial Public Class frmCurve
                 Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
                 TTMdb.GetUserGroupsTable().AcceptChanges()
 
-                Sbc.WriteToServer(_activeDataRow)
+                DataResultsTableAdapter.Update(_activeDataRow)
                 ' Whether the copy succeeds or fails, the pending table is replaced by an empty
                 ' one, so the same rows are never sent twice. The inner Catch does not log.
                 _activeDataRow = Nothing

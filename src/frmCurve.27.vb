@@ -915,13 +915,13 @@ Partial Public Class frmCurve
     ''' Try to open a connection to the database server with the entered settings.
     ''' </summary>
     Private Sub TestConnection(ByVal sender As Object, ByVal e As EventArgs)
-        Dim connection As SqlConnection
+        Dim connection As Mono.Data.Sqlite.SqliteConnection
         Dim connectionString As String
         Try
             ' The connection string is built from the entered server name, user name and password,
             ' placed between fixed lookup parts.
             connectionString = StringTable.Lookup(-1736396226) & CType(GetServerNameEditor, TextEditorControlBase).Text & StringTable.Lookup(-1736396277) & GetDbUserNameTextBox.Text & StringTable.Lookup(-1736396040) & GetDbPasswordTextBox.Text & StringTable.Lookup(-1736396073)
-            connection = New SqlConnection()
+            connection = New Mono.Data.Sqlite.SqliteConnection()
             Me.Cursor = Cursors.WaitCursor
             connection.ConnectionString = connectionString
             connection.Open()

@@ -68,7 +68,10 @@ Public Class StartTests
             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        Assert.True(ui.Join(TimeSpan.FromMinutes(2)), "the program did not end after its main form closed")
+        Dim ended As Boolean = ui.Join(TimeSpan.FromMinutes(2))
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Curve", True).DeleteValue("DBConnectionString")
+        IO.File.Delete(file)
+        Assert.True(ended, "the program did not end after its main form closed")
         Assert.Null(failure)
 
         Assert.IsType(Of frmCurve)(mainForm)
