@@ -507,7 +507,6 @@ Partial Public Class frmCurve
         ' Status bar panels.
         Me.StatusBar.Dock = DockStyle.Bottom
         Me.StatusBar.Panels.Add(StringTable.Lookup(-1736391751))
-        Me.StatusBar.Panels.Add(c.PbHisStatusBarCheckEditor1)
         Me.StatusBar.Panels.Add(c.PbHisStatusBarCheckEditor2)
         Me.StatusBar.Panels.Add("FirstTab")
         Me.StatusBar.Panels.Add("UpperGraph")
@@ -561,6 +560,9 @@ Partial Public Class frmCurve
             For Each itemId As Integer In New Integer() {-1736378499, -1736381323, -1736381352, -1736383601}
                 .Items.Add(StringTable.Lookup(itemId), StringTable.Lookup(itemId))
             Next
+            For Each itemKey As String In New String() {"Clear", c.grpTabConfigGroup1, c.grpTabConfigGroup2, c.grpTabProgramsGroup1, "More"}
+                .Items.Add(itemKey, itemKey)
+            Next
         End With
         With Me.exbarEditorPane.Groups.Add(StringTable.Lookup(-1736387289), "Editor")
             For Each itemId As Integer In New Integer() {-1736381100, -1736379967, -1736379938, -1736379987, -1736379973, -1736380021}
@@ -577,6 +579,47 @@ Partial Public Class frmCurve
                 .Items.Add(StringTable.Lookup(itemId), StringTable.Lookup(itemId))
             Next
         End With
+
+        ' The report's data source, filled in by BindReportData.
+        Me._reportDataSource = New Microsoft.Reporting.WinForms.ReportDataSource()
+
+        ' The editors whose EditorButtonClick the code handles carry a button.
+        Me.txtReportHeader.ButtonsRight.Add("Browse")
+        Me.txtReportFooter.ButtonsRight.Add("Browse")
+        Me.txtExportCsv.ButtonsRight.Add("Browse")
+        Me.txtServerName.ButtonsRight.Add("Browse")
+
+        ' Gauge elements under the names the parts look them up by.
+        For Each gauge As Dundas.Gauges.WinControl.GaugeContainer In New Dundas.Gauges.WinControl.GaugeContainer() {Me.ledTime, Me.ledDist, Me.ledSpeed, Me.ledPace, Me.ledWork, Me.ledMETs, Me.HeartRateGauge, Me.gaugePaceDist}
+            gauge.NumericIndicators.Add(StringTable.Lookup(-1736382619))
+            gauge.NumericIndicators.Add("NISpeedGraph")
+        Next
+        For Each gauge As Dundas.Gauges.WinControl.GaugeContainer In New Dundas.Gauges.WinControl.GaugeContainer() {Me.gaugePaceState, Me.gaugeSpeedStatus}
+            With gauge.LinearGauges.Add(StringTable.Lookup(-1736383311))
+                .Pointers.Add(StringTable.Lookup(-1736383311))
+                .Scales.Add(StringTable.Lookup(-1736383311))
+                .Ranges.Add(StringTable.Lookup(-1736383357))
+            End With
+            gauge.NumericIndicators.Add(StringTable.Lookup(-1736383123))
+            gauge.StateIndicators.Add(StringTable.Lookup(-1736383155))
+        Next
+        Me.gaugePaceState.LinearGauges.Add("GC45Speed").Pointers.Add("GC45Speed")
+        Me.gaugePaceState.StateIndicators.Add("SICalibration")
+        With Me.gaugeSpeed.CircularGauges.Add(StringTable.Lookup(-1736383311))
+            .Pointers.Add(StringTable.Lookup(-1736383311))
+            .Scales.Add(StringTable.Lookup(-1736383311))
+        End With
+        Me.gaugeSpeed.NumericIndicators.Add(StringTable.Lookup(-1736381471))
+        For Each gauge As Dundas.Gauges.WinControl.GaugeContainer In New Dundas.Gauges.WinControl.GaugeContainer() {Me.gaugeSpeed, Me.gaugeWork, Me.gaugeTime}
+            gauge.CircularGauges.Add("GC45Speed").Pointers.Add("GC45Speed")
+        Next
+        Me.gaugeSpeed.NumericIndicators.Add("NIRWork")
+        Me.gaugeWork.NumericIndicators.Add("NIRWork")
+        Me.gaugeTime.CircularGauges.Add("GC46RSpeed").Pointers.Add("GC45Speed")
+        Me.gaugeTime.CircularGauges.Add(StringTable.Lookup(-1736381534)).Pointers.Add(StringTable.Lookup(-1736381517))
+        Me.gaugeTime.CircularGauges.Add(StringTable.Lookup(-1736381566)).Pointers.Add(StringTable.Lookup(-1736383311))
+        Me.gaugeTime.NumericIndicators.Add(StringTable.Lookup(-1736387486))
+        Me.gaugeTime.NumericIndicators.Add("NIMeasureMetric")
 
         ' Each page lays its controls out in a flow panel.
         Dim flowDash As New FlowLayoutPanel()
@@ -919,6 +962,13 @@ Partial Public Class frmCurve
         AddHandler Me.chkEnableGroupMode.CheckedChanged, AddressOf ToggleNodeVisibility
         AddHandler Me.rbServerDB.CheckedChanged, AddressOf ToggleEditorControls
         AddHandler Me.txtTestConnection.Click, AddressOf TestConnection
+        AddHandler Me.Load, AddressOf OnFormLoadSetTop
+        AddHandler Me.exbarWorkoutPane.ItemClick, AddressOf OnExplorerItemClicked
+        AddHandler Me.treePrograms.MouseClick, AddressOf OnTreeClick
+        AddHandler Me.treeUserTree.MouseClick, AddressOf OnTreeNodeClick
+        AddHandler Me.treeUserTree.MouseEnterElement, AddressOf EnableLevel2LabelEdit
+        AddHandler Me.treePrograms.MouseEnterElement, AddressOf EnableLevel1LabelEdit
+        AddHandler Me.txtServerName.EditorButtonClick, AddressOf OnEditorButtonClick
     End Sub
 
 End Class
