@@ -506,6 +506,7 @@ Partial Public Class frmCurve
 
         ' Status bar panels.
         Me.StatusBar.Dock = DockStyle.Bottom
+        Me.StatusBar.MinimumSize = New Size(0, 22)
         Me.StatusBar.Panels.Add(StringTable.Lookup(-1736391751))
         Me.StatusBar.Panels.Add(c.PbHisStatusBarCheckEditor2)
         Me.StatusBar.Panels.Add("FirstTab")
