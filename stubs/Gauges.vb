@@ -39,8 +39,8 @@ Namespace Dundas.Gauges.WinControl
             Dim y As Single = 2
             Using br As New SolidBrush(ForeColor)
                 For Each gauge As GaugeBase In CircularGauges.Cast(Of GaugeBase)().Concat(LinearGauges)
-                    For Each p As PointerBase In gauge.PointerList()
-                        Dim sc As ScaleBase = gauge.ScaleList().FirstOrDefault()
+                    For Each p As PointerBase In gauge.PointerList
+                        Dim sc As ScaleBase = gauge.ScaleList.FirstOrDefault()
                         Dim lo As Double = If(sc Is Nothing, 0, sc.Minimum)
                         Dim hi As Double = If(sc Is Nothing, 100, sc.Maximum)
                         Dim f As Double = If(hi > lo, Math.Max(0, Math.Min(1, (p.Value - lo) / (hi - lo))), 0)
@@ -112,53 +112,41 @@ Namespace Dundas.Gauges.WinControl
     Public MustInherit Class GaugeBase
         Inherits GaugeElement
 
-        Friend MustOverride Function PointerList() As IEnumerable(Of PointerBase)
-        Friend MustOverride Function ScaleList() As IEnumerable(Of ScaleBase)
+        Friend PointerList As IEnumerable(Of PointerBase)
+        Friend ScaleList As IEnumerable(Of ScaleBase)
+    End Class
+
+    ''' <summary>A gauge with its own kinds of pointer and scale.</summary>
+    Public MustInherit Class GaugeBase(Of TPointer As {PointerBase, New}, TScale As {ScaleBase, New})
+        Inherits GaugeBase
+
+        Protected Sub New()
+            Pointers = New GaugeElementCollection(Of TPointer)(Me)
+            Scales = New GaugeElementCollection(Of TScale)(Me)
+            PointerList = Pointers
+            ScaleList = Scales
+        End Sub
+
+        Public ReadOnly Property Pointers As GaugeElementCollection(Of TPointer)
+        Public ReadOnly Property Scales As GaugeElementCollection(Of TScale)
     End Class
 
     Public Class CircularGauge
-        Inherits GaugeBase
-
-        Public Sub New()
-            Pointers = New GaugeElementCollection(Of CircularPointer)(Me)
-            Scales = New GaugeElementCollection(Of CircularScale)(Me)
-        End Sub
-
-        Public ReadOnly Property Pointers As GaugeElementCollection(Of CircularPointer)
-        Public ReadOnly Property Scales As GaugeElementCollection(Of CircularScale)
-
-        Friend Overrides Function PointerList() As IEnumerable(Of PointerBase)
-            Return Pointers
-        End Function
-
-        Friend Overrides Function ScaleList() As IEnumerable(Of ScaleBase)
-            Return Scales
-        End Function
+        Inherits GaugeBase(Of CircularPointer, CircularScale)
     End Class
 
     Public Class LinearGauge
-        Inherits GaugeBase
+        Inherits GaugeBase(Of LinearPointer, LinearScale)
 
         Public Sub New()
-            Pointers = New GaugeElementCollection(Of LinearPointer)(Me)
-            Scales = New GaugeElementCollection(Of LinearScale)(Me)
             Ranges = New GaugeElementCollection(Of LinearRange)(Me)
         End Sub
 
-        Public ReadOnly Property Pointers As GaugeElementCollection(Of LinearPointer)
-        Public ReadOnly Property Scales As GaugeElementCollection(Of LinearScale)
         Public ReadOnly Property Ranges As GaugeElementCollection(Of LinearRange)
-
-        Friend Overrides Function PointerList() As IEnumerable(Of PointerBase)
-            Return Pointers
-        End Function
-
-        Friend Overrides Function ScaleList() As IEnumerable(Of ScaleBase)
-            Return Scales
-        End Function
     End Class
 
-    Public MustInherit Class PointerBase
+    ''' <summary>An element driven by a value; setting it repaints.</summary>
+    Public MustInherit Class ValueElement
         Inherits GaugeElement
 
         Private _value As Double
@@ -171,6 +159,10 @@ Namespace Dundas.Gauges.WinControl
                 Changed()
             End Set
         End Property
+    End Class
+
+    Public MustInherit Class PointerBase
+        Inherits ValueElement
     End Class
 
     Public Class CircularPointer
@@ -226,21 +218,10 @@ Namespace Dundas.Gauges.WinControl
 
     ''' <summary>A number display; values too wide for its 7 digits show OutOfRangeString instead.</summary>
     Public Class NumericIndicator
-        Inherits GaugeElement
+        Inherits ValueElement
 
         Private Const Widest As Double = 9999999
-        Private _value As Double
         Private _decimals As Integer = 2
-
-        Public Property Value As Double
-            Get
-                Return _value
-            End Get
-            Set(ByVal v As Double)
-                _value = v
-                Changed()
-            End Set
-        End Property
 
         Public Property Decimals As Integer
             Get
@@ -255,26 +236,15 @@ Namespace Dundas.Gauges.WinControl
         Public Property OutOfRangeString As String = String.Empty
 
         Friend Function DisplayText() As String
-            If Double.IsNaN(_value) Then Return String.Empty
-            If Math.Abs(_value) > Widest Then Return OutOfRangeString
-            Return _value.ToString("F" & Math.Max(0, _decimals))
+            If Double.IsNaN(Value) Then Return String.Empty
+            If Math.Abs(Value) > Widest Then Return OutOfRangeString
+            Return Value.ToString("F" & Math.Max(0, _decimals))
         End Function
     End Class
 
     ''' <summary>A state lamp driven by a value.</summary>
     Public Class StateIndicator
-        Inherits GaugeElement
-
-        Private _value As Double
-        Public Property Value As Double
-            Get
-                Return _value
-            End Get
-            Set(ByVal v As Double)
-                _value = v
-                Changed()
-            End Set
-        End Property
+        Inherits ValueElement
     End Class
 
 End Namespace

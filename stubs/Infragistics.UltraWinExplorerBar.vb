@@ -106,42 +106,18 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarItemsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of UltraExplorerBarItem)
         Private ReadOnly _group As UltraExplorerBarGroup
-        Private ReadOnly _list As New List(Of UltraExplorerBarItem)
 
         Friend Sub New(ByVal group As UltraExplorerBarGroup)
+            MyBase.New(Function(i) i.Key)
             _group = group
         End Sub
 
         Public Function Add(ByVal key As String, ByVal text As String) As UltraExplorerBarItem
-            Dim item As New UltraExplorerBarItem(_group, key, text)
-            _list.Add(item)
+            Dim item As UltraExplorerBarItem = Append(New UltraExplorerBarItem(_group, key, text))
             UltraExplorerBar.RefreshBar(_group.ExplorerBar)
             Return item
-        End Function
-
-        ''' <summary>The item with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraExplorerBarItem
-            Get
-                Return _list.Find(Function(i) i.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraExplorerBarItem
-            Get
-                Return _list(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
         End Function
     End Class
 
@@ -295,49 +271,25 @@ Namespace Infragistics.Win.UltraWinExplorerBar
     End Class
 
     Public Class UltraExplorerBarGroupsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of UltraExplorerBarGroup)
         Private ReadOnly _bar As UltraExplorerBar
-        Private ReadOnly _list As New List(Of UltraExplorerBarGroup)
 
         Friend Sub New(ByVal bar As UltraExplorerBar)
+            MyBase.New(Function(g) g.Key)
             _bar = bar
         End Sub
 
         Public Function Add(ByVal key As String, ByVal text As String) As UltraExplorerBarGroup
-            Dim group As New UltraExplorerBarGroup(_bar, key, text)
-            _list.Add(group)
+            Dim group As UltraExplorerBarGroup = Append(New UltraExplorerBarGroup(_bar, key, text))
             UltraExplorerBar.RefreshBar(_bar)
             Return group
         End Function
-
-        ''' <summary>The group with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraExplorerBarGroup
-            Get
-                Return _list.Find(Function(g) g.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraExplorerBarGroup
-            Get
-                Return _list(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
 
         Public ReadOnly Property ExplorerBar As UltraExplorerBar
             Get
                 Return _bar
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class ItemEventArgs

@@ -113,42 +113,18 @@ Namespace Infragistics.Win.UltraWinStatusBar
     End Class
 
     Public Class StatusPanelsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of UltraStatusPanel)
         Private ReadOnly _bar As UltraStatusBar
-        Private ReadOnly _list As New List(Of UltraStatusPanel)
 
         Friend Sub New(ByVal bar As UltraStatusBar)
+            MyBase.New(Function(p) p.Key)
             _bar = bar
         End Sub
 
         Public Function Add(ByVal key As String) As UltraStatusPanel
-            Dim panel As New UltraStatusPanel(key)
-            _list.Add(panel)
+            Dim panel As UltraStatusPanel = Append(New UltraStatusPanel(key))
             _bar.Items.AddRange(panel.Items)
             Return panel
-        End Function
-
-        ''' <summary>The panel with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraStatusPanel
-            Get
-                Return _list.Find(Function(p) p.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraStatusPanel
-            Get
-                Return _list(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
         End Function
     End Class
 

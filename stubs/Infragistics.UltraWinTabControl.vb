@@ -105,39 +105,19 @@ Namespace Infragistics.Win.UltraWinTabControl
     End Class
 
     Public Class UltraTabsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of UltraTab)
         Private ReadOnly _control As UltraTabControlBase
-        Private ReadOnly _list As New List(Of UltraTab)
 
         Friend Sub New(ByVal control As UltraTabControlBase)
+            MyBase.New(Function(t) t.Key)
             _control = control
         End Sub
 
         Public Function Add(ByVal key As String, ByVal text As String) As UltraTab
-            Dim tab As New UltraTab(Me, key, text)
-            _list.Add(tab)
+            Dim tab As UltraTab = Append(New UltraTab(Me, key, text))
             Sync()
             Return tab
         End Function
-
-        ''' <summary>The tab with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraTab
-            Get
-                Return _list.Find(Function(t) t.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraTab
-            Get
-                Return _list(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
 
         Public ReadOnly Property TabControl As UltraTabControlBase
             Get
@@ -146,14 +126,14 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Property
 
         Friend Function FindByPage(ByVal page As TabPage) As UltraTab
-            Return _list.Find(Function(t) t.TabPage Is page)
+            Return Entries.Find(Function(t) t.TabPage Is page)
         End Function
 
         ''' <summary>Puts the pages of the visible tabs into the TabControl in order.</summary>
         Friend Sub Sync()
             Dim pages As TabControl.TabPageCollection = _control.TabPages
             _control.Syncing = True
-            Dim visible As List(Of TabPage) = _list.FindAll(Function(t) t.Visible).ConvertAll(Function(t) CType(t.TabPage, TabPage))
+            Dim visible As List(Of TabPage) = Entries.FindAll(Function(t) t.Visible).ConvertAll(Function(t) CType(t.TabPage, TabPage))
             For Each page As TabPage In pages.Cast(Of TabPage)().ToList()
                 If Not visible.Contains(page) Then pages.Remove(page)
             Next
@@ -166,10 +146,6 @@ Namespace Infragistics.Win.UltraWinTabControl
             _control.Syncing = False
             _control.CheckSelection()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class SelectedTabChangingEventArgs

@@ -160,29 +160,18 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class RootToolsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of ToolBase)
         Private ReadOnly _manager As UltraToolbarsManager
-        Private ReadOnly _list As New List(Of ToolBase)
 
         Friend Sub New(ByVal manager As UltraToolbarsManager)
+            MyBase.New(Function(t) t.Key)
             _manager = manager
         End Sub
 
         Public Sub Add(ByVal tool As ToolBase)
             tool.Manager = _manager
-            _list.Add(tool)
+            Append(tool)
         End Sub
-
-        ''' <summary>The tool with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As ToolBase
-            Get
-                Return _list.Find(Function(t) t.Key = key)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A toolbar: a ToolStrip placed by its docked position, row and column, or floating.</summary>
@@ -297,43 +286,25 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class ToolbarsCollection
-        Implements IEnumerable
+        Inherits KeyedItemsCollection(Of UltraToolbar)
         Private ReadOnly _manager As UltraToolbarsManager
-        Private ReadOnly _list As New List(Of UltraToolbar)
 
         Friend Sub New(ByVal manager As UltraToolbarsManager)
+            MyBase.New(Function(t) t.Key)
             _manager = manager
         End Sub
 
         Public Function Add(ByVal key As String) As UltraToolbar
-            Dim toolbar As New UltraToolbar(_manager, key)
-            _list.Add(toolbar)
+            Dim toolbar As UltraToolbar = Append(New UltraToolbar(_manager, key))
             _manager.Arrange()
             Return toolbar
         End Function
-
-        ''' <summary>The toolbar with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraToolbar
-            Get
-                Return _list.Find(Function(t) t.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraToolbar
-            Get
-                Return _list(index)
-            End Get
-        End Property
 
         Public ReadOnly Property ToolbarsManager As UltraToolbarsManager
             Get
                 Return _manager
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class ToolClickEventArgs

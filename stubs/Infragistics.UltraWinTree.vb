@@ -77,51 +77,31 @@ Namespace Infragistics.Win.UltraWinTree
     ''' <summary>The child nodes of a tree or a node, hidden ones included; the visible ones are
     ''' kept in the TreeView's own collection.</summary>
     Public Class TreeNodesCollection
-        Implements IEnumerable
-        Private ReadOnly _list As New List(Of UltraTreeNode)
+        Inherits KeyedItemsCollection(Of UltraTreeNode)
         Private ReadOnly _owner As UltraTreeNode
         Private ReadOnly _inner As TreeNodeCollection
 
         Friend Sub New(ByVal owner As UltraTreeNode, ByVal inner As TreeNodeCollection)
+            MyBase.New(Function(n) n.Key)
             _owner = owner
             _inner = inner
         End Sub
 
         Public Function Add(ByVal key As String, ByVal text As String) As UltraTreeNode
-            Dim node As New UltraTreeNode(key, text)
+            Dim node As UltraTreeNode = Append(New UltraTreeNode(key, text))
             node.ParentCollection = Me
-            _list.Add(node)
             _inner.Add(node)
             Return node
         End Function
 
         Public Sub Clear()
-            _list.Clear()
+            Entries.Clear()
             _inner.Clear()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
 
         Public Function Exists(ByVal key As String) As Boolean
             Return Me.Item(key) IsNot Nothing
         End Function
-
-        ''' <summary>The node with this key, or Nothing.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraTreeNode
-            Get
-                Return _list.Find(Function(n) n.Key = key)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraTreeNode
-            Get
-                Return _list(index)
-            End Get
-        End Property
 
         Friend Tree As UltraTree
 
@@ -131,20 +111,14 @@ Namespace Infragistics.Win.UltraWinTree
             End Get
         End Property
 
-        Friend ReadOnly Property List As List(Of UltraTreeNode)
-            Get
-                Return _list
-            End Get
-        End Property
-
         Friend Sub Remove(ByVal node As UltraTreeNode)
-            _list.Remove(node)
+            Entries.Remove(node)
             If node.TreeView IsNot Nothing OrElse _inner.Contains(node) Then _inner.Remove(node)
         End Sub
 
         ''' <summary>Puts the visible nodes into the TreeView's collection in list order.</summary>
         Friend Sub Sync()
-            Dim visible As List(Of UltraTreeNode) = _list.FindAll(Function(n) n.Visible)
+            Dim visible As List(Of UltraTreeNode) = Entries.FindAll(Function(n) n.Visible)
             For Each node As TreeNode In _inner.Cast(Of TreeNode)().ToList()
                 If Not visible.Contains(TryCast(node, UltraTreeNode)) Then _inner.Remove(node)
             Next
@@ -158,16 +132,12 @@ Namespace Infragistics.Win.UltraWinTree
 
         Friend Sub Sort(ByVal type As SortType)
             If type <> SortType.Ascending AndAlso type <> SortType.Descending Then Exit Sub
-            Dim sorted As List(Of UltraTreeNode) = _list.OrderBy(Function(n) n.Text, StringComparer.CurrentCultureIgnoreCase).ToList()
+            Dim sorted As List(Of UltraTreeNode) = Entries.OrderBy(Function(n) n.Text, StringComparer.CurrentCultureIgnoreCase).ToList()
             If type = SortType.Descending Then sorted.Reverse()
-            _list.Clear()
-            _list.AddRange(sorted)
+            Entries.Clear()
+            Entries.AddRange(sorted)
             Sync()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToList().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A tree node with a key, a data key and its own settings.</summary>
@@ -306,11 +276,11 @@ Namespace Infragistics.Win.UltraWinTree
             Dim i As Integer
             Select Case position
                 Case NodePosition.First : i = 0
-                Case NodePosition.Last : i = dest.List.Count
-                Case NodePosition.Previous : i = dest.List.IndexOf(target)
-                Case Else : i = dest.List.IndexOf(target) + 1
+                Case NodePosition.Last : i = dest.Entries.Count
+                Case NodePosition.Previous : i = dest.Entries.IndexOf(target)
+                Case Else : i = dest.Entries.IndexOf(target) + 1
             End Select
-            dest.List.Insert(i, Me)
+            dest.Entries.Insert(i, Me)
             ParentCollection = dest
             dest.Sync()
         End Sub
@@ -452,7 +422,7 @@ Namespace Infragistics.Win.UltraWinTree
         End Function
 
         Private Shared Function FindByKey(ByVal nodes As TreeNodesCollection, ByVal key As String) As UltraTreeNode
-            For Each n As UltraTreeNode In nodes.List
+            For Each n As UltraTreeNode In nodes.Entries
                 If n.Key = key Then Return n
                 Dim found As UltraTreeNode = FindByKey(n.Nodes, key)
                 If found IsNot Nothing Then Return found
@@ -475,7 +445,7 @@ Namespace Infragistics.Win.UltraWinTree
             Dim own As Override = If(nodes.Owner Is Nothing, Nothing, nodes.Owner.OverrideIfSet)
             Dim sort As SortType = If(own IsNot Nothing AndAlso own.Sort <> SortType.Default, own.Sort, inherited)
             nodes.Sort(sort)
-            For Each n As UltraTreeNode In nodes.List
+            For Each n As UltraTreeNode In nodes.Entries
                 SortNodes(n.Nodes, sort)
             Next
         End Sub

@@ -103,6 +103,46 @@ Namespace Infragistics.Win
         End Property
     End Class
 
+    ''' <summary>The keyed collections' common part: items in order, found by key (Nothing when no
+    ''' item has it) or by index; enumeration walks a copy, so a loop may change the collection.</summary>
+    Public MustInherit Class KeyedItemsCollection(Of T)
+        Implements IEnumerable
+        Friend ReadOnly Entries As New List(Of T)
+        Private ReadOnly _keyOf As Func(Of T, String)
+
+        Protected Sub New(ByVal keyOf As Func(Of T, String))
+            _keyOf = keyOf
+        End Sub
+
+        ''' <summary>Appends item and returns it.</summary>
+        Friend Function Append(ByVal item As T) As T
+            Entries.Add(item)
+            Return item
+        End Function
+
+        Default Public ReadOnly Property Item(ByVal key As String) As T
+            Get
+                Return Entries.Find(Function(i) _keyOf(i) = key)
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As T
+            Get
+                Return Entries(index)
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Entries.Count
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return Entries.ToList().GetEnumerator()
+        End Function
+    End Class
+
     ''' <summary>Lets a class change the elements a control makes when it lays itself out.</summary>
     Public Interface IUIElementCreationFilter
         ''' <summary>Called before the children of parent are made; True means the filter made them.</summary>
