@@ -537,12 +537,12 @@ Partial Public Class frmCurve
         Me.exbarNavigationBar.Groups.Add(StringTable.Lookup(-1736388462), "Graphs").Container = Me.UltraExplorerBarContainerControl4
         Me.exbarNavigationBar.Groups.Add(StringTable.Lookup(-1736412246), "Reports").Container = Me.UltraExplorerBarContainerControl5
         Me.exbarNavigationBar.Groups.Add(StringTable.Lookup(-1736378810), "Options").Container = Me.UltraExplorerBarContainerControl6
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl1)
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl2)
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl3)
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl4)
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl5)
-        Me.exbarNavigationBar.Controls.Add(Me.UltraExplorerBarContainerControl6)
+        ' A navigation bar shows the active group's pane only.
+        For Each navigationGroup As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup In Me.exbarNavigationBar.Groups
+            navigationGroup.Expanded = False
+        Next
+        Me.exbarNavigationBar.ActiveGroup = Me.exbarNavigationBar.Groups(0)
+        Me.exbarNavigationBar.ActiveGroup.Expanded = True
 
         ' The pane bars in the navigation groups, with the item keys their ItemClick handlers compare.
         With Me.exbarUsersPane.Groups.Add(StringTable.Lookup(-1736384016), "Users")
