@@ -468,6 +468,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
             Dim args As New CancelableGroupEventArgs(group)
             RaiseEvent ActiveGroupChanging(Me, args)
             If args.Cancel Then Exit Sub
+            ' A group that shows a pane (the navigation style) gives its place to the new active one.
+            If _activeGroup IsNot Nothing AndAlso _activeGroup.Container IsNot Nothing Then _activeGroup.Expanded = False
             _activeGroup = group
             group.Expanded = True
             RaiseEvent ActiveGroupChanged(Me, New GroupEventArgs(group))
