@@ -519,6 +519,8 @@ Partial Public Class frmCurve
         Me.fileToolbarsManager.Toolbars.Add("ToolbarGeneral")
         Me.fileToolbarsManager.Toolbars.Add("URLListToolbar")
         Me.fileToolbarsManager.Toolbars.Add("UpgradeToolbar")
+        Me.fileToolbarsManager.Toolbars.Add(StringTable.Lookup(-1736378545))
+        Me.fileToolbarsManager.Toolbars.Add(StringTable.Lookup(-1736378605))
         For Each toolKey As String In New String() {"New workout", "Open workout", "Workout properties", "Delete workout", "Remove program", "Insert step", "Remove step", "Run", "Interrupt run", "New result", "Open result", "Delete result", "Rename node", "Rename RA Node", "Rename Results Node", "Help Topics", "Help Contents", "Help Index", "Help", "RA", "FA", "GA", "LAP", "PTA", "SA", "DNS", "SS", "PP", "SC", "Model Sample", "SaveSampleAs", "New folder", "New task", "New Samples", "New Models", "Model Sequence", "Sequence Sample", "Results Sample"}
             Me.fileToolbarsManager.Tools.Add(New Infragistics.Win.UltraWinToolbars.ButtonTool(toolKey))
         Next
@@ -557,6 +559,7 @@ Partial Public Class frmCurve
             Next
             .Items.Add("itemChangePassword", "itemChangePassword")
         End With
+        Me.exbarProgramsPane.Groups.Add(StringTable.Lookup(-1736384108), "Details")
         With Me.exbarWorkoutPane.Groups.Add(StringTable.Lookup(-1736381428), "Program")
             For Each itemId As Integer In New Integer() {-1736378499, -1736381323, -1736381352, -1736383601}
                 .Items.Add(StringTable.Lookup(itemId), StringTable.Lookup(itemId))
@@ -565,6 +568,7 @@ Partial Public Class frmCurve
                 .Items.Add(itemKey, itemKey)
             Next
         End With
+        Me.exbarWorkoutPane.Groups.Add(StringTable.Lookup(-1736384108), "Details")
         With Me.exbarEditorPane.Groups.Add(StringTable.Lookup(-1736387289), "Editor")
             For Each itemId As Integer In New Integer() {-1736381100, -1736379967, -1736379938, -1736379987, -1736379973, -1736380021}
                 .Items.Add(StringTable.Lookup(itemId), StringTable.Lookup(itemId))
