@@ -48,7 +48,7 @@ Public Class StartTests
                 shown = False
                 startedForm = AppHost.GetApplication().GetMainForm()
                 Dim curve As frmCurve = CType(mainForm, frmCurve)
-                storedConnection = curve.MyForceDBConnectionString
+                storedConnection = curve.UsersTableAdapter.Connection.ConnectionString
                 loadedUsers = curve.GetDataSet().GetUsersTable().Rows.Count
                 userNodes = curve.GetUsersTree().Nodes.Count
                 mainForm.Close()
