@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 Imports Curve
 Imports Xunit
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>The program started as Sub Main starts it, over a new database file that holds one user.</summary>
 Public Class StartTests
 
