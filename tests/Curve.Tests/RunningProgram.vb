@@ -1,0 +1,75 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Curve
+
+''' <summary>
+''' The program started as Sub Main starts it, over a new database file: the steps run on its UI
+''' thread once the main window is shown, every dialog is answered with its first button (OK, or
+''' Yes of a Yes/No box), and the main window is closed after them.
+''' </summary>
+Public Class RunningProgram
+    Implements IDisposable
+
+    Public ReadOnly Connection As String
+    Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "curve-run-" & Guid.NewGuid().ToString("N") & ".db")
+
+    Public Sub New()
+        Connection = "Data Source=" & _file
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Curve", "DBConnectionString", Connection)
+    End Sub
+
+    ''' <summary>An adapter on this run's database file.</summary>
+    Public Function Adapter(Of A As New)() As A
+        Dim made As New A()
+        CObj(made).Connection.ConnectionString = Connection
+        Return made
+    End Function
+
+    ''' <summary>Runs the program until steps are done; returns the main window it ran.</summary>
+    Public Function Run(ByVal steps As Action(Of frmCurve)) As frmCurve
+        Dim mainForm As frmCurve = Nothing
+        Dim failure As Exception = Nothing
+        Dim shown As Boolean = False
+        Dim idle As EventHandler =
+            Sub(sender, e)
+                For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If open Is mainForm Then Continue For
+                    Dim first = open.Controls.OfType(Of Button).FirstOrDefault()
+                    If first IsNot Nothing Then first.PerformClick() Else open.Close()
+                Next
+                If Not shown Then Return
+                shown = False
+                Try
+                    steps(mainForm)
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                mainForm.Close()
+            End Sub
+        Dim ui As New Thread(
+            Sub()
+                Try
+                    mainForm = AppHost.GetForms().GetMainForm()
+                    AddHandler mainForm.Shown, Sub() shown = True
+                    AddHandler Application.Idle, idle
+                    AppHost.Main(New String() {})
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    RemoveHandler Application.Idle, idle
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        If Not ui.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the program did not end after its main form closed")
+        If failure IsNot Nothing Then Throw New Exception("a step failed", failure)
+        Return mainForm
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Curve", True).DeleteValue("DBConnectionString", False)
+        File.Delete(_file)
+    End Sub
+
+End Class
