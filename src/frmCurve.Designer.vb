@@ -480,12 +480,17 @@ Partial Public Class frmCurve
         Me.listProgEditor.FullRowSelect = True
         Me.listProgEditor.Columns.AddRange(New ColumnHeader() {Me.Stage, Me.Time, Me.Speed, Me.Distance, Me.Instruction})
         Me.listProgEditor.Size = New Size(420, 300)
+        ' The stage time is read and written as text of two-digit fields at fixed places (hh:mm:ss).
+        Me.txtPETimePik.Format = DateTimePickerFormat.Custom
+        Me.txtPETimePik.CustomFormat = "HH:mm:ss"
 
         ' Trees: the users tree and the programs tree.
         Me.treeUserTree.ImageList = Me.ImageListUserCollection
         Me.treeUserTree.Size = New Size(220, 260)
         Me.treePrograms.ImageList = Me.ImageListUserCollection
         Me.treePrograms.Size = New Size(220, 260)
+        ' The programs tree's one root: expanding it (or F5) fills it with the programs.
+        Me.treePrograms.Nodes.Add("Programs", "Programs")
 
         ' Main tabs: dashboard, program editor, graphs, reports, options. A tab's key is the key of
         ' its navigation group.

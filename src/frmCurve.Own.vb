@@ -209,8 +209,9 @@ Partial Public Class frmCurve
             Return _form.WorkoutsTableAdapter.Update(table)
         End Function
 
-        ''' <summary>Reloads the programs tree from the table.</summary>
+        ''' <summary>Writes the programs table (its deletions too) and reloads the programs tree from the database.</summary>
         Public Sub RefreshTree(ByVal table As CurveDBDataSet.WorkoutsDataTable)
+            SaveTable(table)
             _form.RefreshAndExpandTree()
         End Sub
     End Class

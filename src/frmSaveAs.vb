@@ -193,11 +193,10 @@ Public Class frmSaveAs
     End Sub
 
     ''' <summary>
-    ''' Saving goes through the main window's CheckWorkout and SaveAs with the three field values.
+    ''' Saving goes through the main window's SaveWorkout with the three field values (it checks, asks, writes and closes this dialog).
     ''' </summary>
     Private Sub Save_Button_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save_Button.Click
         AppHost.Forms.MainInstance.SaveWorkout(Me.WorkoutNameTextBox.Text, Me.txtFobKey.Text, Me.DescriptionTextBox.Text)
-        Me.SaveAS()
     End Sub
 
     Private Sub frmSaveAs_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown

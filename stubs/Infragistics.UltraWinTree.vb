@@ -430,8 +430,17 @@ Namespace Infragistics.Win.UltraWinTree
             Return Nothing
         End Function
 
+        ''' <summary>Always also expands nodes without children: each gets BeforeExpand (which may fill it).</summary>
         Public Overloads Sub ExpandAll(ByVal type As ExpandAllType)
+            If type = ExpandAllType.Always Then ExpandEmpty(_nodes)
             MyBase.ExpandAll()
+        End Sub
+
+        Private Sub ExpandEmpty(ByVal nodes As TreeNodesCollection)
+            For Each n As UltraTreeNode In nodes.Entries.ToList()
+                If n.Nodes.Count = 0 Then RaiseEvent BeforeExpand(Me, New CancelableNodeEventArgs(n))
+                ExpandEmpty(n.Nodes)
+            Next
         End Sub
 
         ''' <summary>Sorts every collection whose owner (or the tree) asks for a sort.</summary>

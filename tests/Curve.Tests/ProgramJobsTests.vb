@@ -1,0 +1,128 @@
+Imports System.Windows.Forms
+Imports Curve
+Imports Infragistics.Win.UltraWinExplorerBar
+Imports Infragistics.Win.UltraWinToolbars
+Imports Xunit
+
+''' <summary>The workout-program jobs as a user does them, over a database that holds one user and two programs.</summary>
+Public Class ProgramJobsTests
+
+    ''' <summary>Seeds user Ann, program Hills (two stages, linked to Ann) and program Flat (no link).</summary>
+    Private Shared Sub Seed(program As RunningProgram)
+        Dim data As New CurveDBDataSet()
+        Dim user = data.GetUsersTable().NewUsersRow()
+        user.FirstName = "Ann"
+        user.LastName = "Last"
+        data.GetUsersTable().AddUsersRow(user)
+        program.Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+        For Each name In {"Hills", "Flat"}
+            Dim workout = data.GetProgramsTable().NewWorkoutsRow()
+            workout.WorkoutName = name
+            workout.ProgramType = "True"
+            data.GetProgramsTable().AddWorkoutsRow(workout)
+        Next
+        program.Adapter(Of WorkoutsTableAdapter)().Update(data.GetProgramsTable())
+        Dim hills = data.GetProgramsTable().Cast(Of CurveDBDataSet.WorkoutsRow).First()
+        For i = 1 To 2
+            Dim stage = data.GetProgramOptionsTable().NewStagesRow()
+            stage.StagesTag = hills.WorkoutsID
+            stage.StageNumber = i
+            stage.lngTime = 60 * i
+            stage.sngSpeed = 2.5F
+            stage.sngDistance = 100 * i
+            stage.Instruction = "go"
+            data.GetProgramOptionsTable().AddStagesRow(stage)
+        Next
+        program.Adapter(Of StagesTableAdapter)().Update(data.GetProgramOptionsTable())
+        Dim link = data.GetRefUsersProgramsTable().NewRefUsersProgramsRow()
+        link.UsersID = user.UsersID
+        link.WorkoutsID = hills.WorkoutsID
+        data.GetRefUsersProgramsTable().Rows.Add(link)
+        program.Adapter(Of ProgramsTableAdapter)().Update(data.GetRefUsersProgramsTable())
+    End Sub
+
+    Private Shared Sub ClickTool(curve As frmCurve, key As String)
+        curve.GetToolbarsManager().OnToolClick(New ToolClickEventArgs(curve.GetToolbarsManager().Tools(key)))
+    End Sub
+
+    ''' <summary>Back to the users group: the programs tree's root is expanded and filled.</summary>
+    Private Shared Function ShowProgramsTree(curve As frmCurve) As Infragistics.Win.UltraWinTree.UltraTree
+        curve.exbarNavigationBar.OnGroupClick(curve.exbarNavigationBar.Groups(1))
+        curve.exbarNavigationBar.OnGroupClick(curve.exbarNavigationBar.Groups(0))
+        Return curve.GetNavigationTree()
+    End Function
+
+    Private Shared Function WorkoutNames(program As RunningProgram) As String()
+        Dim table As New CurveDBDataSet.WorkoutsDataTable()
+        program.Adapter(Of WorkoutsTableAdapter)().Fill(table)
+        Return table.Cast(Of CurveDBDataSet.WorkoutsRow).Select(Function(w) w.WorkoutName).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub NewProgramOpensAnEmptyEditorWhoseStagesAreAddedEditedCopiedAndRemoved()
+        Using program As New RunningProgram()
+            Seed(program)
+            program.Run(
+                Sub(curve)
+                    Dim stages = curve.listProgEditor.Items
+                    Dim editorItem = Function(id As Integer) curve.exbarEditorPane.Groups(0).Items(StringTable.Lookup(id))
+                    ClickTool(curve, "PTA")
+                    Assert.Same(curve.tabProgEditorPage, curve.GetMainTab().SelectedTab.TabPage)
+                    Assert.Equal(1, stages.Count)
+                    Assert.Equal("", curve.lblEditProgramName.Text)
+
+                    curve.exbarEditorPane.OnItemClick(editorItem(-1736381100))
+                    Assert.Equal(2, stages.Count)
+                    Assert.True(stages(1).Selected)
+                    curve.txtPETimePik.Value = curve.txtPETimePik.Value.Date.AddMinutes(10)
+                    Assert.Equal("00:10:00", stages(1).SubItems(1).Text)
+
+                    curve.exbarEditorPane.OnItemClick(editorItem(-1736379938))
+                    stages(1).Selected = False
+                    stages(0).Selected = True
+                    curve.exbarEditorPane.OnItemClick(editorItem(-1736379987))
+                    Assert.Equal("00:10:00", stages(0).SubItems(1).Text)
+
+                    curve.exbarEditorPane.OnItemClick(editorItem(-1736380021))
+                    Assert.Equal(1, stages.Count)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenamingAProgramNodeRenamesTheStoredProgram()
+        Using program As New RunningProgram()
+            Seed(program)
+            program.Run(
+                Sub(curve)
+                    Dim tree = ShowProgramsTree(curve)
+                    tree.ActiveNode = tree.TopNode.Nodes(0)
+                    tree.NodeLevelOverrides(1).LabelEdit = Infragistics.Win.DefaultableBoolean.True
+                    ClickTool(curve, "Rename RA Node")
+                    tree.Controls.OfType(Of TextBox)().Single().Text = "Mountains"
+                    tree.ActiveNode.EndEdit(False)
+                    Assert.Equal("Mountains", tree.TopNode.Nodes(0).Text)
+                End Sub)
+            Assert.Equal({"Flat", "Mountains"}, WorkoutNames(program))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAProgramNodeDeletesTheStoredProgram()
+        Using program As New RunningProgram()
+            Seed(program)
+            Dim left As String() = Nothing
+            program.Run(
+                Sub(curve)
+                    Dim tree = ShowProgramsTree(curve)
+                    Assert.Equal({"Hills", "Flat"}, tree.TopNode.Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) n.Text))
+                    tree.ActiveNode = tree.TopNode.Nodes(1)
+                    ClickTool(curve, "Delete workout")
+                    left = tree.TopNode.Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) n.Text).ToArray()
+                End Sub)
+            Assert.Equal({"Hills"}, left)
+            Assert.Equal({"Hills"}, WorkoutNames(program))
+        End Using
+    End Sub
+
+End Class
