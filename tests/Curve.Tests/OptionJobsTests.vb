@@ -1,0 +1,193 @@
+Imports System.Windows.Forms
+Imports Curve
+Imports Microsoft.Win32
+Imports Xunit
+
+''' <summary>The options tab, the option dialogs, navigation, shortcut keys and the close, as a user does them.</summary>
+Public Class OptionJobsTests
+
+    ''' <summary>The machine key under which the options tab's settings are kept.</summary>
+    Private Shared ReadOnly SettingsKey As String = "HKEY_LOCAL_MACHINE\" & StringTable.Lookup(-1736390644)
+
+    Private Shared Function Setting(ByVal id As Integer) As Object
+        Return Registry.GetValue(SettingsKey, StringTable.Lookup(id), Nothing)
+    End Function
+
+    ''' <summary>A database with the one Reports row that the options save writes to.</summary>
+    Private Shared Function WithReportsRow() As RunningProgram
+        Dim program As New RunningProgram()
+        Dim data As New CurveDBDataSet()
+        data.GetSettingsTable().Rows.Add(data.GetSettingsTable().NewRow())
+        program.Adapter(Of ReportsTableAdapter)().Update(data.GetSettingsTable())
+        Return program
+    End Function
+
+    Private Shared Function CircularMaximum(ByVal curve As frmCurve) As Double
+        Return CType(curve.gaugeSpeed.CircularGauges(StringTable.Lookup(-1736383311)).Scales(StringTable.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum
+    End Function
+
+    ' Jobs 32, 33 and 40: units and sample rate chosen on the options tab (Start is locked there)
+    ' are saved at close and put back, with their labels and gauge ranges, at the next start.
+    <Fact>
+    Public Sub UnitsAndSampleRateAreSavedAtCloseAndRestoredAtTheNextStart()
+        Using program = WithReportsRow()
+            Dim startLockedOnOptions As Boolean = True
+            program.Run(
+                Sub(curve)
+                    curve.GetMainTab().Tabs(c.cfTab1).Selected = True
+                    startLockedOnOptions = Not curve.btnStart.Enabled
+                    curve.cboDistance.Text = StringTable.Lookup(-1736386350)
+                    curve.cboSpeed.Text = StringTable.Lookup(-1736386465)
+                    curve.cboWeight.Text = StringTable.Lookup(-1736384740)
+                    curve.txtDataColRate.Value = 7
+                End Sub)
+            Assert.True(startLockedOnOptions)
+
+            Dim distance As String = Nothing, distanceLabel As String = Nothing, rate As Object = Nothing
+            Dim maximum As Double, startFreedAfterOptions As Boolean
+            program.Run(
+                Sub(curve)
+                    distance = curve.cboDistance.Text
+                    distanceLabel = curve.lblUnitDistance1.Text
+                    maximum = CircularMaximum(curve)
+                    rate = curve.txtDataColRate.Value
+                    curve.GetMainTab().Tabs(c.cfTab1).Selected = True
+                    curve.GetMainTab().Tabs(c.RPTab).Selected = True
+                    startFreedAfterOptions = curve.btnStart.Enabled AndAlso Not curve.IsDisposed
+                End Sub)
+            Assert.Equal(StringTable.Lookup(-1736386350), distance)
+            Assert.Contains(StringTable.Lookup(-1736386350), distanceLabel)
+            Assert.Equal(25.0, maximum)
+            Assert.Equal(7, CInt(rate))
+            Assert.True(startFreedAfterOptions)
+        End Using
+    End Sub
+
+    ' Job 34: choosing the server database opens its fields; leaving the options tab with a new
+    ' server stores it and closes the program for a restart.
+    <Fact>
+    Public Sub ChangedDatabaseSettingsAreStoredAndRestartTheProgram()
+        Dim names = {-1736394875, -1736394860, -1736396699}
+        Dim before = names.Select(Function(id) Setting(id)).ToArray()
+        Try
+            Using program = WithReportsRow()
+                Dim server = "server-" & Guid.NewGuid().ToString("N")
+                Dim fieldsOpen As Boolean, closedForRestart As Boolean
+                program.Run(
+                    Sub(curve)
+                        curve.GetMainTab().Tabs(c.cfTab1).Selected = True
+                        curve.rbServerDB.Checked = True
+                        fieldsOpen = curve.gbxServerInf.Enabled
+                        curve.txtServerName.Text = server
+                        curve.GetMainTab().Tabs(c.RPTab).Selected = True
+                        closedForRestart = curve.IsDisposed
+                    End Sub)
+                Assert.True(fieldsOpen)
+                Assert.True(closedForRestart)
+                Assert.Equal(server, Setting(-1736394875))
+                Assert.Equal(True.ToString(), Setting(-1736394860))
+            End Using
+        Finally
+            For i = 0 To names.Length - 1
+                Registry.SetValue(SettingsKey, StringTable.Lookup(names(i)), If(before(i), ""))
+            Next
+        End Try
+    End Sub
+
+    ' Job 35: the auto-save switch names its state; a manual end condition opens its field.
+    <Fact>
+    Public Sub RunSwitchesShowTheirState()
+        Using program As New RunningProgram()
+            Dim texts As New List(Of String), timeField As New List(Of Boolean)
+            program.Run(
+                Sub(curve)
+                    For Each state In {CheckState.Indeterminate, CheckState.Checked, CheckState.Unchecked}
+                        curve.chkAutoSave.CheckState = state
+                        texts.Add(curve.chkAutoSave.Text)
+                    Next
+                    For Each checked In {True, False}
+                        curve.chkboxTime.Checked = checked
+                        timeField.Add(curve.txtboxTime.Enabled)
+                    Next
+                End Sub)
+            Assert.Equal({StringTable.Lookup(-1736399853), StringTable.Lookup(-1736399640), StringTable.Lookup(-1736376837)}, texts)
+            Assert.Equal({True, False}, timeField)
+        End Using
+    End Sub
+
+    ' Job 36: the workout properties and points tools open their dialogs.
+    <Fact>
+    Public Sub ToolsOpenTheWorkoutPropertiesAndPointsDialogs()
+        Using program As New RunningProgram()
+            Dim answers As New List(Of DialogResult)
+            program.Run(
+                Sub(curve)
+                    For Each key In {"Workout properties", "PP"}
+                        curve.fileToolbarsManager.OnToolClick(New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(curve.fileToolbarsManager.Tools(key)))
+                    Next
+                    answers.Add(Global.Curve.My.MyProject.Forms.frmOptions.DialogResult)
+                    answers.Add(Global.Curve.My.MyProject.Forms.frmPropertiesPoints.DialogResult)
+                End Sub)
+            Assert.Equal(New DialogResult() {DialogResult.OK, DialogResult.OK}, answers.ToArray())
+        End Using
+    End Sub
+
+    ' Job 39: a navigation group selects its tab and status panels; the close button hides the tab.
+    <Fact>
+    Public Sub NavigationGroupsSelectTabsAndTheCloseButtonHidesOne()
+        Using program As New RunningProgram()
+            Dim graphs = StringTable.Lookup(-1736388462)
+            Dim selected As String = Nothing, graphPanels As Boolean, editorPanels As Boolean, graphsShown As Boolean = True
+            program.Run(
+                Sub(curve)
+                    Dim bar = curve.exbarNavigationBar
+                    bar.OnGroupClick(bar.Groups(graphs))
+                    selected = curve.tabMainCtl.ActiveTab.Key
+                    graphPanels = curve.StatusBar.Panels("FirstTab").Visible AndAlso Not curve.StatusBar.Panels("UpperGraph").Visible
+                    curve.btnGlobalTabClose.PerformClick()
+                    graphsShown = curve.tabMainCtl.Tabs(graphs).Visible
+                    bar.OnGroupClick(bar.Groups(StringTable.Lookup(-1736387289)))
+                    editorPanels = curve.StatusBar.Panels("UpperGraph").Visible AndAlso Not curve.StatusBar.Panels("FirstTab").Visible
+                End Sub)
+            Assert.Equal(graphs, selected)
+            Assert.True(graphPanels)
+            Assert.False(graphsShown)
+            Assert.True(editorPanels)
+        End Using
+    End Sub
+
+    ' Job 41: F5 typed on the reports tab exports the report chart with the chosen series.
+    <Fact>
+    Public Sub F5OnTheReportsTabExportsTheChosenSeries()
+        Using program As New RunningProgram()
+            Dim shown As New List(Of Boolean)
+            program.Run(
+                Sub(curve)
+                    curve.exbarNavigationBar.OnGroupClick(curve.exbarNavigationBar.Groups(StringTable.Lookup(-1736412246)))
+                    curve.chkDistanceRep.Checked = False
+                    curve.chkSpeedRep.Checked = True
+                    curve.chkTargetSpeedRep.Checked = False
+                    ' The key as the message loop hands it to the hook.
+                    curve.kbHook.PreFilterMessage(Message.Create(curve.tabMainCtl.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero))
+                    shown.AddRange(curve.TChartReport.Series.Cast(Of Object).Take(4).Select(Function(s) CBool(CObj(s).Visible)))
+                End Sub)
+            Assert.Equal({False, True, False, False}, shown)
+        End Using
+    End Sub
+
+    ' Job 42: the close, once confirmed, saves the layout and switches and ends the program.
+    <Fact>
+    Public Sub ConfirmedCloseSavesTheSwitchesAndEnds()
+        Using program As New RunningProgram()
+            Dim alarm As Boolean
+            Dim mainForm = program.Run(
+                Sub(curve)
+                    alarm = Not curve.chkLagAlarm.Checked
+                    curve.chkLagAlarm.Checked = alarm
+                End Sub)
+            Assert.True(mainForm.IsDisposed)
+            Assert.Equal(alarm.ToString(), Registry.GetValue("HKEY_LOCAL_MACHINE\" & StringTable.Lookup(-1736395228), StringTable.Lookup(-1736396681), Nothing))
+        End Using
+    End Sub
+
+End Class
