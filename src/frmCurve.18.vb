@@ -274,9 +274,9 @@ Partial Public Class frmCurve
         Try
             MainTabControl.Cursor = Cursors.WaitCursor
             wbcWork.Visible = False
-            MainTabControl.Tabs("Report").Visible = True
-            MainTabControl.Tabs("Report").Selected = True
-            ExplorerBar.Groups("Report").Visible = True
+            MainTabControl.Tabs(c.DataTabDataReport).Visible = True
+            MainTabControl.Tabs(c.DataTabDataReport).Selected = True
+            ExplorerBar.Groups(c.DataTabDataReport).Visible = True
             My.Forms.frmProgress.lblStatus.Text = "Exporting Treeview Data..."
 
             ApplyResultToReport(CInt(ResultsTree.ActiveNode.DataKey))
@@ -445,9 +445,9 @@ Partial Public Class frmCurve
             GetTGraph1.Cursor = Cursors.WaitCursor
             GetTGraph2.Cursor = Cursors.WaitCursor
             My.Forms.frmProgress.lblStatus.Text = "Checking Workout Data..."
-            MainTabControl.Tabs("Results").Visible = True
-            MainTabControl.Tabs("Results").Selected = True
-            ExplorerBar.Groups("Results").Visible = True
+            MainTabControl.Tabs(c.DataTabDataHistory).Visible = True
+            MainTabControl.Tabs(c.DataTabDataHistory).Selected = True
+            ExplorerBar.Groups(c.DataTabDataHistory).Visible = True
             LoadResultSeries(CInt(ResultsTree.ActiveNode.DataKey), e)
             GetTGraph1.Cursor = Cursors.Default
             GetTGraph2.Cursor = Cursors.Default

@@ -218,7 +218,7 @@ Partial Public Class frmCurve
 			' The exported image is always 785 x 314 pixels, whatever the on-screen chart size.
 			ultraChart.Export.Image.PNG.Width = 785
 			ultraChart.Export.Image.PNG.Height = 314
-			ultraChart.Export.Image.PNG.Save(My.Application.Info.DirectoryPath + "ChartTempUnit.png")
+			ultraChart.Export.Image.PNG.Save(My.Application.Info.DirectoryPath + "\ChartTempUnit.png")
 			' The report is refreshed only after the image file has been written.
 			ReportViewer1.RefreshReport()
 		Catch ex As Exception

@@ -34,7 +34,8 @@ Public Class RunningProgram
         Dim idle As EventHandler =
             Sub(sender, e)
                 For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If open Is mainForm Then Continue For
+                    ' The progress form is closed by the program when its worker ends.
+                    If open Is mainForm OrElse TypeOf open Is frmProgress Then Continue For
                     Dim first = open.Controls.OfType(Of Button).FirstOrDefault()
                     If first IsNot Nothing Then first.PerformClick() Else open.Close()
                 Next
@@ -50,6 +51,14 @@ Public Class RunningProgram
         Dim ui As New Thread(
             Sub()
                 Try
+                    ' Mono hands the completions of every thread's workers to one control, made on
+                    ' the first UI thread: each run's thread makes its own.
+                    Dim invokeControl = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                    If invokeControl IsNot Nothing Then
+                        Dim control As New Control()
+                        control.CreateControl()
+                        invokeControl.SetValue(Nothing, control)
+                    End If
                     mainForm = AppHost.GetForms().GetMainForm()
                     AddHandler mainForm.Shown, Sub() shown = True
                     AddHandler Application.Idle, idle
