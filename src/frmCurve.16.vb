@@ -429,9 +429,10 @@ Partial Public Class frmCurve
 
             Dim us As CurveDBDataSet.UsersRow = GetDataSet().GetUsersTable().FindByUsersID(e)
 
-            ' A null column value gives an empty string. An unknown ID leaves us as Nothing, which
-            ' throws; that is logged and the fallback text is returned.
-            If (us.LastLoggedIn Is DBNull.Value) Then Return String.Empty
+            ' A null column value gives an empty string (the typed getter itself throws on one). An
+            ' unknown ID leaves us as Nothing, which throws; that is logged and the fallback text is
+            ' returned.
+            If (us.IsLastLoggedInNull) Then Return String.Empty
 
             Return us.LastLoggedIn
 

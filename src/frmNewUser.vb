@@ -29,6 +29,8 @@ Public Class frmNewUser
             userRow.LastName = LastNameTextBox.Text.Trim
             userRow.IdentificationNumber = IdentificationTextBox.Text.Trim
             userRow.Weight = CInt(WeightNumericUpDown.Value)
+            ' The details pane shows OtherInfo through its typed getter, which throws on an empty column.
+            userRow.OtherInfo = String.Empty
             users.AddUsersRow(userRow)
             AppHost.Forms.MainInstance.UsersTableAdapter.Update(users)
             AppHost.Forms.MainInstance.AddUserNode(userRow)
