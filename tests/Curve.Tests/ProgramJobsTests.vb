@@ -10,11 +10,7 @@ Public Class ProgramJobsTests
     ''' <summary>Seeds user Ann, program Hills (two stages, linked to Ann) and program Flat (no link).</summary>
     Private Shared Sub Seed(program As RunningProgram)
         Dim data As New CurveDBDataSet()
-        Dim user = data.GetUsersTable().NewUsersRow()
-        user.FirstName = "Ann"
-        user.LastName = "Last"
-        data.GetUsersTable().AddUsersRow(user)
-        program.Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+        Dim user = program.AddUser(data)
         For Each name In {"Hills", "Flat"}
             Dim workout = data.GetProgramsTable().NewWorkoutsRow()
             workout.WorkoutName = name

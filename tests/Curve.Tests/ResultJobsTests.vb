@@ -13,11 +13,7 @@ Public Class ResultJobsTests
     ''' <summary>One user with one result of 20 samples, and the report settings row.</summary>
     Private Shared Function SeedResult(program As RunningProgram) As Long
         Dim data As New CurveDBDataSet()
-        Dim user = data.GetUsersTable().NewUsersRow()
-        user.FirstName = "Ann"
-        user.LastName = "Last"
-        data.GetUsersTable().AddUsersRow(user)
-        program.Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+        Dim user = program.AddUser(data)
         Dim result = data.GetUserGroupsTable().NewResultsRow()
         result.ResultsID = user.UsersID
         result.UserName = "Ann Last"

@@ -13,11 +13,7 @@ Public Class RunJobsTests
     Public Sub PaceWorkoutUnitCheckAdoptsTheSavedResultsUnits()
         Using program As New RunningProgram()
             Dim data As New CurveDBDataSet()
-            Dim user = data.GetUsersTable().NewUsersRow()
-            user.FirstName = "Ann"
-            user.LastName = "Last"
-            data.GetUsersTable().AddUsersRow(user)
-            program.Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+            Dim user = program.AddUser(data)
             Dim result = data.GetUserGroupsTable().NewResultsRow()
             result.ResultsID = user.UsersID
             result.CustomName = "Hills"

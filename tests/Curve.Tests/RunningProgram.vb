@@ -26,6 +26,16 @@ Public Class RunningProgram
         Return made
     End Function
 
+    ''' <summary>Writes user Ann Last into data and this run's database through the program's adapter.</summary>
+    Public Function AddUser(ByVal data As CurveDBDataSet) As CurveDBDataSet.UsersRow
+        Dim user = data.GetUsersTable().NewUsersRow()
+        user.FirstName = "Ann"
+        user.LastName = "Last"
+        data.GetUsersTable().AddUsersRow(user)
+        Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+        Return user
+    End Function
+
     ''' <summary>Runs the program until steps are done; returns the main window it ran.</summary>
     Public Function Run(ByVal steps As Action(Of frmCurve)) As frmCurve
         Dim mainForm As frmCurve = Nothing

@@ -10,11 +10,7 @@ Public Class StartTests
     Public Sub SubMainShowsTheLoadedMainFormFilledFromTheDatabase()
         Using program As New RunningProgram()
             Dim data As New CurveDBDataSet()
-            Dim user = data.GetUsersTable().NewUsersRow()
-            user.FirstName = "Ann"
-            user.LastName = "Last"
-            data.GetUsersTable().AddUsersRow(user)
-            program.Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
+            program.AddUser(data)
 
             Dim startedForm As frmCurve = Nothing
             Dim storedConnection As String = Nothing
