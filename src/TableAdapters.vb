@@ -18,19 +18,30 @@ Namespace Global
         ' (those of frmSaveAs and frmLinkProgram) opens the same database.
         Private Shared _lastConnectionString As String = "Data Source=.\SQLEXPRESS;Initial Catalog=CurveDB;Integrated Security=True"
 
+        ' The databases whose tables have been made in this run of the program.
+        Private Shared ReadOnly _prepared As New HashSet(Of String)
+
         Public Property Connection As New SqliteConnection()
         Public Property ClearBeforeFill As Boolean = True
 
-        ''' <summary>Runs work on the open connection; first creates the tables the database lacks.</summary>
+        ''' <summary>
+        ''' Runs work on the open connection; the first time a database is used in this run, first
+        ''' creates the tables it lacks.
+        ''' </summary>
         Protected Function Run(Of R)(work As Func(Of SqliteConnection, R)) As R
             If String.IsNullOrEmpty(Connection.ConnectionString) Then Connection.ConnectionString = _lastConnectionString
             _lastConnectionString = Connection.ConnectionString
             Dim wasClosed = Connection.State = ConnectionState.Closed
             If wasClosed Then Connection.Open()
             Try
-                For Each table As DataTable In New CurveDBDataSet().Tables
-                    Command("CREATE TABLE IF NOT EXISTS " & Q(table.TableName) & " (" & String.Join(", ", table.Columns.Cast(Of DataColumn).Select(Function(c) Q(c.ColumnName) & SqlType(c))) & ")").ExecuteNonQuery()
-                Next
+                SyncLock _prepared
+                    If Not _prepared.Contains(Connection.ConnectionString) Then
+                        For Each table As DataTable In New CurveDBDataSet().Tables
+                            Command("CREATE TABLE IF NOT EXISTS " & Q(table.TableName) & " (" & String.Join(", ", table.Columns.Cast(Of DataColumn).Select(Function(c) Q(c.ColumnName) & SqlType(c))) & ")").ExecuteNonQuery()
+                        Next
+                        _prepared.Add(Connection.ConnectionString)
+                    End If
+                End SyncLock
                 Return work(Connection)
             Finally
                 If wasClosed Then Connection.Close()
