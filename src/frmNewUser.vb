@@ -3,6 +3,7 @@
 ''' tree. While it is open the main window leaves key-fob keys to this dialog.
 ''' </summary>
 Public Class frmNewUser
+    Inherits UserDetailsForm
 
     Private Sub frmNewUser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AppHost.Forms.MainInstance.frmNewUserLoaded = True
@@ -13,15 +14,7 @@ Public Class frmNewUser
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' The user node is keyed by last and first name, so both are needed.
-        If FirstNameTextBox.Text.Trim = String.Empty Then
-            FirstNameTextBox.Focus()
-            Exit Sub
-        End If
-        If LastNameTextBox.Text.Trim = String.Empty Then
-            LastNameTextBox.Focus()
-            Exit Sub
-        End If
+        If Not NamesEntered() Then Exit Sub
         Try
             Dim users As CurveDBDataSet.UsersDataTable = AppHost.Forms.MainInstance.CurveDBDataSet.GetUsersTable()
             Dim userRow As CurveDBDataSet.UsersRow = users.NewUsersRow()

@@ -3,6 +3,7 @@
 ''' main window sets HasPendingEdit and SelectedNodeKey (the UsersID) before showing it.
 ''' </summary>
 Public Class frmNodeEdit
+    Inherits UserDetailsForm
 
     Private _userRow As CurveDBDataSet.UsersRow
 
@@ -29,15 +30,7 @@ Public Class frmNodeEdit
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' The user node is keyed by last and first name, so both are needed.
-        If FirstNameTextBox.Text.Trim = String.Empty Then
-            FirstNameTextBox.Focus()
-            Exit Sub
-        End If
-        If LastNameTextBox.Text.Trim = String.Empty Then
-            LastNameTextBox.Focus()
-            Exit Sub
-        End If
+        If Not NamesEntered() Then Exit Sub
         Try
             _userRow.FirstName = FirstNameTextBox.Text.Trim
             _userRow.LastName = LastNameTextBox.Text.Trim

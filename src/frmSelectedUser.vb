@@ -1,10 +1,12 @@
 ''' <summary>
-''' Tells that a scanned id matched no user and no workout; the caller sets the message.
+''' Tells that a scanned id matched no user and no workout; the caller sets the message. It is the
+''' connection message dialog (frmConnection) under the name its caller uses.
 ''' </summary>
-Public Class frmSelectedUser
+Friend Class frmSelectedUser
+    Inherits frmConnection
 
     Friend Function GetMessageLabel() As Label
-        Return lblMessage
+        Return lblmessage
     End Function
 
 End Class

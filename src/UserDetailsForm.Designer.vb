@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmNewUser
+Partial Class UserDetailsForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -110,7 +110,7 @@ Partial Class frmNewUser
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.TabIndex = 9
         '
-        'frmNewUser
+        'UserDetailsForm
         '
         Me.AcceptButton = Me.OK_Button
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -132,7 +132,7 @@ Partial Class frmNewUser
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Name = "frmNewUser"
+        Me.Name = "UserDetailsForm"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
