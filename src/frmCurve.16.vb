@@ -144,6 +144,8 @@ Partial Public Class frmCurve
             Dim us_ID As Integer
 
             GetUsersTree().Nodes.Clear()
+            ' The load hides this node of the results tree; it is made again, hidden, with the tree.
+            GetUsersTree().Nodes.Add("Model subgroup", "Model subgroup").Visible = False
 
             For users_Count = 0 To users.Rows.Count - 1
 

@@ -47,7 +47,7 @@ Public Class ResultJobsTests
     ''' filters with a hidden text), made active as a click on it does.
     ''' </summary>
     Private Shared Function SelectResult(curve As frmCurve, id As Long) As UltraTreeNode
-        Dim node = curve.GetUsersTree().Nodes(0).Nodes(0).Nodes.Add("01.02.2024 10:11:12", "Hills")
+        Dim node = RunningProgram.UserNode(curve, 0).Nodes(0).Nodes.Add("01.02.2024 10:11:12", "Hills")
         node.DataKey = CInt(id)
         curve.GetUsersTree().ActiveNode = node
         Return node

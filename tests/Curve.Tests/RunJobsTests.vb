@@ -34,7 +34,7 @@ Public Class RunJobsTests
                 Sub(curve)
                     curve.txtDataColRate.Value = 4
                     ' The result's node as the tree lists it under the user's results.
-                    Dim node = curve.GetUsersTree().Nodes(0).Nodes(0).Nodes.Add(result.DateTimeCompleted, result.CustomName)
+                    Dim node = RunningProgram.UserNode(curve, 0).Nodes(0).Nodes.Add(result.DateTimeCompleted, result.CustomName)
                     node.DataKey = result.ResultTables
                     curve.GetUsersTree().ActiveNode = node
                     Dim unitCheck = Global.Curve.My.MyProject.Forms.ConvertUnitExForm

@@ -36,6 +36,11 @@ Public Class RunningProgram
         Return user
     End Function
 
+    ''' <summary>The index-th user node the users tree shows (its hidden nodes left out).</summary>
+    Public Shared Function UserNode(ByVal curve As frmCurve, ByVal index As Integer) As Infragistics.Win.UltraWinTree.UltraTreeNode
+        Return curve.GetUsersTree().Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode)().Where(Function(n) n.Visible).ElementAt(index)
+    End Function
+
     ''' <summary>Runs the program until steps are done; returns the main window it ran.</summary>
     Public Function Run(ByVal steps As Action(Of frmCurve)) As frmCurve
         Dim mainForm As frmCurve = Nothing

@@ -21,7 +21,7 @@ Public Class StartTests
                     startedForm = AppHost.GetApplication().GetMainForm()
                     storedConnection = curve.UsersTableAdapter.Connection.ConnectionString
                     loadedUsers = curve.GetDataSet().GetUsersTable().Rows.Count
-                    userNodes = curve.GetUsersTree().Nodes.Count
+                    userNodes = curve.GetUsersTree().Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode)().Count(Function(n) n.Visible)
                 End Sub)
 
             Assert.Same(mainForm, startedForm)
@@ -29,6 +29,18 @@ Public Class StartTests
             Assert.Equal(1, loadedUsers)
             Assert.Equal(1, userNodes)
             Assert.True(mainForm.IsDisposed)
+        End Using
+    End Sub
+
+    ' The load hides the results tree's "Model subgroup" node; finding it, the load goes on
+    ' without the "Failed to set program locations" box.
+    <Fact>
+    Public Sub TheLoadFindsAndHidesTheModelSubgroupNode()
+        Using program As New RunningProgram()
+            Dim node As Infragistics.Win.UltraWinTree.UltraTreeNode = Nothing
+            program.Run(Sub(curve) node = curve.ResultsTree().Nodes("Model subgroup"))
+            Assert.NotNull(node)
+            Assert.False(node.Visible)
         End Using
     End Sub
 

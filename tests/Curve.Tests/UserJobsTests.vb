@@ -55,7 +55,7 @@ Public Class UserJobsTests
     End Function
 
     Private Shared Function NodeTexts(nodes As TreeNodesCollection) As String()
-        Return nodes.Cast(Of UltraTreeNode).Select(Function(n) n.Text).ToArray()
+        Return nodes.Cast(Of UltraTreeNode).Where(Function(n) n.Visible).Select(Function(n) n.Text).ToArray()
     End Function
 
     ''' <summary>The key-fob reader types ";", the id, Shift and "?" into whatever window is active.</summary>
@@ -121,7 +121,7 @@ Public Class UserJobsTests
                     RemoveHandler Application.Idle, typeNames
                     Dim tree = curve.GetUsersTree()
                     Assert.Equal({NodeText("Lee", "Ann"), NodeText("Brown", "Bob")}, NodeTexts(tree.Nodes))
-                    Assert.Same(tree.Nodes(1), tree.ActiveNode)
+                    Assert.Same(RunningProgram.UserNode(curve, 1), tree.ActiveNode)
                     Assert.Equal(2, tree.ActiveNode.Nodes.Count)
                     Assert.Equal(tree.ActiveNode.Text, curve.txtATName.Text)
                 End Sub)
@@ -141,7 +141,7 @@ Public Class UserJobsTests
                     Dim editor = Global.Curve.My.MyProject.Forms.frmNodeEdit
                     AddHandler editor.Load, Sub() editor.FirstNameTextBox.Text = "Anna"
                     Dim tree = curve.GetUsersTree()
-                    tree.ActiveNode = tree.Nodes(0)
+                    tree.ActiveNode = RunningProgram.UserNode(curve, 0)
                     ClickUsersItem(curve, EditUserItem)
                     Assert.Equal({NodeText("Lee", "Anna")}, NodeTexts(tree.Nodes))
                 End Sub)
@@ -160,7 +160,7 @@ Public Class UserJobsTests
                     tree.ActiveNode = tree.Nodes.Cast(Of UltraTreeNode).Single(Function(n) CInt(n.DataKey) = bob.UsersID)
                     ClickUsersItem(curve, DeleteUserItem)
                     Assert.Equal({NodeText("Lee", "Ann")}, NodeTexts(tree.Nodes))
-                    Assert.Same(tree.Nodes(0), tree.ActiveNode)
+                    Assert.Same(RunningProgram.UserNode(curve, 0), tree.ActiveNode)
                 End Sub)
             Assert.Equal({"Ann"}, StoredUsers(program).Select(Function(u) u.FirstName))
         End Using
@@ -197,14 +197,14 @@ Public Class UserJobsTests
                 Sub(curve)
                     Dim tree = curve.GetUsersTree()
                     ' Selecting a user shows its details; a click opens its branch.
-                    tree.ActiveNode = tree.Nodes(0)
+                    tree.ActiveNode = RunningProgram.UserNode(curve, 0)
                     Assert.Equal(NodeText("Lee", "Ann"), curve.txtATName.Text)
                     Assert.Equal("Ann notes", curve.txtNotes.Text)
                     Assert.Equal(String.Empty, curve.txtATID.Text)
                     Raise(tree, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                    Assert.True(tree.Nodes(0).Expanded)
+                    Assert.True(RunningProgram.UserNode(curve, 0).Expanded)
                     ClickUsersItem(curve, CollapseItem)
-                    Assert.False(tree.Nodes(0).Expanded)
+                    Assert.False(RunningProgram.UserNode(curve, 0).Expanded)
 
                     ' F5 reads the tables again: rows saved meanwhile appear in both trees.
                     AddUser(program, "Bob", "Brown")
