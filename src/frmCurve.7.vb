@@ -41,6 +41,8 @@ Partial Public Class frmCurve
 					Case NameLookup.Lookup(-1736412246)
 						tabControlDB.Tabs(NameLookup.Lookup(-1736412246)).Selected = True
 					Case NameLookup.Lookup(-1736378810)
+						tabControlDB.Tabs(NameLookup.Lookup(-1736378810)).Visible = True
+						tabControlDB.Tabs(NameLookup.Lookup(-1736378810)).Selected = True
 				End Select
 
 			End If

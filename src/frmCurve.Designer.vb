@@ -344,6 +344,8 @@ Partial Public Class frmCurve
         Me.FifthCheck = Me.chkboxDist
         Me.SixthCheck = Me.chkboxTime
         Me.HelpHints = Me.hpAdvancedCHM
+        ' The program's help file, beside Curve.exe.
+        Me.hpAdvancedCHM.HelpNamespace = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Curve.htm")
         Me.ToolTipHints = Me.ToolTip1
         Me.FirstWorker = Me.BackgroundWorkerLoadReport
         Me.SecondWorker = Me.BackgroundWorkerLoadGraphs
@@ -526,13 +528,17 @@ Partial Public Class frmCurve
         Me.fileToolbarsManager.Toolbars.Add("UpgradeToolbar")
         Me.fileToolbarsManager.Toolbars.Add(StringTable.Lookup(-1736378545))
         Me.fileToolbarsManager.Toolbars.Add(StringTable.Lookup(-1736378605))
-        For Each toolKey As String In New String() {"New workout", "Open workout", "Workout properties", "Delete workout", "Remove program", "Insert step", "Remove step", "Run", "Interrupt run", "New result", "Open result", "Delete result", "Rename node", "Rename RA Node", "Rename Results Node", "Help Topics", "Help Contents", "Help Index", "Help", "RA", "FA", "GA", "LAP", "PTA", "SA", "DNS", "SS", "PP", "SC", "Model Sample", "SaveSampleAs", "New folder", "New task", "New Samples", "New Models", "Model Sequence", "Sequence Sample", "Results Sample"}
+        ' The general toolbar holds the common tools; the menu bar every other tool HandleToolClick
+        ' handles, and About.
+        Dim generalTools As String() = {"New workout", "Open workout", "Delete workout", "Run", "Interrupt run", "Open result", "Delete result", "Help"}
+        For Each toolKey As String In New String() {"New workout", "Open workout", "Workout properties", "Delete workout", "Remove program", "Insert step", "Remove step", "Run", "Interrupt run", "New result", "Open result", "Delete result", "Rename node", "Rename RA Node", "Rename Results Node", "Help Topics", "Help Contents", "Help Index", "Help", "About", "RA", "FA", "GA", "LAP", "PTA", "SA", "DNS", "SS", "PP", "SC", "Model Sample", "SaveSampleAs", "New folder", "New task", "New Samples", "New Models", "Model Sequence", "Sequence Sample", "Results Sample"}
             Me.fileToolbarsManager.Tools.Add(New Infragistics.Win.UltraWinToolbars.ButtonTool(toolKey))
+            If Array.IndexOf(generalTools, toolKey) < 0 Then Me.fileToolbarsManager.Toolbars("Menubar").Tools.AddTool(toolKey)
         Next
         For Each toolId As Integer In New Integer() {-1736378440, -1736378443, -1736378480, -1736378483, -1736379925, -1736380110, -1736380121, -1736380155, -1736380168, -1736380180, -1736380202, -1736380240, -1736380253, -1736380312, -1736380337, -1736380359, -1736380398}
             Me.fileToolbarsManager.Tools.Add(New Infragistics.Win.UltraWinToolbars.ButtonTool(StringTable.Lookup(toolId)))
         Next
-        For Each toolKey As String In New String() {"New workout", "Open workout", "Delete workout", "Run", "Interrupt run", "Open result", "Delete result", "Help"}
+        For Each toolKey As String In generalTools
             Me.fileToolbarsManager.Toolbars("ToolbarGeneral").Tools.AddTool(toolKey)
         Next
 
@@ -850,6 +856,24 @@ Partial Public Class frmCurve
         Me.gbxServerInf.Controls.Add(Me.Label25)
         Me.gbxServerInf.Controls.Add(Me.txtPasswordDB)
         Me.gbxServerInf.Controls.Add(Me.txtTestConnection)
+        ' The database choice: the two radios above the server fields, each field beside its label.
+        Me.GroupBox7.Size = New Size(420, 230)
+        Me.rbLocalDB.SetBounds(10, 20, 400, 22)
+        Me.rbLocalDB.Text = "Local database"
+        Me.rbServerDB.SetBounds(10, 45, 400, 22)
+        Me.rbServerDB.Text = "Server database"
+        Me.gbxServerInf.SetBounds(10, 72, 400, 150)
+        Me.Label26.SetBounds(10, 25, 90, 22)
+        Me.Label26.Text = "Server"
+        Me.txtServerName.SetBounds(110, 22, 280, 22)
+        Me.Label24.SetBounds(10, 55, 90, 22)
+        Me.Label24.Text = "User"
+        Me.txtUserNameDB.SetBounds(110, 52, 280, 22)
+        Me.Label25.SetBounds(10, 85, 90, 22)
+        Me.Label25.Text = "Password"
+        Me.txtPasswordDB.SetBounds(110, 82, 280, 22)
+        Me.txtTestConnection.SetBounds(110, 112, 100, 26)
+        Me.txtTestConnection.Text = "Test"
         Me.GroupBox2.Controls.Add(Me.lblUserSelectedName)
         Me.GroupBox2.Controls.Add(Me.lblDetailsName)
         Me.GroupBox2.Controls.Add(Me.lblNotes)
@@ -973,6 +997,10 @@ Partial Public Class frmCurve
         AddHandler Me.rbServerDB.CheckedChanged, AddressOf ToggleEditorControls
         AddHandler Me.txtTestConnection.Click, AddressOf TestConnection
         AddHandler Me.Load, AddressOf OnFormLoadSetTop
+        ' Once the load has filled the tables, the users group (shown first) fills the programs tree.
+        AddHandler Me.Load, Sub(sender, e) HandleGroupChanged(Me.exbarNavigationBar, Nothing)
+        AddHandler Me.fileToolbarsManager.ToolClick, Sub(sender, e) If e.Tool.Key = "About" Then My.Forms.frmAboutBox.ShowDialog()
+        AddHandler Me.PreviewKeyDown, AddressOf OnHelpKeyDown
         AddHandler Me.exbarWorkoutPane.ItemClick, AddressOf OnExplorerItemClicked
         AddHandler Me.treePrograms.MouseClick, AddressOf OnTreeClick
         AddHandler Me.treeUserTree.MouseClick, AddressOf OnTreeNodeClick

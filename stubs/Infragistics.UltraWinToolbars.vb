@@ -191,6 +191,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             _manager = manager
             _key = key
             Strip.Text = key
+            ' A toolbar wraps its tools onto more rows rather than hiding them.
+            Strip.LayoutStyle = ToolStripLayoutStyle.Flow
             _tools.Changed = AddressOf Fill
         End Sub
 

@@ -132,6 +132,60 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
+    ' The About and Help tools, clicked on the toolbar: About shows the About box (no firmware
+    ' without a device); Help hands the program's help file to the system's help viewer.
+    <Fact>
+    Public Sub TheAboutAndHelpToolsShowTheAboutBoxAndTheHelpFile()
+        Dim viewerOutput = IO.Path.Combine(IO.Path.GetTempPath(), "curve-help-" & Guid.NewGuid().ToString("N"))
+        Dim viewer = viewerOutput & ".sh"
+        IO.File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$@"" > " & viewerOutput & vbLf)
+        Process.Start("chmod", "+x " & viewer).WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
+        Try
+            Using program As New RunningProgram()
+                Dim firmware As String = Nothing, helpFile As String = Nothing
+                program.Run(
+                    Sub(curve)
+                        Dim toolItems = curve.Controls.OfType(Of ToolStrip)().SelectMany(Function(strip) strip.Items.Cast(Of ToolStripItem)())
+                        toolItems.Single(Function(item) item.Text = "About" AndAlso item.Visible).PerformClick()
+                        firmware = Global.Curve.My.MyProject.Forms.frmAboutBox.lblFirmVer.Text
+                        helpFile = curve.hpAdvancedCHM.HelpNamespace
+                        toolItems.Single(Function(item) item.Text = "Help" AndAlso item.Visible).PerformClick()
+                    End Sub)
+                Assert.Equal("Firmware: ", firmware)
+                Assert.True(IO.File.Exists(helpFile), helpFile)
+                Dim waited = Stopwatch.StartNew()
+                While Not IO.File.Exists(viewerOutput) AndAlso waited.Elapsed.TotalSeconds < 10
+                    Threading.Thread.Sleep(100)
+                End While
+                Assert.Equal(helpFile, IO.File.ReadAllText(viewerOutput).Trim())
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
+            IO.File.Delete(viewer)
+            IO.File.Delete(viewerOutput)
+        End Try
+    End Sub
+
+    ' Leaving the options tab hides it; choosing the options group shows and selects it again.
+    <Fact>
+    Public Sub TheOptionsGroupShowsTheOptionsTabAgainAfterItWasLeft()
+        Using program = WithReportsRow()
+            Dim hiddenWhenLeft As Boolean, shownAgain As Boolean
+            program.Run(
+                Sub(curve)
+                    Dim bar = curve.exbarNavigationBar
+                    curve.GetMainTab().Tabs(c.cfTab1).Selected = True
+                    curve.GetMainTab().Tabs(c.RPTab).Selected = True
+                    hiddenWhenLeft = Not curve.GetMainTab().Tabs(c.cfTab1).Visible
+                    bar.OnGroupClick(bar.Groups(StringTable.Lookup(-1736378810)))
+                    shownAgain = curve.GetMainTab().Tabs(c.cfTab1).Visible AndAlso curve.tabMainCtl.ActiveTab.Key = c.cfTab1
+                End Sub)
+            Assert.True(hiddenWhenLeft)
+            Assert.True(shownAgain)
+        End Using
+    End Sub
+
     ' Job 39: a navigation group selects its tab and status panels; the close button hides the tab.
     <Fact>
     Public Sub NavigationGroupsSelectTabsAndTheCloseButtonHidesOne()

@@ -55,6 +55,16 @@ Public Class ProgramJobsTests
     End Function
 
     <Fact>
+    Public Sub TheProgramsTreeListsTheStoredProgramsWhenTheWindowOpens()
+        Using program As New RunningProgram()
+            Seed(program)
+            Dim listed As String() = Nothing
+            program.Run(Sub(curve) listed = curve.GetNavigationTree().TopNode.Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) n.Text).ToArray())
+            Assert.Equal({"Hills", "Flat"}, listed)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewProgramOpensAnEmptyEditorWhoseStagesAreAddedEditedCopiedAndRemoved()
         Using program As New RunningProgram()
             Seed(program)
