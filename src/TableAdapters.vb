@@ -32,12 +32,18 @@ Namespace Global
             If String.IsNullOrEmpty(Connection.ConnectionString) Then Connection.ConnectionString = _lastConnectionString
             _lastConnectionString = Connection.ConnectionString
             Dim wasClosed = Connection.State = ConnectionState.Closed
-            If wasClosed Then Connection.Open()
+            If wasClosed Then
+                Connection.Open()
+                ' SQLite enforces the foreign keys (and their cascades) only when a connection asks.
+                Command("PRAGMA foreign_keys = ON").ExecuteNonQuery()
+            End If
             Try
                 SyncLock _prepared
                     If Not _prepared.Contains(Connection.ConnectionString) Then
                         For Each table As DataTable In New CurveDBDataSet().Tables
-                            Command("CREATE TABLE IF NOT EXISTS " & Q(table.TableName) & " (" & String.Join(", ", table.Columns.Cast(Of DataColumn).Select(Function(c) Q(c.ColumnName) & SqlType(c))) & ")").ExecuteNonQuery()
+                            Dim columns = table.Columns.Cast(Of DataColumn).Select(Function(c) Q(c.ColumnName) & SqlType(c))
+                            Dim foreignKeys = table.Constraints.OfType(Of ForeignKeyConstraint).Select(Function(fk) "FOREIGN KEY (" & Names(fk.Columns) & ") REFERENCES " & Q(fk.RelatedTable.TableName) & " (" & Names(fk.RelatedColumns) & ")" & If(fk.DeleteRule = Rule.Cascade, " ON DELETE CASCADE", ""))
+                            Command("CREATE TABLE IF NOT EXISTS " & Q(table.TableName) & " (" & String.Join(", ", columns.Concat(foreignKeys)) & ")").ExecuteNonQuery()
                         Next
                         _prepared.Add(Connection.ConnectionString)
                     End If
@@ -50,6 +56,10 @@ Namespace Global
 
         Protected Shared Function Q(name As String) As String
             Return """" & name.Replace("""", """""") & """"
+        End Function
+
+        Private Shared Function Names(columns As DataColumn()) As String
+            Return String.Join(", ", columns.Select(Function(c) Q(c.ColumnName)))
         End Function
 
         Private Shared Function SqlType(c As DataColumn) As String

@@ -11,7 +11,7 @@ Imports Xunit
 Public Class ResultJobsTests
 
     ''' <summary>One user with one result of 20 samples, and the report settings row.</summary>
-    Private Shared Function SeedResult(program As RunningProgram) As Long
+    Friend Shared Function SeedResult(program As RunningProgram) As Long
         Dim data As New CurveDBDataSet()
         Dim user = program.AddUser(data)
         Dim result = data.GetUserGroupsTable().NewResultsRow()
