@@ -363,7 +363,7 @@ Partial Public Class frmCurve
       ' variable declarations
 
       Dim workoutNode As UltraTreeNode
-      Dim refView As New DataView(Curvedataset().GetRefUsersProgramsTable(), String.Empty, "UsersID", DataViewRowState.CurrentRows)
+      Dim refView As New DataView(Curvedataset().GetRefUsersProgramsTable(), String.Empty, "UsersID,WorkoutsID", DataViewRowState.CurrentRows)
       Dim refRow As CurveDBDataSet.RefUsersProgramsRow
       Dim nodeDataKey As Integer
       Dim nodeKey, nodeText As String
@@ -403,9 +403,9 @@ Partial Public Class frmCurve
             If workoutRow Is Nothing Then Exit Sub
 
             ' adds the workout under the user's programs node
-            workoutNode = GetUserTree().GetNodeByKey("PR" & CStr(userId))
-            ' The parent is the user's programs node, keyed "PR" plus the user id, for example
-            ' "PR12".
+            workoutNode = GetUserTree().GetNodeByKey(NameLookup.Lookup(-1736390033) & CStr(userId))
+            ' The parent is the user's programs node, keyed as PopulateNodes keys it: its prefix
+            ' plus the user id.
             nodeText = workoutRow.WorkoutName
             ' The key joins the name and the user id. For example, "Hill5" for user 12 gives
             ' "Hill512"; Add throws if that key already exists under the node.
@@ -523,7 +523,7 @@ Partial Public Class frmCurve
          If answer = MsgBoxResult.No Then Exit Sub
 
          ' sets up the view
-         Dim refView As New DataView(Curvedataset().GetRefUsersProgramsTable(), String.Empty, "UsersID", DataViewRowState.CurrentRows)
+         Dim refView As New DataView(Curvedataset().GetRefUsersProgramsTable(), String.Empty, "UsersID,WorkoutsID", DataViewRowState.CurrentRows)
          Dim foundRows As DataRowView()
 
          ' sets up the parameters

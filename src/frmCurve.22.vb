@@ -280,9 +280,9 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
                     Exit Sub
                 End If
 
-                ' User nodes are keyed "u" & UsersID; OnTreeNodeClick relies on the same prefix to
-                ' recognise the parent.
-                theCurveNode = GetUserTree().GetNodeByKey("u" & sourceUsersID)
+                ' The user's programs node, keyed as PopulateNodes keys it (its prefix & UsersID);
+                ' OnTreeNodeClick relies on the same key to recognise the parent.
+                theCurveNode = GetUserTree().GetNodeByKey(NameLookup.Lookup(-1736390033) & sourceUsersID)
 
                 myName = getRows.WorkoutName
                 getPastTense = getRows.WorkoutName.ToString & sourceUsersID.ToString
@@ -415,11 +415,11 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
                     End If
 
                 ' The parent of a level-2 node decides the action: a "todeleteNode" & id parent
-                ' starts a run, and a "u" & id parent opens the workout. Any other parent, and
+                ' starts a run, and a programs-node parent opens the workout. Any other parent, and
                 ' level 1, do nothing.
                 Case 2
                     masterKey = "todeleteNode" & activeNode.Parent.DataKey.ToString
-                    newNodeParent = "u" & activeNode.Parent.DataKey.ToString
+                    newNodeParent = NameLookup.Lookup(-1736390033) & activeNode.Parent.DataKey.ToString
 
                     Select Case activeNode.Parent.Key
                         Case masterKey

@@ -74,6 +74,8 @@ Partial Public Class frmCurve
 					My.Forms.frmChangePassword.ShowDialog()
 				Case NameLookup.Lookup(-1736383846)
 					DeleteNode(GetNavigationTree)
+				Case NameLookup.Lookup(-1736383803)
+					My.Forms.frmLinkProgram.ShowDialog()
 			End Select
 
 

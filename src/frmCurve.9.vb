@@ -541,7 +541,7 @@ Partial Public Class frmCurve
                 GetWeightEditor().Value = userRow.Weight
 
                 GetUsersBindingSource().EndEdit()
-                GetUsersTableAdapter().Update(GetDataSet().GetUsersTable())
+                GetUsersTableAdapter().Update(userTable)
                 GetDataSet().GetUsersTable().AcceptChanges()
 
                 ' Settings are copied only in group mode while capturing. Otherwise the user is

@@ -113,8 +113,20 @@ Public Class ProgramJobsTests
         End Using
     End Sub
 
+    Private Shared Function StoredLinks(program As RunningProgram) As String()
+        Dim links As New CurveDBDataSet.RefUsersProgramsDataTable()
+        program.Adapter(Of ProgramsTableAdapter)().Fill(links)
+        Return links.Cast(Of CurveDBDataSet.RefUsersProgramsRow).Select(Function(l) l.UsersID & "-" & l.WorkoutsID).OrderBy(Function(l) l).ToArray()
+    End Function
+
+    ''' <summary>The programs node under a user's node, as PopulateNodes keys it.</summary>
+    Private Shared Function UserProgramsNode(curve As frmCurve, usersId As Integer) As Infragistics.Win.UltraWinTree.UltraTreeNode
+        Return curve.GetUsersTree().GetNodeByKey(StringTable.Lookup(-1736390033) & usersId)
+    End Function
+
+    ' A deleted program takes its stages and its links to users from the database.
     <Fact>
-    Public Sub DeletingAProgramNodeDeletesTheStoredProgram()
+    Public Sub DeletingAProgramNodeDeletesTheStoredProgramItsStagesAndLinks()
         Using program As New RunningProgram()
             Seed(program)
             Dim left As String() = Nothing
@@ -122,12 +134,72 @@ Public Class ProgramJobsTests
                 Sub(curve)
                     Dim tree = ShowProgramsTree(curve)
                     Assert.Equal({"Hills", "Flat"}, tree.TopNode.Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) n.Text))
-                    tree.ActiveNode = tree.TopNode.Nodes(1)
+                    tree.ActiveNode = tree.TopNode.Nodes(0)
                     ClickTool(curve, "Delete workout")
                     left = tree.TopNode.Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) n.Text).ToArray()
                 End Sub)
-            Assert.Equal({"Hills"}, left)
-            Assert.Equal({"Hills"}, WorkoutNames(program))
+            Assert.Equal({"Flat"}, left)
+            Assert.Equal({"Flat"}, WorkoutNames(program))
+            Dim stages As New CurveDBDataSet.StagesDataTable()
+            program.Adapter(Of StagesTableAdapter)().Fill(stages)
+            Assert.Equal(0, stages.Rows.Count)
+            Assert.Empty(StoredLinks(program))
+        End Using
+    End Sub
+
+    ' The programs pane's link item opens frmLinkProgram; its OK links the program to each ticked
+    ' user and shows it under each user's programs node.
+    <Fact>
+    Public Sub LinkingAProgramToTwoUsersStoresBothLinksAndShowsItUnderBoth()
+        Using program As New RunningProgram()
+            Seed(program)
+            Dim bob = UserJobsTests.AddUser(program, "Bob", "Brown")
+            Dim before = StoredLinks(program)
+            Dim ann As Integer, flat As Integer, listedUnder As New List(Of String)
+            program.Run(
+                Sub(curve)
+                    ann = curve.GetDataSet().GetUsersTable().Cast(Of CurveDBDataSet.UsersRow).Single(Function(u) u.FirstName = "Ann").UsersID
+                    Dim tree = curve.GetNavigationTree()
+                    tree.ActiveNode = tree.TopNode.Nodes(1)
+                    flat = CInt(tree.ActiveNode.DataKey)
+                    Dim dialog = Global.Curve.My.MyProject.Forms.frmLinkProgram
+                    AddHandler dialog.Shown,
+                        Sub()
+                            For Each row As DataGridViewRow In dialog.UsersDataGridView.Rows
+                                row.Cells("Include").Value = "1"
+                            Next
+                            dialog.OKButton.PerformClick()
+                        End Sub
+                    curve.exbarProgramsPane.OnItemClick(curve.exbarProgramsPane.Groups(StringTable.Lookup(-1736383657)).Items(StringTable.Lookup(-1736383803)))
+                    For Each usersId In {ann, bob.UsersID}
+                        listedUnder.AddRange(UserProgramsNode(curve, usersId).Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) usersId & ":" & n.Text))
+                    Next
+                End Sub)
+            Assert.Equal(before.Concat({ann & "-" & flat, bob.UsersID & "-" & flat}).OrderBy(Function(l) l), StoredLinks(program))
+            Assert.Equal({ann & ":Flat", bob.UsersID & ":Flat"}, listedUnder)
+        End Using
+    End Sub
+
+    ' Remove program, on a program under a user's programs node, removes that user's link only.
+    <Fact>
+    Public Sub RemovingAProgramFromAUserRemovesThatLinkOnly()
+        Using program As New RunningProgram()
+            Seed(program)
+            Dim left As String() = Nothing
+            program.Run(
+                Sub(curve)
+                    Dim hills = curve.GetDataSet().GetProgramsTable().Cast(Of CurveDBDataSet.WorkoutsRow).Single(Function(w) w.WorkoutName = "Hills")
+                    Dim flat = curve.GetDataSet().GetProgramsTable().Cast(Of CurveDBDataSet.WorkoutsRow).Single(Function(w) w.WorkoutName = "Flat")
+                    Dim ann = curve.GetDataSet().GetUsersTable().Cast(Of CurveDBDataSet.UsersRow).Single().UsersID
+                    curve.AssignProgramToUser(ann, flat.WorkoutsID)
+                    ' Hills under Ann's programs node, as the tree lists a linked program.
+                    Dim node = UserProgramsNode(curve, ann).Nodes.Add("Hills" & ann, "Hills")
+                    node.DataKey = hills.WorkoutsID
+                    curve.GetUsersTree().ActiveNode = node
+                    ClickTool(curve, "Remove program")
+                    left = {ann & "-" & flat.WorkoutsID}
+                End Sub)
+            Assert.Equal(left, StoredLinks(program))
         End Using
     End Sub
 

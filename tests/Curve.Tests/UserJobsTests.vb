@@ -16,7 +16,7 @@ Public Class UserJobsTests
     Private Const DeleteUserItem As Integer = -1736384273
     Private Const CollapseItem As Integer = -1736382590
 
-    Private Shared Function AddUser(program As RunningProgram, firstName As String, lastName As String) As CurveDBDataSet.UsersRow
+    Friend Shared Function AddUser(program As RunningProgram, firstName As String, lastName As String) As CurveDBDataSet.UsersRow
         Dim users As New CurveDBDataSet.UsersDataTable()
         Dim user = users.NewUsersRow()
         user.FirstName = firstName
@@ -85,18 +85,22 @@ Public Class UserJobsTests
         Using program As New RunningProgram()
             AddUser(program, "Bob", "Brown")
             Dim user = AddUser(program, "Ann", "Lee")
+            Dim loggedIn As String = Nothing
             program.Run(
                 Sub(curve)
                     SwipeFob(curve, user.UsersID)
                     Assert.Equal(user.UsersID, curve.LoggedInUser)
                     Assert.Equal(c.frmCurveControlLogicConst10 & "Lee Ann", curve.StatusBar.Panels(0).Text)
                     Assert.Equal(60, curve.GetWeightEditor().Value)
-                    Assert.NotEqual(String.Empty, curve.lblUserLastLogIn.Text)
+                    loggedIn = curve.lblUserLastLogIn.Text
+                    Assert.NotEqual(String.Empty, loggedIn)
 
                     ClickUsersItem(curve, LogOutItem)
                     Assert.Equal(0, curve.LoggedInUser)
                     Assert.Equal(c.frmCurveControlLogicConst10, curve.StatusBar.Panels(0).Text)
                 End Sub)
+            ' The log-in time is stored with the user, for the next start.
+            Assert.Equal(loggedIn, StoredUsers(program).Single(Function(u) u.UsersID = user.UsersID).LastLoggedIn)
         End Using
     End Sub
 
@@ -163,6 +167,29 @@ Public Class UserJobsTests
                     Assert.Same(RunningProgram.UserNode(curve, 0), tree.ActiveNode)
                 End Sub)
             Assert.Equal({"Ann"}, StoredUsers(program).Select(Function(u) u.FirstName))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletedUserTakesItsLinksResultsAndSamplesFromTheDatabase()
+        Using program As New RunningProgram()
+            Dim resultId = ResultJobsTests.SeedResult(program)
+            Dim links As New CurveDBDataSet.RefUsersProgramsDataTable()
+            Dim link = links.NewRefUsersProgramsRow()
+            link.UsersID = StoredUsers(program).Single().UsersID
+            link.WorkoutsID = AddWorkout(program, "Hills").WorkoutsID
+            links.Rows.Add(link)
+            program.Adapter(Of ProgramsTableAdapter)().Update(links)
+            program.Run(
+                Sub(curve)
+                    curve.GetUsersTree().ActiveNode = RunningProgram.UserNode(curve, 0)
+                    ClickUsersItem(curve, DeleteUserItem)
+                End Sub)
+            Dim results As New CurveDBDataSet.ResultsDataTable(), samples As New CurveDBDataSet.DataResultsDataTable()
+            program.Adapter(Of ProgramsTableAdapter)().Fill(links)
+            program.Adapter(Of ResultsTableAdapter)().Fill(results)
+            program.Adapter(Of DataResultsTableAdapter)().Fill(samples)
+            Assert.Equal({0, 0, 0, 0}, {StoredUsers(program).Count, links.Rows.Count, results.Rows.Count, samples.Rows.Count})
         End Using
     End Sub
 
