@@ -44,6 +44,9 @@ Namespace Global
                             Dim columns = table.Columns.Cast(Of DataColumn).Select(Function(c) Q(c.ColumnName) & SqlType(c))
                             Dim foreignKeys = table.Constraints.OfType(Of ForeignKeyConstraint).Select(Function(fk) "FOREIGN KEY (" & Names(fk.Columns) & ") REFERENCES " & Q(fk.RelatedTable.TableName) & " (" & Names(fk.RelatedColumns) & ")" & If(fk.DeleteRule = Rule.Cascade, " ON DELETE CASCADE", ""))
                             Command("CREATE TABLE IF NOT EXISTS " & Q(table.TableName) & " (" & String.Join(", ", columns.Concat(foreignKeys)) & ")").ExecuteNonQuery()
+                            ' The report settings are read and written as the one row of the
+                            ' Reports table; a new database holds it, with empty values.
+                            If TypeOf table Is ReportsDataTable Then Command("INSERT INTO " & Q(table.TableName) & " (" & Names(table.PrimaryKey) & ") SELECT NULL WHERE NOT EXISTS (SELECT * FROM " & Q(table.TableName) & ")").ExecuteNonQuery()
                         Next
                         _prepared.Add(Connection.ConnectionString)
                     End If

@@ -846,6 +846,15 @@ Partial Public Class frmCurve
         Me.UltraExplorerBarContainerControl1.Controls.Add(flowUsers)
         Me.PanelGraph.Controls.Add(Me.TGraph1)
         Me.PanelGraph.Controls.Add(Me.TGraph2)
+        ' The two graphs share the graph panel, the upper one on top; the charts and the report
+        ' viewer of the reports tab each take a row of it.
+        Me.PanelGraph.Size = New Size(740, 560)
+        Me.TGraph1.Dock = DockStyle.Top
+        Me.TGraph1.Height = 280
+        Me.TGraph2.Dock = DockStyle.Fill
+        Me.TGraph2.BringToFront()
+        Me.TChartReport.Size = New Size(740, 300)
+        Me.ReportViewer1.Size = New Size(740, 400)
         Me.GroupBox7.Controls.Add(Me.rbLocalDB)
         Me.GroupBox7.Controls.Add(Me.rbServerDB)
         Me.GroupBox7.Controls.Add(Me.gbxServerInf)

@@ -551,9 +551,9 @@ Partial Public Class frmCurve
     End Function
 
     ''' <summary>
-    ''' Copies the drawn image of tabPageGraphFD into CaptureBitmap, the source and destination of the
-    ''' one caller (CaptureScreenToBitmap, with SourceCopy); .NET cannot turn the device contexts it
-    ''' passes back into them.
+    ''' Copies what the screen shows of tabPageGraphFD into CaptureBitmap, the source and
+    ''' destination of the one caller (CaptureScreenToBitmap, with SourceCopy); .NET cannot turn the
+    ''' device contexts it passes back into them.
     ''' </summary>
     Private Function BitBlt(ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Long
         Return NativeMethods.BitBlt(CaptureBitmap, x, y, nWidth, nHeight, tabPageGraphFD, xSrc, ySrc)

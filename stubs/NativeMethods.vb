@@ -25,16 +25,17 @@ Public NotInheritable Class NativeMethods
     End Function
 
     ''' <summary>
-    ''' BitBlt with SourceCopy: copies the drawn image of source (its rectangle at xSrc, ySrc) into
-    ''' destination at xDest, yDest. Device-context handles cannot be turned back into the control
-    ''' and the image with .NET, so the caller names them. Returns 1 (done), as BitBlt does.
+    ''' BitBlt with SourceCopy: copies what the screen shows of source (its client area from xSrc,
+    ''' ySrc, child controls included) into destination at xDest, yDest; a part off the screen is
+    ''' left as it was. Device-context handles cannot be turned back into the control and the
+    ''' image with .NET, so the caller names them. Returns 1 (done), as BitBlt does.
     ''' </summary>
     Public Shared Function BitBlt(destination As Image, xDest As Integer, yDest As Integer, width As Integer, height As Integer, source As Control, xSrc As Integer, ySrc As Integer) As Long
-        Using shot As New Bitmap(Math.Max(source.Width, 1), Math.Max(source.Height, 1))
-            source.DrawToBitmap(shot, New Rectangle(0, 0, shot.Width, shot.Height))
-            Using g As Graphics = Graphics.FromImage(destination)
-                g.DrawImage(shot, New Rectangle(xDest, yDest, width, height), New Rectangle(xSrc, ySrc, width, height), GraphicsUnit.Pixel)
-            End Using
+        Dim origin As Point = source.PointToScreen(New Point(xSrc, ySrc))
+        Dim shown As Rectangle = Rectangle.Intersect(New Rectangle(origin, New Size(width, height)), SystemInformation.VirtualScreen)
+        If shown.IsEmpty Then Return 1
+        Using g As Graphics = Graphics.FromImage(destination)
+            g.CopyFromScreen(shown.Location, New Point(xDest + shown.X - origin.X, yDest + shown.Y - origin.Y), shown.Size, CopyPixelOperation.SourceCopy)
         End Using
         Return 1
     End Function

@@ -61,7 +61,7 @@ Namespace Microsoft.Reporting.WinForms
     Public Class ReportViewer
         Inherits Control
 
-        Private ReadOnly _text As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .WordWrap = False, .Dock = DockStyle.Fill}
+        Private ReadOnly _text As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .WordWrap = False}
         Private _displayMode As DisplayMode = DisplayMode.Normal
 
         Public Event RenderingComplete(ByVal sender As Object, ByVal e As RenderingCompleteEventArgs)
@@ -69,6 +69,12 @@ Namespace Microsoft.Reporting.WinForms
         Public Sub New()
             LocalReport = New LocalReport()
             Controls.Add(_text)
+        End Sub
+
+        ''' <summary>The text fills the viewer (Mono keeps a docked multiline TextBox one line high when its parent grows from nothing).</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            _text.Bounds = ClientRectangle
         End Sub
 
         Public Property LocalReport As LocalReport

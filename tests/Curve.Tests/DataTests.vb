@@ -176,16 +176,15 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub ReportSettingsAreWrittenAndReadBack()
+    Public Sub ReportSettingsAreTheOneRowANewDatabaseHolds()
         Dim reports = _data.GetSettingsTable()
-        Dim report = CType(reports.NewRow(), CurveDBDataSet.ReportsRow)
-        report.HeaderPath = "head.rtf"
-        reports.Rows.Add(report)
+        Adapter(Of ReportsTableAdapter)().Fill(reports)
+        Assert.Equal(1, reports.Rows.Count)
+        reports.GetRow(0).HeaderPath = "head.rtf"
         Adapter(Of ReportsTableAdapter)().Update(reports)
         Dim read As New CurveDBDataSet()
         Adapter(Of ReportsTableAdapter)().Fill(read.GetSettingsTable())
-        Assert.Equal("head.rtf", read.GetSettingsTable().GetRow(0).HeaderPath)
-        Assert.Equal(report.AutoID, read.GetSettingsTable()(0).AutoID)
+        Assert.Equal({"head.rtf"}, read.GetSettingsTable().Cast(Of CurveDBDataSet.ReportsRow).Select(Function(r) r.HeaderPath))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

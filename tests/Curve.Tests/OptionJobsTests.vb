@@ -13,15 +13,6 @@ Public Class OptionJobsTests
         Return Registry.GetValue(SettingsKey, StringTable.Lookup(id), Nothing)
     End Function
 
-    ''' <summary>A database with the one Reports row that the options save writes to.</summary>
-    Private Shared Function WithReportsRow() As RunningProgram
-        Dim program As New RunningProgram()
-        Dim data As New CurveDBDataSet()
-        data.GetSettingsTable().Rows.Add(data.GetSettingsTable().NewRow())
-        program.Adapter(Of ReportsTableAdapter)().Update(data.GetSettingsTable())
-        Return program
-    End Function
-
     Private Shared Function CircularMaximum(ByVal curve As frmCurve) As Double
         Return CType(curve.gaugeSpeed.CircularGauges(StringTable.Lookup(-1736383311)).Scales(StringTable.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum
     End Function
@@ -30,7 +21,7 @@ Public Class OptionJobsTests
     ' are saved at close and put back, with their labels and gauge ranges, at the next start.
     <Fact>
     Public Sub UnitsAndSampleRateAreSavedAtCloseAndRestoredAtTheNextStart()
-        Using program = WithReportsRow()
+        Using program As New RunningProgram()
             Dim startLockedOnOptions As Boolean = True
             program.Run(
                 Sub(curve)
@@ -70,7 +61,7 @@ Public Class OptionJobsTests
         Dim names = {-1736394875, -1736394860, -1736396699}
         Dim before = names.Select(Function(id) Setting(id)).ToArray()
         Try
-            Using program = WithReportsRow()
+            Using program As New RunningProgram()
                 Dim server = "server-" & Guid.NewGuid().ToString("N")
                 Dim fieldsOpen As Boolean, closedForRestart As Boolean
                 program.Run(
@@ -170,7 +161,7 @@ Public Class OptionJobsTests
     ' Leaving the options tab hides it; choosing the options group shows and selects it again.
     <Fact>
     Public Sub TheOptionsGroupShowsTheOptionsTabAgainAfterItWasLeft()
-        Using program = WithReportsRow()
+        Using program As New RunningProgram()
             Dim hiddenWhenLeft As Boolean, shownAgain As Boolean
             program.Run(
                 Sub(curve)

@@ -10,7 +10,7 @@ Imports Xunit
 ''' <summary>The jobs on a saved result: its report, printing the graphs, the chart image, deleting it.</summary>
 Public Class ResultJobsTests
 
-    ''' <summary>One user with one result of 20 samples, and the report settings row.</summary>
+    ''' <summary>One user with one result of 20 samples (the new database holds the report settings row).</summary>
     Friend Shared Function SeedResult(program As RunningProgram) As Long
         Dim data As New CurveDBDataSet()
         Dim user = program.AddUser(data)
@@ -37,8 +37,6 @@ Public Class ResultJobsTests
             data.GetDataResultsTable().Rows.Add(sample)
         Next
         program.Adapter(Of DataResultsTableAdapter)().Update(data.GetDataResultsTable())
-        data.GetSettingsTable().Rows.Add(data.GetSettingsTable().NewRow())
-        program.Adapter(Of ReportsTableAdapter)().Update(data.GetSettingsTable())
         Return result.ResultTables
     End Function
 
@@ -113,16 +111,30 @@ Public Class ResultJobsTests
     End Sub
 
     <Fact>
-    Public Sub PrintGraphsOpensThePreviewOfTheGraphPage()
+    Public Sub PrintGraphsOpensThePreviewOfTheGraphPageAsTheScreenShowsIt()
         Using program As New RunningProgram()
             Dim previewed As Printing.PrintDocument = Nothing
+            Dim onPage As Color, chartColor As Color, pageColor As Color
             program.Run(
                 Sub(curve)
+                    ' The window where the screen shows all of it, on the graphs tab.
+                    curve.Location = Point.Empty
+                    curve.exbarNavigationBar.OnGroupClick(curve.exbarNavigationBar.Groups(StringTable.Lookup(-1736388462)))
+                    Application.DoEvents()
+                    curve.Update()
                     AddHandler curve.PrintPreviewDialogFD.Load, Sub() previewed = curve.PrintPreviewDialogFD.Document
                     ClickItem(curve.exbarGraphsPane, -1736380549)
+                    ' The page image holds the graph where the screen shows it on the graph page.
+                    Dim page = CType(GetType(frmCurve).GetField("CaptureBitmap", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(curve), Bitmap)
+                    Dim graphCentre = curve.tabGraphsPage.PointToClient(curve.TGraph1.PointToScreen(New Point(curve.TGraph1.Width \ 2, curve.TGraph1.Height \ 2)))
+                    onPage = page.GetPixel(graphCentre.X, graphCentre.Y)
+                    chartColor = curve.TGraph1.BackColor
+                    pageColor = curve.tabGraphsPage.BackColor
                 End Sub)
             ' No printer here: the preview shows no page and its OK prints nothing.
             Assert.NotNull(previewed)
+            Assert.NotEqual(pageColor.ToArgb(), chartColor.ToArgb())
+            Assert.Equal(chartColor.ToArgb(), onPage.ToArgb())
         End Using
     End Sub
 
