@@ -846,8 +846,8 @@ Partial Public Class frmCurve
         Me.UltraExplorerBarContainerControl1.Controls.Add(flowUsers)
         Me.PanelGraph.Controls.Add(Me.TGraph1)
         Me.PanelGraph.Controls.Add(Me.TGraph2)
-        ' The two graphs share the graph panel, the upper one on top; the charts and the report
-        ' viewer of the reports tab each take a row of it.
+        ' The two graphs share the graph panel, the upper one on top; the report chart and the
+        ' report viewer each get their own size on the reports tab.
         Me.PanelGraph.Size = New Size(740, 560)
         Me.TGraph1.Dock = DockStyle.Top
         Me.TGraph1.Height = 280
