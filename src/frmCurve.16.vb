@@ -146,6 +146,8 @@ Partial Public Class frmCurve
             GetUsersTree().Nodes.Clear()
             ' The load hides this node of the results tree; it is made again, hidden, with the tree.
             GetUsersTree().Nodes.Add("Model subgroup", "Model subgroup").Visible = False
+            ' The group node, keyed and named by its id; the group-mode options show and hide it.
+            GetUsersTree().Nodes.Add(NameLookup.Lookup(-1736390409), NameLookup.Lookup(-1736390409)).Visible = False
 
             For users_Count = 0 To users.Rows.Count - 1
 
