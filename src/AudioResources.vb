@@ -32,7 +32,7 @@ Public Module AudioResources
         Return stream
     End Function
 
-    Private Function BlankImage() As Image
+    Friend Function BlankImage() As Image
         Return New Bitmap(16, 16)
     End Function
 

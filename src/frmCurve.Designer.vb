@@ -487,6 +487,10 @@ Partial Public Class frmCurve
         Me.txtPETimePik.CustomFormat = "HH:mm:ss"
 
         ' Trees: the users tree and the programs tree.
+        ' The tree images are not in the files: blank placeholders, one for each index the code reads (0 to 4).
+        For index As Integer = 0 To 4
+            Me.ImageListUserCollection.Images.Add(AudioResources.BlankImage())
+        Next
         Me.treeUserTree.ImageList = Me.ImageListUserCollection
         Me.treeUserTree.Size = New Size(220, 260)
         Me.treePrograms.ImageList = Me.ImageListUserCollection
