@@ -55,16 +55,21 @@ Namespace Infragistics.Win.UltraWinEditors
             End Get
         End Property
 
-        ''' <summary>True while the editor has the focus, i.e. is being edited.</summary>
+        ''' <summary>
+        ''' True from when the editor (or one of its buttons) is entered until the focus moves to
+        ''' another control of its form; a dialog it opens does not end it.
+        ''' </summary>
         Public ReadOnly Property IsInEditMode As Boolean
-            Get
-                Return Me.Focused
-            End Get
-        End Property
 
         Protected Overrides Sub OnEnter(ByVal e As EventArgs)
             MyBase.OnEnter(e)
+            _IsInEditMode = True
             RaiseEvent AfterEnterEditMode(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            MyBase.OnLeave(e)
+            _IsInEditMode = False
         End Sub
 
         Friend Sub OnEditorButtonClick(ByVal e As EditorButtonEventArgs)
