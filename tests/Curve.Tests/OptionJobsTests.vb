@@ -177,6 +177,60 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
+    ' Leaving the options tab stores the report header and footer in the Reports row; "enable group
+    ' mode" shows the users tree's group node and the group-mode box, and unticking it hides both.
+    <Fact>
+    Public Sub LeavingOptionsStoresTheReportRowAndGroupModeShowsTheGroupNode()
+        Using program As New RunningProgram()
+            ' A registry that holds no database choice yet stores it at the first leave and closes.
+            program.Run(Sub(curve) curve.GetMainTab().Tabs(c.cfTab1).Selected = True)
+            Dim shown As New List(Of Boolean)
+            program.Run(
+                Sub(curve)
+                    curve.GetMainTab().Tabs(c.cfTab1).Selected = True
+                    curve.txtReportHeader.Text = "header.png"
+                    curve.txtReportFooter.Text = "footer.png"
+                    For Each enabled In {True, False}
+                        curve.chkEnableGroupMode.Checked = enabled
+                        shown.Add(curve.GetUsersTree().Nodes(StringTable.Lookup(-1736390409)).Visible)
+                        shown.Add(curve.chkboxGroupMode.Visible)
+                    Next
+                    curve.GetMainTab().Tabs(c.RPTab).Selected = True
+                End Sub)
+            Dim reports As New CurveDBDataSet.ReportsDataTable()
+            program.Adapter(Of ReportsTableAdapter)().Fill(reports)
+            Assert.Equal({True, True, False, False}, shown)
+            Assert.Equal(StringTable.Lookup(-1736395826) & "header.png", reports(0).HeaderPath)
+            Assert.Equal(StringTable.Lookup(-1736395826) & "footer.png", reports(0).FooterPath)
+        End Using
+    End Sub
+
+    ' The report header's browse button puts the chosen file into the header box, the footer's
+    ' into the footer box.
+    <Fact>
+    Public Sub EachBrowseButtonPutsTheChosenFileIntoItsOwnBox()
+        Using program As New RunningProgram()
+            Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "curve-browse-" & Guid.NewGuid().ToString("N"))).FullName
+            Dim boxes As New List(Of String)
+            program.Run(
+                Sub(curve)
+                    curve.exbarNavigationBar.OnGroupClick(curve.exbarNavigationBar.Groups(StringTable.Lookup(-1736412246)))
+                    For Each pair In {Tuple.Create(curve.txtReportHeader, "header"), Tuple.Create(curve.txtReportFooter, "footer")}
+                        Dim chosen = IO.Path.Combine(folder, pair.Item2 & ".png")
+                        IO.File.WriteAllText(chosen, "")
+                        curve.openReportFileDialog1.FileName = chosen
+                        Dim browse = pair.Item1.Controls.OfType(Of Button)().Single()
+                        browse.Focus()
+                        browse.PerformClick()
+                    Next
+                    boxes.Add(curve.txtReportHeader.Text)
+                    boxes.Add(curve.txtReportFooter.Text)
+                End Sub)
+            IO.Directory.Delete(folder, True)
+            Assert.Equal({"header.png", "footer.png"}.Select(Function(f) IO.Path.Combine(folder, f)), boxes)
+        End Using
+    End Sub
+
     ' Job 39: a navigation group selects its tab and status panels; the close button hides the tab.
     <Fact>
     Public Sub NavigationGroupsSelectTabsAndTheCloseButtonHidesOne()

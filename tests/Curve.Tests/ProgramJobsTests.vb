@@ -148,14 +148,14 @@ Public Class ProgramJobsTests
     End Sub
 
     ' The programs pane's link item opens frmLinkProgram; its OK links the program to each ticked
-    ' user and shows it under each user's programs node.
+    ' user and shows it under each user's programs node, with no error box.
     <Fact>
     Public Sub LinkingAProgramToTwoUsersStoresBothLinksAndShowsItUnderBoth()
         Using program As New RunningProgram()
             Seed(program)
             Dim bob = UserJobsTests.AddUser(program, "Bob", "Brown")
             Dim before = StoredLinks(program)
-            Dim ann As Integer, flat As Integer, listedUnder As New List(Of String)
+            Dim ann As Integer, flat As Integer, listedUnder As New List(Of String), boxes As New List(Of String)
             program.Run(
                 Sub(curve)
                     ann = curve.GetDataSet().GetUsersTable().Cast(Of CurveDBDataSet.UsersRow).Single(Function(u) u.FirstName = "Ann").UsersID
@@ -170,13 +170,16 @@ Public Class ProgramJobsTests
                             Next
                             dialog.OKButton.PerformClick()
                         End Sub
+                    Dim answeredBefore = program.Answered.Count
                     curve.exbarProgramsPane.OnItemClick(curve.exbarProgramsPane.Groups(StringTable.Lookup(-1736383657)).Items(StringTable.Lookup(-1736383803)))
+                    boxes.AddRange(program.Answered.Skip(answeredBefore).Where(Function(name) name = "MessageBoxForm"))
                     For Each usersId In {ann, bob.UsersID}
                         listedUnder.AddRange(UserProgramsNode(curve, usersId).Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode).Select(Function(n) usersId & ":" & n.Text))
                     Next
                 End Sub)
             Assert.Equal(before.Concat({ann & "-" & flat, bob.UsersID & "-" & flat}).OrderBy(Function(l) l), StoredLinks(program))
             Assert.Equal({ann & ":Flat", bob.UsersID & ":Flat"}, listedUnder)
+            Assert.Empty(boxes)
         End Using
     End Sub
 

@@ -5,13 +5,16 @@ Imports Curve
 
 ''' <summary>
 ''' The program started as Sub Main starts it, over a new database file: the steps run on its UI
-''' thread once the main window is shown, every dialog is answered with its first button (OK, or
-''' Yes of a Yes/No box), and the main window is closed after them.
+''' thread once the main window is shown, every dialog is answered with its accept button (Open of
+''' a file dialog) or else its first button (OK, or Yes of a Yes/No box), and the main window is
+''' closed after them.
 ''' </summary>
 Public Class RunningProgram
     Implements IDisposable
 
     Public ReadOnly Connection As String
+    ''' <summary>The type names of the dialogs answered, in their order.</summary>
+    Public ReadOnly Answered As New List(Of String)
     Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "curve-run-" & Guid.NewGuid().ToString("N") & ".db")
 
     Public Sub New()
@@ -51,7 +54,8 @@ Public Class RunningProgram
                 For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                     ' The progress form is closed by the program when its worker ends.
                     If open Is mainForm OrElse TypeOf open Is frmProgress Then Continue For
-                    Dim first = open.Controls.OfType(Of Button).FirstOrDefault()
+                    Dim first = If(TryCast(open.AcceptButton, Button), open.Controls.OfType(Of Button).FirstOrDefault())
+                    Answered.Add(open.GetType().Name)
                     If first IsNot Nothing Then first.PerformClick() Else open.Close()
                 Next
                 If Not shown Then Return
