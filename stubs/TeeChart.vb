@@ -376,15 +376,15 @@ Namespace Steema.TeeChart
                 ' Written through a managed stream: the callers' paths ("\curve.png") reach the file
                 ' system's path mapping, which the native image writer does not take.
                 Using file As IO.Stream = IO.File.Create(fileName)
-                If GrayScale Then
-                    Using gray As New Bitmap(w, h), g As Graphics = Graphics.FromImage(gray), ia As New ImageAttributes()
-                        ia.SetColorMatrix(New ColorMatrix(New Single()() {New Single() {0.3F, 0.3F, 0.3F, 0, 0}, New Single() {0.59F, 0.59F, 0.59F, 0, 0}, New Single() {0.11F, 0.11F, 0.11F, 0, 0}, New Single() {0, 0, 0, 1, 0}, New Single() {0, 0, 0, 0, 1}}))
-                        g.DrawImage(bmp, New Rectangle(0, 0, w, h), 0, 0, w, h, GraphicsUnit.Pixel, ia)
-                        gray.Save(file, ImageFormat.Png)
-                    End Using
-                Else
-                    bmp.Save(file, ImageFormat.Png)
-                End If
+                    If GrayScale Then
+                        Using gray As New Bitmap(w, h), g As Graphics = Graphics.FromImage(gray), ia As New ImageAttributes()
+                            ia.SetColorMatrix(New ColorMatrix(New Single()() {New Single() {0.3F, 0.3F, 0.3F, 0, 0}, New Single() {0.59F, 0.59F, 0.59F, 0, 0}, New Single() {0.11F, 0.11F, 0.11F, 0, 0}, New Single() {0, 0, 0, 1, 0}, New Single() {0, 0, 0, 0, 1}}))
+                            g.DrawImage(bmp, New Rectangle(0, 0, w, h), 0, 0, w, h, GraphicsUnit.Pixel, ia)
+                            gray.Save(file, ImageFormat.Png)
+                        End Using
+                    Else
+                        bmp.Save(file, ImageFormat.Png)
+                    End If
                 End Using
             End Using
         End Sub
