@@ -29,11 +29,13 @@ Public Class RunningProgram
         Return made
     End Function
 
-    ''' <summary>Writes user Ann Last into data and this run's database through the program's adapter.</summary>
-    Public Function AddUser(ByVal data As CurveDBDataSet) As CurveDBDataSet.UsersRow
+    ''' <summary>Writes a user (Ann Last unless named) into data and this run's database through the program's adapter.</summary>
+    Public Function AddUser(ByVal data As CurveDBDataSet, Optional ByVal firstName As String = "Ann", Optional ByVal lastName As String = "Last") As CurveDBDataSet.UsersRow
         Dim user = data.GetUsersTable().NewUsersRow()
-        user.FirstName = "Ann"
-        user.LastName = "Last"
+        user.FirstName = firstName
+        user.LastName = lastName
+        user.OtherInfo = firstName & " notes"
+        user.Weight = 60
         data.GetUsersTable().AddUsersRow(user)
         Adapter(Of UsersTableAdapter)().Update(data.GetUsersTable())
         Return user

@@ -17,15 +17,7 @@ Public Class UserJobsTests
     Private Const CollapseItem As Integer = -1736382590
 
     Friend Shared Function AddUser(program As RunningProgram, firstName As String, lastName As String) As CurveDBDataSet.UsersRow
-        Dim users As New CurveDBDataSet.UsersDataTable()
-        Dim user = users.NewUsersRow()
-        user.FirstName = firstName
-        user.LastName = lastName
-        user.OtherInfo = firstName & " notes"
-        user.Weight = 60
-        users.AddUsersRow(user)
-        program.Adapter(Of UsersTableAdapter)().Update(users)
-        Return user
+        Return program.AddUser(New CurveDBDataSet(), firstName, lastName)
     End Function
 
     Private Shared Function AddWorkout(program As RunningProgram, name As String) As CurveDBDataSet.WorkoutsRow
