@@ -63,7 +63,7 @@ Partial Public Class frmCurve
             Me.Options.SnapToGrid = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\SettingsForm", "AllowExternalConnections", String.Empty)
             Me.Options.ShowLabels = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\SettingsForm", "AutoUpdateURLList", String.Empty)
             Me.GetSmtpServerEditor().Text = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "SMTPServer", String.Empty)
-            Me.GetMailPasswordEditor().Text = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "Password", String.Empty)
+            Me.GetMailPasswordEditor().Text = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.CurrentUser, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "Password", String.Empty)
             Me.GetEnableGroupModeCheckBox().Checked = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "ConfirmSuggestions", String.Empty)
             Me.GetAutoStartCheckBox().Checked = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "OutlookLinks", String.Empty)
             Me.GetGroupModeCheckBox().Checked = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\SortOrder", "GroupMode", String.Empty)

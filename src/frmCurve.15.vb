@@ -63,10 +63,10 @@ Partial Public Class frmCurve
             Else
                 Me.MyForceDBConnectionString = NameLookup.Lookup(-1736388729)
             End If
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), Me.MyForceDBConnectionString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), Me.MyForceDBConnectionString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394875), Me.GetServerNameEditor.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736412273), Me.GetDbUserNameTextBox.Text)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), Me.GetDbPasswordTextBox.Text)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), Me.GetDbPasswordTextBox.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394860), Me.GetServerDbRadioButton.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), Me.DbOptionCheckBox.Checked.ToString)
 
@@ -113,7 +113,7 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394767), Me.GetEnableGroupModeCheckBox.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394805), Me.GetAutoStartCheckBox.Checked.ToString)
 
-            If _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), String.Empty) = Me.DbOptionCheckBox.Checked.ToString = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394875), String.Empty) = Me.GetServerNameEditor.Text = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736412273), String.Empty) = Me.GetDbUserNameTextBox.Text = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), String.Empty) = Me.GetDbPasswordTextBox.Text = False Then
+            If _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), String.Empty) = Me.DbOptionCheckBox.Checked.ToString = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394875), String.Empty) = Me.GetServerNameEditor.Text = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736412273), String.Empty) = Me.GetDbUserNameTextBox.Text = False Or _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), String.Empty) = Me.GetDbPasswordTextBox.Text = False Then
 
                 If Me.GetServerDbRadioButton.Checked Then
 
@@ -121,10 +121,10 @@ Partial Public Class frmCurve
                 Else
                     Me.MyForceDBConnectionString = NameLookup.Lookup(-1736388729)
                 End If
-                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), Me.MyForceDBConnectionString)
+                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), Me.MyForceDBConnectionString)
                 _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394875), Me.GetServerNameEditor.Text)
                 _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736412273), Me.GetDbUserNameTextBox.Text)
-                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), Me.GetDbPasswordTextBox.Text)
+                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), Me.GetDbPasswordTextBox.Text)
                 _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394860), Me.GetServerDbRadioButton.Checked.ToString)
                 _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), Me.DbOptionCheckBox.Checked.ToString)
 
@@ -201,10 +201,10 @@ Partial Public Class frmCurve
                 Me.HeaderPathEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394981), String.Empty)
                 Me.FooterPathEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394770), String.Empty)
 
-                Me.MyForceDBConnectionString = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), String.Empty)
+                Me.MyForceDBConnectionString = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736388697), String.Empty)
                 Me.GetServerNameEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394875), String.Empty)
                 Me.GetDbUserNameTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736412273), String.Empty)
-                Me.GetDbPasswordTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), String.Empty)
+                Me.GetDbPasswordTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_CURRENT_USER, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736419638), String.Empty)
                 Me.GetServerDbRadioButton.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394860), String.Empty)
                 Me.DbOptionCheckBox.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), String.Empty)
 

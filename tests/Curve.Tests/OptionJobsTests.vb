@@ -55,14 +55,16 @@ Public Class OptionJobsTests
     End Sub
 
     ' Job 34: choosing the server database opens its fields; leaving the options tab with a new
-    ' server stores it and closes the program for a restart.
+    ' server stores it, the password for this user alone, and closes the program for a restart.
     <Fact>
     Public Sub ChangedDatabaseSettingsAreStoredAndRestartTheProgram()
         Dim names = {-1736394875, -1736394860, -1736396699}
         Dim before = names.Select(Function(id) Setting(id)).ToArray()
+        Dim userKey = "HKEY_CURRENT_USER\" & StringTable.Lookup(-1736390644)
         Try
             Using program As New RunningProgram()
                 Dim server = "server-" & Guid.NewGuid().ToString("N")
+                Dim password = "password-" & Guid.NewGuid().ToString("N")
                 Dim fieldsOpen As Boolean, closedForRestart As Boolean
                 program.Run(
                     Sub(curve)
@@ -70,6 +72,7 @@ Public Class OptionJobsTests
                         curve.rbServerDB.Checked = True
                         fieldsOpen = curve.gbxServerInf.Enabled
                         curve.txtServerName.Text = server
+                        curve.txtPasswordDB.Text = password
                         curve.GetMainTab().Tabs(c.RPTab).Selected = True
                         closedForRestart = curve.IsDisposed
                     End Sub)
@@ -77,8 +80,11 @@ Public Class OptionJobsTests
                 Assert.True(closedForRestart)
                 Assert.Equal(server, Setting(-1736394875))
                 Assert.Equal(True.ToString(), Setting(-1736394860))
+                Assert.NotEqual(password, Setting(-1736419638))
+                Assert.Equal(password, Registry.GetValue(userKey, StringTable.Lookup(-1736419638), Nothing))
             End Using
         Finally
+            Registry.CurrentUser.OpenSubKey(StringTable.Lookup(-1736390644), True)?.DeleteValue(StringTable.Lookup(-1736419638), False)
             For i = 0 To names.Length - 1
                 Registry.SetValue(SettingsKey, StringTable.Lookup(names(i)), If(before(i), ""))
             Next
