@@ -59,10 +59,10 @@ Partial Public Class frmCurve
         If key = Keys.LShiftKey Or key = Keys.RShiftKey Or key = Keys.ShiftKey Then
             _isCapturingInput = False
         End If
-        ' '?' submits only while keyFobTimer is enabled. RunWorkerAsync throws if the worker is
-        ' still busy with the previous read.
+        ' '?' submits only while keyFobTimer is enabled. A read submitted while the worker is
+        ' still busy with the previous one is dropped, as RunWorkerAsync would throw.
         If key = Keys.OemQuestion And keyFobTimer.Enabled Then
-            backgroundWorkerKeyFob.RunWorkerAsync(_capturedInput)
+            If Not backgroundWorkerKeyFob.IsBusy Then backgroundWorkerKeyFob.RunWorkerAsync(_capturedInput)
             _capturedInput = String.Empty
             _isCapturingInput = False
         End If
@@ -72,7 +72,8 @@ Partial Public Class frmCurve
     End Sub
 
     ''' <summary>
-    ''' Results are saved before the user confirms, so they stay saved even if closing is cancelled.
+    ''' Without a ready comm link the running session is stopped and its results saved once the user
+    ''' confirms; a cancelled close leaves it running.
     ''' </summary>
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
         Try
@@ -95,12 +96,6 @@ Partial Public Class frmCurve
                     End If
                     _errorLogger.LogError(ex.Message, ex.StackTrace, NameLookup.Lookup(-1736378785))
                 End Try
-            Else
-                ' Without a ready comm link, the running session is stopped and its results saved.
-                RefreshTimer.Enabled = False
-                IsRunning = False
-                SaveResults()
-                IsRecording = False
             End If
             ' Forms closed by validation skip the confirmation prompt.
             If Not _closedByValidation Then
@@ -111,6 +106,13 @@ Partial Public Class frmCurve
                     e.Cancel = True
                     Return
                 End If
+            End If
+            If Not IsCommReady Then
+                ' Without a ready comm link, the running session is stopped and its results saved.
+                RefreshTimer.Enabled = False
+                IsRunning = False
+                SaveResults()
+                IsRecording = False
             End If
             SaveLayout()
             Try

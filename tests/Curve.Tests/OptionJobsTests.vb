@@ -280,16 +280,26 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 42: the close, once confirmed, saves the layout and switches and ends the program.
+    ' Job 42: the close, once confirmed, saves the layout and switches and ends the program; a
+    ' close answered No leaves a run without a device going.
     <Fact>
     Public Sub ConfirmedCloseSavesTheSwitchesAndEnds()
         Using program As New RunningProgram()
-            Dim alarm As Boolean
+            Dim alarm As Boolean, runKept As Boolean
             Dim mainForm = program.Run(
                 Sub(curve)
                     alarm = Not curve.chkLagAlarm.Checked
                     curve.chkLagAlarm.Checked = alarm
+                    ' A run that would not tick during the test.
+                    curve.RefreshTimer.Interval = TimeSpan.FromHours(1).TotalMilliseconds
+                    curve.RefreshTimer.Enabled = True
+                    program.Decline = True
+                    curve.Close()
+                    program.Decline = False
+                    runKept = curve.RefreshTimer.Enabled AndAlso Not curve.IsDisposed
+                    curve.RefreshTimer.Enabled = False
                 End Sub)
+            Assert.True(runKept)
             Assert.True(mainForm.IsDisposed)
             Assert.Equal(alarm.ToString(), Registry.GetValue("HKEY_LOCAL_MACHINE\" & StringTable.Lookup(-1736395228), StringTable.Lookup(-1736396681), Nothing))
         End Using

@@ -15,6 +15,8 @@ Public Class RunningProgram
     Public ReadOnly Connection As String
     ''' <summary>The type names of the dialogs answered, in their order.</summary>
     Public ReadOnly Answered As New List(Of String)
+    ''' <summary>While set, a dialog is answered with its No button.</summary>
+    Public Decline As Boolean
     Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "curve-run-" & Guid.NewGuid().ToString("N") & ".db")
 
     Public Sub New()
@@ -57,6 +59,7 @@ Public Class RunningProgram
                     ' The progress form is closed by the program when its worker ends.
                     If open Is mainForm OrElse TypeOf open Is frmProgress Then Continue For
                     Dim first = If(TryCast(open.AcceptButton, Button), open.Controls.OfType(Of Button).FirstOrDefault())
+                    If Decline Then first = open.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.No)
                     Answered.Add(open.GetType().Name)
                     If first IsNot Nothing Then first.PerformClick() Else open.Close()
                 Next
