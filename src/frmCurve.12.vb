@@ -243,6 +243,8 @@ Partial Public Class frmCurve
                                                 Array.Copy(_pendingBytes, _parseIndex, mybyte, 0, UBound(mybyte) + 1)
                                                 _pendingBytes = Nothing
                                                 _pendingBytes = mybyte
+                                                ' Parsing resumes at the kept start byte, index 0.
+                                                _parseIndex = 0
                                                 Exit For
                                             End If
                                         Case NameLookup.Lookup(-1736395515)
@@ -259,11 +261,13 @@ Partial Public Class frmCurve
                                     Array.Copy(_pendingBytes, _parseIndex, mybyte, 0, UBound(mybyte) + 1)
                                     _pendingBytes = Nothing
                                     _pendingBytes = mybyte
+                                    _parseIndex = 0
                                     Exit For
                                 End If
                         End Select
                     Next
-                    ' Drop the buffer once every byte in it has been consumed.
+                    ' Drop the buffer once every byte in it has been consumed; a kept tail has
+                    ' _parseIndex 0.
                     If _parseIndex = _pendingBytes.Length() Then
                         _pendingBytes = Nothing
                     End If

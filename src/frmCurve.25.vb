@@ -264,6 +264,8 @@ Partial Public Class frmCurve
                                     System.Array.Copy(_pendingBytes, _parseIndex, mybyte, 0, UBound(mybyte) + 1)
                                     _pendingBytes = Nothing
                                     _pendingBytes = mybyte
+                                    ' Parsing resumes at the kept header, index 0.
+                                    _parseIndex = 0
                                     ' Exit the for loop
                                     Exit For
                                     ' *** END NEW FEATURE.
@@ -296,10 +298,11 @@ Partial Public Class frmCurve
                                             RefreshDisplay()
                                             ' If GetButton2 is already disabled, the method
                                             ' returns here and the remaining bytes of this buffer
-                                            ' are not parsed.
+                                            ' are dropped unparsed.
                                             If GetButton2.Enabled Then
                                                 GetButton2.Enabled = False
                                             Else
+                                                _pendingBytes = Nothing
                                                 Exit Sub
                                             End If
                                         End If
@@ -344,6 +347,7 @@ Partial Public Class frmCurve
                             System.Array.Copy(_pendingBytes, _parseIndex, mybyte, 0, UBound(mybyte) + 1)
                             _pendingBytes = Nothing
                             _pendingBytes = mybyte
+                            _parseIndex = 0
                             ' Exit the for loop
                             Exit For
                             ' *** END NEW FEATURE.
