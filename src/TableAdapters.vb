@@ -190,8 +190,8 @@ Namespace Global
             Return GetDataWhere(Function(t) {t.WorkoutsIDColumn}, workoutsId)
         End Function
 
-        Public Function GetRowsByUsersID_WorkoutsID(workoutsId As Integer?, usersId As Integer?) As RefUsersProgramsDataTable
-            Return GetDataWhere(Function(t) {t.WorkoutsIDColumn, t.UsersIDColumn}, workoutsId, usersId)
+        Public Function GetRowsByUsersID_WorkoutsID(usersId As Integer?, workoutsId As Integer?) As RefUsersProgramsDataTable
+            Return GetDataWhere(Function(t) {t.UsersIDColumn, t.WorkoutsIDColumn}, usersId, workoutsId)
         End Function
     End Class
 

@@ -87,7 +87,7 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
                 'in this loop we have to check the rows in refuserprograms to see if we are deleting
                 'a workout whether subbed(deleting) or not subbed(deleting mother and child nodes)
                 'added cast because it was confusing overloaded call
-                getRows = GetProgramsAdapter().GetRowsByUsersID_WorkoutsID(New Integer?(myName), GetUserTree().ActiveNode.Parent.DataKey)
+                getRows = GetProgramsAdapter().GetRowsByUsersID_WorkoutsID(GetUserTree().ActiveNode.Parent.DataKey, New Integer?(myName))
 
                 If getRows.Rows.Count <> 0 Then
 

@@ -125,8 +125,8 @@ Public Class DataTests
         Adapter(Of UsersTableAdapter)().FillBy1(users)
         Assert.Equal(2, users.Rows.Count)
         Assert.Equal(2, programs.GetRowsByWorkoutsID(workout.WorkoutsID).Rows.Count)
-        Assert.Equal(other.UsersID, CType(OnlyRow(programs.GetRowsByUsersID_WorkoutsID(workout.WorkoutsID, other.UsersID)), CurveDBDataSet.RefUsersProgramsRow).UsersID)
-        Assert.Empty(programs.GetRowsByUsersID_WorkoutsID(workout.WorkoutsID + 1, other.UsersID))
+        Assert.Equal(other.UsersID, CType(OnlyRow(programs.GetRowsByUsersID_WorkoutsID(other.UsersID, workout.WorkoutsID)), CurveDBDataSet.RefUsersProgramsRow).UsersID)
+        Assert.Empty(programs.GetRowsByUsersID_WorkoutsID(other.UsersID, workout.WorkoutsID + 1))
     End Sub
 
     <Fact>
