@@ -42,12 +42,12 @@ Partial Public Class frmCurve
             If e Is Nothing Then
                 Exit Sub
             End If
-            ' _isTimeBased is False only for the program type "Time"; every other type sets it
-            ' True and plots against the time axis.
+            ' _isTimeBased is True only for the program type "Time", which plots against the time
+            ' axis; every other type plots against distance.
             If e.ProgramType = "Time" Then
-                _isTimeBased = False
-            Else
                 _isTimeBased = True
+            Else
+                _isTimeBased = False
             End If
             db = LoadProgramView(e.WorkoutsID)
             If db Is Nothing Then
@@ -67,10 +67,10 @@ Partial Public Class frmCurve
                 dr = db(v).Row
                 ' Format rounds to a whole number and the string converts back to Double, so 12.6
                 ' is stored as 13.
-                PrimaryValues(v) = Format(dr("sngDistance"), "##")
+                PrimaryValues(v) = Format(dr("lngTime"), "##")
                 ' Kept to two decimals, so 65.456 is stored as 65.46.
-                LabelValues(v) = Format(dr("lngTime"), "####.00")
-                RawValues(v) = Format(CType(dr("sngWork"), Single), "###.####")
+                LabelValues(v) = Format(dr("sngSpeed"), "####.00")
+                RawValues(v) = Format(CType(dr("sngDistance"), Single), "###.####")
                 Labels(v) = dr("Intrcn")
                 stageNumbers(v) = v + 1
             Next
@@ -102,8 +102,8 @@ Partial Public Class frmCurve
             v = 0
             _totalSamples = 0
             Do Until v - 1 >= UBound(RawValues)
-                ' The running work total is rounded to four decimals at every step, not only at
-                ' the end.
+                ' The running distance total is rounded to four decimals at every step, not only
+                ' at the end.
                 _totalSamples = Format(_totalSamples + RawValues(v), "###.####")
                 v = v + 1
             Loop
@@ -144,6 +144,7 @@ Partial Public Class frmCurve
             End If
             dr = db(v).Row
             timeValues(v) = Format(dr("lngTime"), "####.00")
+            distanceValues(v) = Format(dr("sngDistance"), "####.00")
             ' At the top of each pass v is even and k is the stage index. Each pass fills index v
             ' and v + 1, so v grows by 2 and k by 1.
             For Each rw In db
@@ -160,6 +161,7 @@ Partial Public Class frmCurve
                             distanceAxis(v) = distanceAxis(v - 1)
                         End If
                         timeValues(v) = Format(rw("lngTime"), "####.00")
+                        distanceValues(v) = Format(rw("sngDistance"), "####.00")
                         pointStages(v) = k + 1
                     Else
                         If _isTimeBased = True Then
@@ -181,6 +183,7 @@ Partial Public Class frmCurve
                     distanceAxis(v) = CumulativeDistance(k + 1)
                 End If
                 timeValues(v) = Format(rw("lngTime"), "####.00")
+                distanceValues(v) = Format(rw("sngDistance"), "####.00")
                 pointStages(v) = k + 1
                 v = v + 1
 
