@@ -152,7 +152,7 @@ Partial Public Class frmCurve
             End If
 
             'Checks current unit settings are consistent with saved curve unit
-            If ThisResult.SampPerSecUnit > _
+            If ThisResult.SampPerSecUnit <> _
                 nudSampPerSec.Value Or _
                 ThisResult.DistanceUnits <> cbDistance.Text Or _
                 ThisResult.SpeedUnits <> cbSpeed.Text Or _
@@ -164,9 +164,8 @@ Partial Public Class frmCurve
                 'change current unit to match with saved curve unit.
 
                 ConvertUnitExForm.txtCurSR.Text = nudSampPerSec.Value
-                ' The dialog opens only when the saved sample rate is higher than the current
-                ' one or any unit text differs exactly; a lower saved rate passes without a
-                ' prompt.
+                ' The dialog opens when the saved sample rate or any unit text differs from the
+                ' current one.
                 ConvertUnitExForm.txtCurD.Text = cbDistance.Text
                 ConvertUnitExForm.txtCurS.Text = cbSpeed.Text
                 ConvertUnitExForm.txtCurW.Text = cbWork.Text

@@ -273,10 +273,10 @@ Partial Public Class frmCurve
     ''' Browse filesystem for folder.
     ''' </summary>
     Private Sub BrowseFolder(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs)
-        Me.FolderDialog.ShowDialog()
-        ' ShowDialog's result isn't checked, so on cancel the editor receives whatever
-        ' SelectedPath already holds.
-        CType(SearchTextEditor, TextEditorControlBase).Text = FolderDialog.SelectedPath
+        ' A cancelled dialog leaves the editor as it was.
+        If Me.FolderDialog.ShowDialog() = DialogResult.OK Then
+            CType(SearchTextEditor, TextEditorControlBase).Text = FolderDialog.SelectedPath
+        End If
     End Sub
 
     ''' <summary>
@@ -702,7 +702,7 @@ Partial Public Class frmCurve
         Dim returnValue As Single
 
         ' Every unit except the one tested is multiplied by 4.448, so 10 gives 44.48.
-        If (UnitSettings.Units_Pace = StringTable.Lookup(-1736384759)) Then
+        If (UnitSettings.Units_Weight = StringTable.Lookup(-1736384759)) Then
             returnValue = value
         Else
             returnValue = CSng(value * 4.448)
