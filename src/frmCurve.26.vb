@@ -66,65 +66,72 @@ Partial Public Class frmCurve
             ReDim aryfCurveTargetSpeed(m_dtLoadCurveFromResults.Rows.Count - 1)
 
 
-            ' All four series are cleared together so points from an earlier result never mix with
-            ' the new one.
-            If tchtResults.Series(0).Count <> 0 Then
-                tchtResults.Series(0).Clear()
-                tchtResults.Series(1).Clear()
-                tchtResults.Series(2).Clear()
-                tchtResults.Series(3).Clear()
-            End If
+            ' The chart and the switches belong to the UI thread, so they are used there.
+            Me.Invoke(New MethodInvoker(
+                Sub()
+                    ' All four series are cleared together so points from an earlier result never
+                    ' mix with the new one.
+                    If tchtResults.Series(0).Count <> 0 Then
+                        tchtResults.Series(0).Clear()
+                        tchtResults.Series(1).Clear()
+                        tchtResults.Series(2).Clear()
+                        tchtResults.Series(3).Clear()
+                    End If
 
 
-            For i As Integer = 0 To m_dtLoadCurveFromResults.Rows.Count - 1
-                drDescriptionRow = m_dtLoadCurveFromResults.DefaultView.Item(i).Row
+                    For i As Integer = 0 To m_dtLoadCurveFromResults.Rows.Count - 1
+                        drDescriptionRow = m_dtLoadCurveFromResults.DefaultView.Item(i).Row
 
-                ' 0.01666 is close to 1/60, so a Time of 120 plots at 1.9992.
-                aryfSampleTime(i) = drDescriptionRow.Time() * 0.01666
-                ' Format returns a String, which is converted back to Double on assignment. The
-                ' plotted distance therefore carries only the precision of the format pattern.
-                aryfCurveDistance(i) = Format(drDescriptionRow.Distance, StringTable.Lookup(-1736386991))
-                aryfCurveSpeed(i) = drDescriptionRow.Speed()
-                aryfCurveHR(i) = drDescriptionRow.HeartRate()
-                aryfCurveTargetSpeed(i) = drDescriptionRow.TargetSpeed()
-            Next
-            ' Resets any zoom so the axes fit the new points rather than the last zoomed range.
-            tchtResults.Page.Chart.Zoom.Undo()
-
-
-            tchtResults.Series(0).Add(aryfSampleTime, aryfCurveDistance)
-            tchtResults.Series(1).Add(aryfSampleTime, aryfCurveSpeed)
-            tchtResults.Series(2).Add(aryfSampleTime, aryfCurveHR)
-            tchtResults.Series(3).Add(aryfSampleTime, aryfCurveTargetSpeed)
-            ' Series 0 is distance, 1 speed, 2 heart rate and 3 target speed. Each is shown or
-            ' hidden by its own menu item or check editor, whatever the editor names suggest.
-            If chkDistanceRep.Checked = False Then
-                tchtResults.Series(0).Visible = False
-            Else
-                tchtResults.Series(0).Visible = True
-            End If
+                        ' 0.01666 is close to 1/60, so a Time of 120 plots at 1.9992.
+                        aryfSampleTime(i) = drDescriptionRow.Time() * 0.01666
+                        ' Format returns a String, which is converted back to Double on assignment.
+                        ' The plotted distance therefore carries only the precision of the format
+                        ' pattern.
+                        aryfCurveDistance(i) = Format(drDescriptionRow.Distance, StringTable.Lookup(-1736386991))
+                        aryfCurveSpeed(i) = drDescriptionRow.Speed()
+                        aryfCurveHR(i) = drDescriptionRow.HeartRate()
+                        aryfCurveTargetSpeed(i) = drDescriptionRow.TargetSpeed()
+                    Next
+                    ' Resets any zoom so the axes fit the new points rather than the last zoomed
+                    ' range.
+                    tchtResults.Page.Chart.Zoom.Undo()
 
 
-            If FourthCheckEditor.Checked = False Then
-                tchtResults.Series(1).Visible = False
-            Else
-                tchtResults.Series(1).Visible = True
-            End If
+                    tchtResults.Series(0).Add(aryfSampleTime, aryfCurveDistance)
+                    tchtResults.Series(1).Add(aryfSampleTime, aryfCurveSpeed)
+                    tchtResults.Series(2).Add(aryfSampleTime, aryfCurveHR)
+                    tchtResults.Series(3).Add(aryfSampleTime, aryfCurveTargetSpeed)
+                    ' Series 0 is distance, 1 speed, 2 heart rate and 3 target speed. Each is shown
+                    ' or hidden by its own menu item or check editor, whatever the editor names
+                    ' suggest.
+                    If chkDistanceRep.Checked = False Then
+                        tchtResults.Series(0).Visible = False
+                    Else
+                        tchtResults.Series(0).Visible = True
+                    End If
 
 
-            If SecondCheckEditor.Checked = False Then
-                tchtResults.Series(2).Visible = False
-            Else
-                tchtResults.Series(2).Visible = True
-            End If
+                    If FourthCheckEditor.Checked = False Then
+                        tchtResults.Series(1).Visible = False
+                    Else
+                        tchtResults.Series(1).Visible = True
+                    End If
 
-            If FirstCheckEditor.Checked = False Then
-                tchtResults.Series(3).Visible = False
-            Else
-                tchtResults.Series(3).Visible = True
-            End If
 
-            tchtResults.Refresh()
+                    If SecondCheckEditor.Checked = False Then
+                        tchtResults.Series(2).Visible = False
+                    Else
+                        tchtResults.Series(2).Visible = True
+                    End If
+
+                    If FirstCheckEditor.Checked = False Then
+                        tchtResults.Series(3).Visible = False
+                    Else
+                        tchtResults.Series(3).Visible = True
+                    End If
+
+                    tchtResults.Refresh()
+                End Sub))
 
             ' With no matching results row the chart is still drawn, but no statistics are stored.
             If TTMdb.GetUserGroupsTable().FindByResultID(e.Argument.ToString()) Is Nothing Then
@@ -200,9 +207,9 @@ Partial Public Class frmCurve
 
             Dim nResultToLoadFrom As Integer = CInt(e.Argument)
 
-            ' Runs first so the peak and average fields of the results row are recalculated and
-            ' saved before the file header reads them.
-            LoadChartSeries(nResultToLoadFrom)
+            ' Runs first, on the UI thread that owns the chart, so the peak and average fields of
+            ' the results row are recalculated and saved before the file header reads them.
+            Me.Invoke(New MethodInvoker(Sub() LoadChartSeries(nResultToLoadFrom)))
 
 
             Dim drResult As CurveDBDataSet.ResultsRow
@@ -461,14 +468,13 @@ Partial Public Class frmCurve
                 TTMdb.GetUserGroupsTable().AcceptChanges()
 
                 DataResultsTableAdapter.Update(_activeDataRow)
-                ' Whether the copy succeeds or fails, the pending table is replaced by an empty
-                ' one, so the same rows are never sent twice. The inner Catch does not log.
+                ' Once the copy succeeds, the pending table is replaced by an empty one, so the
+                ' same rows are never sent twice. A failed copy is logged and keeps the rows.
                 _activeDataRow = Nothing
                 _activeDataRow = New CurveDBDataSet.DataResultsDataTable
 
             Catch ex As Exception
-                _activeDataRow = Nothing
-                _activeDataRow = New CurveDBDataSet.DataResultsDataTable
+                _errorLogger.LogError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
             End Try
 
 
