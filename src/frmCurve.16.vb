@@ -345,7 +345,7 @@ Partial Public Class frmCurve
             ' This acts on whatever node is active, so the user's node must be selected before the
             ' call. With no active node the error is logged and nothing changes.
             cnod.Text = e.LastName & NameLookup.Lookup(-1736389832) & e.FirstName
-            cnod.Key = e.LastName & NameLookup.Lookup(-1736379821) & e.FirstName
+            cnod.Key = e.LastName & NameLookup.Lookup(-1736389832) & e.FirstName
             cnod.DataKey = e.UsersID
 
             GetUsersTree().ActiveNode = cnod

@@ -342,7 +342,7 @@ Partial Public Class frmCurve
             For Each lis In lit
                 ' 26.822 converts miles per hour to metres per minute, so 6 mph gives 160.93.
                 cev = ConfigureUnitsSpeedToMilesPerHrFrom(CType(lis.SubItems(2).Text, Single)) * 26.822
-                If CDbl(lis.SubItems(2).Text) >= ConfigureUnitsSpeedToMilesPerHrFrom(5) Then
+                If ConfigureUnitsSpeedToMilesPerHrFrom(CType(lis.SubItems(2).Text, Single)) >= 5 Then
                     ' The upper branch uses 0.2 per metre/minute plus a grade term of 0.15 × 0.9.
                     ' The lower branch uses 0.1 and 0.15 × 1.8. Dividing by 3.5 gives the result
                     ' in multiples of 3.5.

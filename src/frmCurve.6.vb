@@ -16,7 +16,7 @@ Partial Public Class frmCurve
 
       'This code is spuriously called to speed program loading
 
-      My.Forms.frmCurve.CreateGraphics()
+      My.Forms.frmCurve.CreateGraphics().Dispose()
 
       _activeDataRow = New CurveDBDataSet.DataResultsDataTable
 

@@ -411,10 +411,11 @@ Partial Public Class frmCurve
 				Exit Sub
 			End If
 			If e.Button = MouseButtons.Right Then
-				' Label edit is turned off first so the synthetic left press below does not start
+				' Label edit is turned off first so the synthetic left click below does not start
 				' a label edit. EnableLevel2LabelEdit turns it back on.
 				ultraTreeEquip.NodeLevelOverrides(2).LabelEdit = DefaultableBoolean.False
 				mouse_event(2, 0, 0, 0, 0)
+				mouse_event(4, 0, 0, 0, 0)
 			End If
 
 		Catch ex As Exception
@@ -434,9 +435,10 @@ Partial Public Class frmCurve
 		Try
 			If e.Button = MouseButtons.Right Then
 				' Same pattern as HandleTreeMouseDown: level-1 label edit is turned off before the
-				' synthetic left press.
+				' synthetic left click.
 				GetNavigationTree.NodeLevelOverrides(1).LabelEdit = DefaultableBoolean.False
 				mouse_event(2, 0, 0, 0, 0)
+				mouse_event(4, 0, 0, 0, 0)
 			End If
 
 		Catch ex As Exception

@@ -581,12 +581,12 @@ Partial Public Class frmCurve
     End Function
 
     ''' <summary>Not called; changes no menu.</summary>
-    Private Shared Function DeleteMenu(ByVal hMenu As Long, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+    Private Shared Function DeleteMenu(ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
         Return 0
     End Function
 
     ''' <summary>Not called; returns no menu.</summary>
-    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Long) As Long
-        Return 0
+    Private Shared Function GetSystemMenu(ByVal hWnd As IntPtr, ByVal bRevert As Boolean) As IntPtr
+        Return IntPtr.Zero
     End Function
 End Class

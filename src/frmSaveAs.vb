@@ -142,14 +142,14 @@ Public Class frmSaveAs
 
     Private Sub WorkoutsDataGridView_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles WorkoutsDataGridView.RowEnter
 
-        ' With no selected row, or a DBNull cell that CType cannot turn into a String, the error
-        ' is skipped and the remaining fields stay blank.
+        ' The row entered is not selected yet, so it is taken by its index. A DBNull cell that
+        ' CType cannot turn into a String skips the error and leaves the remaining fields blank.
         On Error Resume Next
         Me.WorkoutNameTextBox.Text = String.Empty
         Me.txtFobKey.Text = String.Empty
         Me.DescriptionTextBox.Text = String.Empty
         Dim rw As System.Windows.Forms.DataGridViewRow
-        rw = Me.WorkoutsDataGridView.SelectedRows.Item(0)
+        rw = Me.WorkoutsDataGridView.Rows(e.RowIndex)
         Me.WorkoutNameTextBox.Text = CType(rw.Cells(0).Value, String)
         Me.txtFobKey.Text = CType(rw.Cells(1).Value, String)
         Me.DescriptionTextBox.Text = CType(rw.Cells(2).Value, String)
