@@ -193,9 +193,9 @@ Partial Public Class frmCurve
                 Me.Units.Value = Me.UnitValueTextBox.Text
                 Me.Units.Title = Me.UnitTitleTextBox.Text
                 Me.Units.Path = Me.UnitPathTextBox.Text
-                Me.Units.Comment = Me.SizingNumericEditor.Text
 
                 Me.SizingNumericEditor.Value = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395926), String.Empty)
+                Me.Units.Comment = Me.SizingNumericEditor.Text
 
 
                 Me.HeaderPathEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394981), String.Empty)

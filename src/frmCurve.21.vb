@@ -183,7 +183,7 @@ Partial Public Class frmCurve
          'commits changes
          StageBindingSource().EndEdit()
          ' Constraints are off only while the stages are written and accepted. If Update throws,
-         ' the Catch does not set the flag back, so it stays False.
+         ' the Catch sets the flag back.
          Curvedataset().EnforceConstraints = False
          StagesTableAdapter().Update(Curvedataset().GetProgramOptionsTable())
 
@@ -213,6 +213,7 @@ Partial Public Class frmCurve
          ' already sent by an adapter Update and accepted stay in the database.
          _errorLogger.LogError(ex.Message, ex.StackTrace, "SaveProgram")
          Curvedataset().RejectChanges()
+         Curvedataset().EnforceConstraints = True
          MsgBox("SaveProgram " & ex.TargetSite.ToString)
       End Try
    End Sub
@@ -324,6 +325,7 @@ Partial Public Class frmCurve
                _errorLogger.LogError(ex.Message, ex.StackTrace, "SaveProgram")
                MsgBox("SaveProgram " & ex.TargetSite.ToString)
                Curvedataset().RejectChanges()
+               Curvedataset().EnforceConstraints = True
             End Try
          End If
       Catch

@@ -148,6 +148,8 @@ Partial Public Class frmCurve
 			g1.ReleaseHdc(dc1)
 			' Both HDCs must be released before either Graphics object is used again.
 			memoryImage.ReleaseHdc(dc2)
+			g1.Dispose()
+			memoryImage.Dispose()
 
 		Catch ex As Exception
 			_errorLogger.WriteToErrorLog(ex.Message, ex.StackTrace, "Error")

@@ -313,6 +313,8 @@ Partial Public Class frmCurve
         Try
             Dim tmpNode As UltraTreeNode = Me.GetNavigationTree.ActiveNode
 
+            If tmpNode Is Nothing Then Exit Sub
+
             Select Case tmpNode.Level
                 Case 0
                     Me.uRibbon.SetContextMenuUltra(CType(Me.GetNavigationTree, Component), NameLookup.Lookup(-1736390017))
