@@ -50,11 +50,14 @@ Public Class UserJobsTests
         Return nodes.Cast(Of UltraTreeNode).Where(Function(n) n.Visible).Select(Function(n) n.Text).ToArray()
     End Function
 
-    ''' <summary>The key-fob reader types ";", the id, Shift and "?" into whatever window is active.</summary>
-    Private Shared Sub SwipeFob(curve As frmCurve, id As Integer)
-        Dim keys As New List(Of Keys) From {Windows.Forms.Keys.OemSemicolon}
-        keys.AddRange(id.ToString().Select(Function(digit) CType(Windows.Forms.Keys.D0 + AscW(digit) - AscW("0"c), Keys)))
-        keys.AddRange({Windows.Forms.Keys.ShiftKey, Windows.Forms.Keys.OemQuestion})
+    ''' <summary>The key-fob reader types ";", the id, Shift and "?" into whatever window is active, once for each fob swiped.</summary>
+    Private Shared Sub SwipeFob(curve As frmCurve, ParamArray ids As Integer())
+        Dim keys As New List(Of Keys)
+        For Each id In ids
+            keys.Add(Windows.Forms.Keys.OemSemicolon)
+            keys.AddRange(id.ToString().Select(Function(digit) CType(Windows.Forms.Keys.D0 + AscW(digit) - AscW("0"c), Keys)))
+            keys.AddRange({Windows.Forms.Keys.ShiftKey, Windows.Forms.Keys.OemQuestion})
+        Next
         For Each key In keys
             Dim keyDown = Message.Create(curve.Handle, &H100, New IntPtr(CInt(key)), IntPtr.Zero)
             curve.kbHook.PreFilterMessage(keyDown)
@@ -75,7 +78,7 @@ Public Class UserJobsTests
     <Fact>
     Public Sub KeyFobLogsInItsUserAndLogOutClearsTheSession()
         Using program As New RunningProgram()
-            AddUser(program, "Bob", "Brown")
+            Dim bob = AddUser(program, "Bob", "Brown")
             Dim user = AddUser(program, "Ann", "Lee")
             Dim loggedIn As String = Nothing
             program.Run(
@@ -90,6 +93,10 @@ Public Class UserJobsTests
                     ClickUsersItem(curve, LogOutItem)
                     Assert.Equal(0, curve.LoggedInUser)
                     Assert.Equal(c.frmCurveControlLogicConst10, curve.StatusBar.Panels(0).Text)
+
+                    ' A second swipe while the first is still being handled is dropped.
+                    SwipeFob(curve, bob.UsersID, user.UsersID)
+                    Assert.Equal(bob.UsersID, curve.LoggedInUser)
                 End Sub)
             ' The log-in time is stored with the user, for the next start.
             Assert.Equal(loggedIn, StoredUsers(program).Single(Function(u) u.UsersID = user.UsersID).LastLoggedIn)
