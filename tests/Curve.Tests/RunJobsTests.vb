@@ -46,6 +46,12 @@ Public Class RunJobsTests
                     Assert.Equal("km", shownSaved)
                     Assert.Equal(8D, CDec(curve.txtDataColRate.Value))
                     Assert.Equal({"km", "km/h", "kcal", "kg"}, {curve.cboDistance.Text, curve.cboSpeed.Text, curve.cboWork.Text, curve.cboWeight.Text})
+
+                    ' A saved sample rate below the current one asks too.
+                    curve.txtDataColRate.Value = 10
+                    Dim answeredBefore = program.Answered.Count
+                    curve.fileToolbarsManager.OnToolClick(New ToolClickEventArgs(curve.fileToolbarsManager.Tools("Run")))
+                    Assert.Contains(unitCheck.GetType().Name, program.Answered.Skip(answeredBefore))
                 End Sub)
         End Using
     End Sub
