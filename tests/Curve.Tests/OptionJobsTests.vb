@@ -188,8 +188,7 @@ Public Class OptionJobsTests
     <Fact>
     Public Sub LeavingOptionsStoresTheReportRowAndGroupModeShowsTheGroupNode()
         Using program As New RunningProgram()
-            ' A registry that holds no database choice yet stores it at the first leave and closes.
-            program.Run(Sub(curve) curve.GetMainTab().Tabs(c.cfTab1).Selected = True)
+            program.StoreDatabaseChoice()
             Dim shown As New List(Of Boolean)
             program.Run(
                 Sub(curve)

@@ -28,6 +28,8 @@ Public Class RunJobsTests
             result.WeightUnits = "kg"
             data.GetUserGroupsTable().AddResultsRow(result)
             program.Adapter(Of ResultsTableAdapter)().Update(data.GetUserGroupsTable())
+            ' The unit check's OK saves the settings: the choice stored first keeps the window open.
+            program.StoreDatabaseChoice()
 
             Dim shownSaved As String = Nothing
             program.Run(

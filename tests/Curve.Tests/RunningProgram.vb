@@ -48,6 +48,12 @@ Public Class RunningProgram
         Return curve.GetUsersTree().Nodes.Cast(Of Infragistics.Win.UltraWinTree.UltraTreeNode)().Where(Function(n) n.Visible).ElementAt(index)
     End Function
 
+    ''' <summary>Runs the program once through the options tab: on a registry that holds no database
+    ''' choice yet, the program stores it there and closes for a restart.</summary>
+    Public Sub StoreDatabaseChoice()
+        Run(Sub(curve) curve.GetMainTab().Tabs(c.cfTab1).Selected = True)
+    End Sub
+
     ''' <summary>Runs the program until steps are done; returns the main window it ran.</summary>
     Public Function Run(ByVal steps As Action(Of frmCurve)) As frmCurve
         Dim mainForm As frmCurve = Nothing
