@@ -54,7 +54,7 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 34: choosing the server database opens its fields; leaving the options tab with a new
+    ' Choosing the server database opens its fields; leaving the options tab with a new
     ' server stores it, the password for this user alone, and closes the program for a restart.
     <Fact>
     Public Sub ChangedDatabaseSettingsAreStoredAndRestartTheProgram()
@@ -91,7 +91,7 @@ Public Class OptionJobsTests
         End Try
     End Sub
 
-    ' Job 35: the auto-save switch names its state; a manual end condition opens its field.
+    ' The auto-save switch names its state; a manual end condition opens its field.
     <Fact>
     Public Sub RunSwitchesShowTheirState()
         Using program As New RunningProgram()
@@ -112,7 +112,7 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 36: the workout properties and points tools open their dialogs.
+    ' The workout properties and points tools open their dialogs.
     <Fact>
     Public Sub ToolsOpenTheWorkoutPropertiesAndPointsDialogs()
         Using program As New RunningProgram()
@@ -236,7 +236,7 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 39: a navigation group selects its tab and status panels; the close button hides the tab.
+    ' A navigation group selects its tab and status panels; the close button hides the tab.
     <Fact>
     Public Sub NavigationGroupsSelectTabsAndTheCloseButtonHidesOne()
         Using program As New RunningProgram()
@@ -260,7 +260,7 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 41: F5 typed on the reports tab exports the report chart with the chosen series.
+    ' F5 typed on the reports tab exports the report chart with the chosen series.
     <Fact>
     Public Sub F5OnTheReportsTabExportsTheChosenSeries()
         Using program As New RunningProgram()
@@ -279,7 +279,7 @@ Public Class OptionJobsTests
         End Using
     End Sub
 
-    ' Job 42: the close, once confirmed, saves the layout and switches and ends the program; a
+    ' The close, once confirmed, saves the layout and switches and ends the program; a
     ' close answered No leaves a run without a device going.
     <Fact>
     Public Sub ConfirmedCloseSavesTheSwitchesAndEnds()
