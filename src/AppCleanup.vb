@@ -1,4 +1,4 @@
-''' <summary>The last step of closing the main form (frmCurve.5 HandleFormClosing).</summary>
+''' <summary>The last step of closing the main form (frmCurve.ClosingAndKeys HandleFormClosing).</summary>
 Public Module AppCleanup
     ''' <summary>Stops a sound still looping in the background (the alarm and alert sounds loop).</summary>
     Public Sub Release()
@@ -13,7 +13,7 @@ Namespace DataSets
         IncludeUser = 1
     End Enum
 
-    ''' <summary>Offers the names this machine is known by, for the server-name editor (frmCurve.28).</summary>
+    ''' <summary>Offers the names this machine is known by, for the server-name editor (frmCurve.Structures).</summary>
     Public NotInheritable Class Identities
         ''' <summary>The machine name, or the user's name at the machine with IncludeUser.</summary>
         Public Shared Function IdentitiesSelection(ByVal options As User) As String

@@ -1,8 +1,8 @@
 ''' <summary>
-''' The keys, names and formats frmCurve.9 compares with. A key that other parts reach through the
+''' The keys, names and formats frmCurve.TabsAndLogin compares with. A key that other parts reach through the
 ''' string table is StringTable.Lookup of the same id, so the controls that carry it match both:
-''' main tabs and their explorer groups (the order of HandleGroupChanged in frmCurve.7), the
-''' progress panel (frmCurve.10/24), the manual workout tab (frmCurve.8's SelectFirstTab) and the
+''' main tabs and their explorer groups (the order of HandleGroupChanged in frmCurve.Navigation), the
+''' progress panel (frmCurve.RunSetup and frmCurve.RunProgress), the manual workout tab (frmCurve.NodeDetails's SelectFirstTab) and the
 ''' Users name columns. Keys only this part uses carry their own name as text; the controls that
 ''' InitializeComponent makes give the same key.
 ''' </summary>
@@ -48,7 +48,7 @@ Public Module c
     ''' <summary>The Users view sort: last-name column, then first-name column (FindRows order).</summary>
     Public ReadOnly dsColeName As String = StringTable.Lookup(-1736419638) & ", " & StringTable.Lookup(-1736419641)
 
-    ''' <summary>The date format the other parts write (ModifyDate in frmCurve.21).</summary>
+    ''' <summary>The date format the other parts write (ModifyDate in frmCurve.ProgramSave).</summary>
     Public Const frmCurveControlSettingsByNameFormat19 As String = "dd/MMM/yy HH:mm:ss"
 End Module
 

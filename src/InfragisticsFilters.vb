@@ -45,7 +45,7 @@ Public Class TreeDrawFilter
 End Class
 
 ''' <summary>
-''' The navigation bar's creation filter (frmCurve.6). The bar makes its own header, item and
+''' The navigation bar's creation filter (frmCurve.LoadAndTools). The bar makes its own header, item and
 ''' overflow elements; the filter leaves them as made.
 ''' </summary>
 Public Class ExplorerBarCreationFilter

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The database checks frmCurve.6 runs at load, answered from the program's database: the SQLite
+''' The database checks frmCurve.LoadAndTools runs at load, answered from the program's database: the SQLite
 ''' file that the adapters open (TableAdapters.vb), read through a Users adapter.
 ''' </summary>
 Public Module clsCurve

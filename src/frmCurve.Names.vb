@@ -393,7 +393,7 @@ Partial Public Class frmCurve
     Friend Sub AddNewNode(ByVal tree As Infragistics.Win.UltraWinTree.UltraTree)
         OpenWorkoutNode(tree)
     End Sub
-    ' Part 27 reads the unit names through the type; they are the fields of the form's Units.
+    ' frmCurve.UnitConversion reads the unit names through the type; they are the fields of the form's Units.
     Partial Structure UnitSettings
         Friend Shared Function Units_Distance() As String
             Return My.Forms.frmCurve.Units.Value

@@ -1,19 +1,19 @@
 Partial Public Class frmCurve
 
-    ' The command characters sent to the encoder ("rp") port in frmCurve.9. The device's command
+    ' The command characters sent to the encoder ("rp") port in frmCurve.TabsAndLogin. The device's command
     ' codes are not in the sources: these are placeholders, distinct from each other and from the
-    ' codes sent elsewhere (13 and 81 in frmCurve.6).
+    ' codes sent elsewhere (13 and 81 in frmCurve.LoadAndTools).
     Private Const COMMAND_CT As Integer = 67
     Private Const COMMAND_BL As Integer = 66
     Private Const COMMAND_MV As Integer = 86
     Private Const COMMAND_LM As Integer = 76
     Private Const COMMAND_RM As Integer = 82
 
-    ''' <summary>The preview of the captured graphs page (frmCurve.7).</summary>
+    ''' <summary>The preview of the captured graphs page (frmCurve.Navigation).</summary>
     Friend PrintPreviewDialogFD As New PrintPreviewDialog()
 
     ' The parts of the form that DisableControls locks for a run and EnableControls frees again
-    ' (frmCurve.10): the users tree and the pages other than the running program's.
+    ' (frmCurve.RunSetup): the users tree and the pages other than the running program's.
     Friend Function GetTestLogManager() As Control
         Return treeUserTree
     End Function
@@ -56,8 +56,8 @@ Partial Public Class frmCurve
         _currentResult = Nothing
     End Sub
 
-    ' The layout code of frmCurve.13/14 saves and loads settings of another program, and
-    ' frmCurve.28 moves a panel of it; none has a place in Curve's window. Each is held by a
+    ' The layout code of frmCurve.RegistryDefaults and frmCurve.RegistryLoad saves and loads settings of another program, and
+    ' frmCurve.Structures moves a panel of it; none has a place in Curve's window. Each is held by a
     ' control that is not shown, so the values still go to and come from the registry.
     Private ReadOnly _generalLocationEditor As New TextBox()
     Private ReadOnly _engineLocationEditor As New TextBox()
