@@ -15,11 +15,11 @@ Partial Public NotInheritable Class CurveDBDataSet
     
     Private _refUsersProgramsTable As RefUsersProgramsDataTable
     
-    Private _settingsTable As ReportsDataTable
+    Private _reportsTable As ReportsDataTable
     
-    Private _userGroupsTable As ResultsDataTable
+    Private _resultsTable As ResultsDataTable
     
-    Private _programOptionsTable As StagesDataTable
+    Private _stagesTable As StagesDataTable
     
     Private _usersTable As UsersDataTable
     
@@ -110,16 +110,16 @@ Partial Public NotInheritable Class CurveDBDataSet
         Return Me._refUsersProgramsTable
     End Function
     
-    Public Function GetSettingsTable() As ReportsDataTable
-        Return Me._settingsTable
+    Public Function GetReportsTable() As ReportsDataTable
+        Return Me._reportsTable
     End Function
     
-    Public Function GetUserGroupsTable() As ResultsDataTable
-        Return Me._userGroupsTable
+    Public Function GetResultsTable() As ResultsDataTable
+        Return Me._resultsTable
     End Function
     
-    Public Function GetProgramOptionsTable() As StagesDataTable
-        Return Me._programOptionsTable
+    Public Function GetStagesTable() As StagesDataTable
+        Return Me._stagesTable
     End Function
     
     Public Function GetUsersTable() As UsersDataTable
@@ -246,22 +246,22 @@ Partial Public NotInheritable Class CurveDBDataSet
                 Me._refUsersProgramsTable.InitVars
             End If
         End If
-        Me._settingsTable = CType(MyBase.Tables(StringTable.Lookup(-1736412246)),ReportsDataTable)
+        Me._reportsTable = CType(MyBase.Tables(StringTable.Lookup(-1736412246)),ReportsDataTable)
         If (initTable = true) Then
-            If (Not (Me._settingsTable) Is Nothing) Then
-                Me._settingsTable.InitVars
+            If (Not (Me._reportsTable) Is Nothing) Then
+                Me._reportsTable.InitVars
             End If
         End If
-        Me._userGroupsTable = CType(MyBase.Tables(StringTable.Lookup(-1736416738)),ResultsDataTable)
+        Me._resultsTable = CType(MyBase.Tables(StringTable.Lookup(-1736416738)),ResultsDataTable)
         If (initTable = true) Then
-            If (Not (Me._userGroupsTable) Is Nothing) Then
-                Me._userGroupsTable.BindColumns
+            If (Not (Me._resultsTable) Is Nothing) Then
+                Me._resultsTable.BindColumns
             End If
         End If
-        Me._programOptionsTable = CType(MyBase.Tables(StringTable.Lookup(-1736414285)),StagesDataTable)
+        Me._stagesTable = CType(MyBase.Tables(StringTable.Lookup(-1736414285)),StagesDataTable)
         If (initTable = true) Then
-            If (Not (Me._programOptionsTable) Is Nothing) Then
-                Me._programOptionsTable.InitVars
+            If (Not (Me._stagesTable) Is Nothing) Then
+                Me._stagesTable.InitVars
             End If
         End If
         Me._usersTable = CType(MyBase.Tables(StringTable.Lookup(-1736419779)),UsersDataTable)
@@ -298,12 +298,12 @@ Partial Public NotInheritable Class CurveDBDataSet
         Me.SchemaSerializationMode = Global.System.Data.SchemaSerializationMode.IncludeSchema
         Me._refUsersProgramsTable = New RefUsersProgramsDataTable()
         MyBase.Tables.Add(Me._refUsersProgramsTable)
-        Me._settingsTable = New ReportsDataTable()
-        MyBase.Tables.Add(Me._settingsTable)
-        Me._userGroupsTable = New ResultsDataTable()
-        MyBase.Tables.Add(Me._userGroupsTable)
-        Me._programOptionsTable = New StagesDataTable()
-        MyBase.Tables.Add(Me._programOptionsTable)
+        Me._reportsTable = New ReportsDataTable()
+        MyBase.Tables.Add(Me._reportsTable)
+        Me._resultsTable = New ResultsDataTable()
+        MyBase.Tables.Add(Me._resultsTable)
+        Me._stagesTable = New StagesDataTable()
+        MyBase.Tables.Add(Me._stagesTable)
         Me._usersTable = New UsersDataTable()
         MyBase.Tables.Add(Me._usersTable)
         Me._programsTable = New WorkoutsDataTable()
@@ -321,17 +321,17 @@ Partial Public NotInheritable Class CurveDBDataSet
         fkc.AcceptRejectRule = Global.System.Data.AcceptRejectRule.None
         fkc.DeleteRule = Global.System.Data.Rule.Cascade
         fkc.UpdateRule = Global.System.Data.Rule.None
-        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736414298), New Global.System.Data.DataColumn() {Me._usersTable.GetUserIdColumn()}, New Global.System.Data.DataColumn() {Me._userGroupsTable.ResultColumn1()})
-        Me._userGroupsTable.Constraints.Add(fkc)
+        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736414298), New Global.System.Data.DataColumn() {Me._usersTable.GetUserIdColumn()}, New Global.System.Data.DataColumn() {Me._resultsTable.ResultColumn1()})
+        Me._resultsTable.Constraints.Add(fkc)
         fkc.AcceptRejectRule = Global.System.Data.AcceptRejectRule.None
         fkc.DeleteRule = Global.System.Data.Rule.Cascade
         fkc.UpdateRule = Global.System.Data.Rule.None
-        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736419806), New Global.System.Data.DataColumn() {Me._programsTable.GetWorkoutIdColumn()}, New Global.System.Data.DataColumn() {Me._programOptionsTable.GetWorkoutIdColumn()})
-        Me._programOptionsTable.Constraints.Add(fkc)
+        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736419806), New Global.System.Data.DataColumn() {Me._programsTable.GetWorkoutIdColumn()}, New Global.System.Data.DataColumn() {Me._stagesTable.GetWorkoutIdColumn()})
+        Me._stagesTable.Constraints.Add(fkc)
         fkc.AcceptRejectRule = Global.System.Data.AcceptRejectRule.None
         fkc.DeleteRule = Global.System.Data.Rule.Cascade
         fkc.UpdateRule = Global.System.Data.Rule.None
-        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736412653), New Global.System.Data.DataColumn() {Me._userGroupsTable.ResultColumn2()}, New Global.System.Data.DataColumn() {Me._dataResultsTable.GetUserGroupIdColumn()})
+        fkc = New Global.System.Data.ForeignKeyConstraint(StringTable.Lookup(-1736412653), New Global.System.Data.DataColumn() {Me._resultsTable.ResultColumn2()}, New Global.System.Data.DataColumn() {Me._dataResultsTable.GetUserGroupIdColumn()})
         Me._dataResultsTable.Constraints.Add(fkc)
         fkc.AcceptRejectRule = Global.System.Data.AcceptRejectRule.None
         fkc.DeleteRule = Global.System.Data.Rule.Cascade
@@ -340,11 +340,11 @@ Partial Public NotInheritable Class CurveDBDataSet
         Me.GetRelations().Add(Me._usersRefUsersProgramsRelation)
         Me._programsRefUsersProgramsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736412215), New Global.System.Data.DataColumn() {Me._programsTable.GetWorkoutIdColumn()}, New Global.System.Data.DataColumn() {Me._refUsersProgramsTable.GetProgramIdColumn()}, false)
         Me.GetRelations().Add(Me._programsRefUsersProgramsRelation)
-        Me._usersUserGroupsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736414298), New Global.System.Data.DataColumn() {Me._usersTable.GetUserIdColumn()}, New Global.System.Data.DataColumn() {Me._userGroupsTable.ResultColumn1()}, false)
+        Me._usersUserGroupsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736414298), New Global.System.Data.DataColumn() {Me._usersTable.GetUserIdColumn()}, New Global.System.Data.DataColumn() {Me._resultsTable.ResultColumn1()}, false)
         Me.GetRelations().Add(Me._usersUserGroupsRelation)
-        Me._programsProgramOptionsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736419806), New Global.System.Data.DataColumn() {Me._programsTable.GetWorkoutIdColumn()}, New Global.System.Data.DataColumn() {Me._programOptionsTable.GetWorkoutIdColumn()}, false)
+        Me._programsProgramOptionsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736419806), New Global.System.Data.DataColumn() {Me._programsTable.GetWorkoutIdColumn()}, New Global.System.Data.DataColumn() {Me._stagesTable.GetWorkoutIdColumn()}, false)
         Me.GetRelations().Add(Me._programsProgramOptionsRelation)
-        Me._userGroupsDataResultsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736412653), New Global.System.Data.DataColumn() {Me._userGroupsTable.ResultColumn2()}, New Global.System.Data.DataColumn() {Me._dataResultsTable.GetUserGroupIdColumn()}, false)
+        Me._userGroupsDataResultsRelation = New Global.System.Data.DataRelation(StringTable.Lookup(-1736412653), New Global.System.Data.DataColumn() {Me._resultsTable.ResultColumn2()}, New Global.System.Data.DataColumn() {Me._dataResultsTable.GetUserGroupIdColumn()}, false)
         Me.GetRelations().Add(Me._userGroupsDataResultsRelation)
     End Sub
     

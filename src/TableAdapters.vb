@@ -183,7 +183,7 @@ Namespace Global
     End Class
 
     ''' <summary>The adapter of the RefUsersPrograms table: which user has which workout.</summary>
-    Public Class ProgramsTableAdapter
+    Public Class RefUsersProgramsTableAdapter
         Inherits SqliteTableAdapter(Of RefUsersProgramsDataTable)
 
         Public Function GetRowsByWorkoutsID(workoutsId As Integer?) As RefUsersProgramsDataTable
@@ -225,7 +225,7 @@ Namespace Global
         ''' Deletes the stored samples whose result is gone, then clears table (when ClearBeforeFill).
         ''' </summary>
         Public Function FillByClear_Table(table As DataResultsDataTable) As Integer
-            Dim results = New CurveDBDataSet().GetUserGroupsTable()
+            Dim results = New CurveDBDataSet().GetResultsTable()
             Execute("DELETE FROM " & Q(table.TableName) & " WHERE " & Q(table.GetUserGroupIdColumn().ColumnName) & " NOT IN (SELECT " & Q(results.ResultColumn2().ColumnName) & " FROM " & Q(results.TableName) & ")")
             If ClearBeforeFill Then table.Clear()
             Return 0

@@ -247,18 +247,16 @@ Partial Public Class frmCurve
             ' Every table is emptied before any Fill, so the loads start from empty tables instead
             ' of adding to old rows. ProgramOptions and DataResults are cleared but not refilled,
             ' so they stay empty after this call.
-            curveDataSet.GetProgramOptionsTable().Clear()
+            curveDataSet.GetStagesTable().Clear()
             curveDataSet.GetRefUsersProgramsTable().Clear()
             curveDataSet.GetProgramsTable().Clear()
             curveDataSet.GetDataResultsTable().Clear()
-            curveDataSet.GetUserGroupsTable().Clear()
+            curveDataSet.GetResultsTable().Clear()
             curveDataSet.GetUsersTable().Clear()
 
             UsersTableAdapter.Fill(curveDataSet.GetUsersTable())
-            ProgramsTableAdapter.Fill(curveDataSet.GetProgramsTable())
-            ' Results rows are loaded into the table returned by GetUserGroupsTable, which is the
-            ' same table SaveCurrentResult adds to.
-            ResultsTableAdapter.Fill(curveDataSet.GetUserGroupsTable())
+            WorkoutsTableAdapter.Fill(curveDataSet.GetProgramsTable())
+            ResultsTableAdapter.Fill(curveDataSet.GetResultsTable())
             RefUsersProgramsTableAdapter.Fill(curveDataSet.GetRefUsersProgramsTable())
 
         Catch ex As Exception
@@ -277,7 +275,7 @@ Partial Public Class frmCurve
         Try
 
             _currentResult = Nothing
-            _currentResult = curveDataSet.GetUserGroupsTable().NewResultsRow()
+            _currentResult = curveDataSet.GetResultsTable().NewResultsRow()
 
             _currentResult.Description = _workoutDescription
 
@@ -307,14 +305,14 @@ Partial Public Class frmCurve
             _currentResult.WeightUnits = _unitSettings.Extension
             _currentResult.SampPerSecUnit = _unitSettings.Comment
 
-            curveDataSet.GetUserGroupsTable().Rows.Add(_currentResult)
+            curveDataSet.GetResultsTable().Rows.Add(_currentResult)
             ' Pending binding edits are committed first so that Update sends them as well.
             ResultsBindingSource.EndEdit()
 
-            ResultsTableAdapter.Update(curveDataSet.GetUserGroupsTable())
+            ResultsTableAdapter.Update(curveDataSet.GetResultsTable())
 
             ' Rows are marked unchanged so that a later Update does not send them again.
-            curveDataSet.GetUserGroupsTable().AcceptChanges()
+            curveDataSet.GetResultsTable().AcceptChanges()
 
             ' The formatted completion time is the only key used to find the new row's id, so two
             ' saves that format to the same text cannot be told apart here.

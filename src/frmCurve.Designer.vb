@@ -103,7 +103,7 @@ Partial Public Class frmCurve
         Me.CurveDBDataSet = New Curve.CurveDBDataSet()
         Me.DataResultsTableAdapter = New Global.DataResultsTableAdapter()
         Me.RefUsersProgramsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
-        Me.RefUsersProgramsTableAdapter = New Global.ProgramsTableAdapter()
+        Me.RefUsersProgramsTableAdapter = New Global.RefUsersProgramsTableAdapter()
         Me.ReportsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
         Me.ReportsTableAdapter = New Global.ReportsTableAdapter()
         Me.ResultsBindingSource = New System.Windows.Forms.BindingSource(Me._components)
@@ -429,11 +429,11 @@ Partial Public Class frmCurve
         Me.RefUsersProgramsBindingSource.DataSource = Me.CurveDBDataSet
         Me.RefUsersProgramsBindingSource.DataMember = Me.CurveDBDataSet.GetRefUsersProgramsTable().TableName
         Me.ReportsBindingSource.DataSource = Me.CurveDBDataSet
-        Me.ReportsBindingSource.DataMember = Me.CurveDBDataSet.GetSettingsTable().TableName
+        Me.ReportsBindingSource.DataMember = Me.CurveDBDataSet.GetReportsTable().TableName
         Me.ResultsBindingSource.DataSource = Me.CurveDBDataSet
-        Me.ResultsBindingSource.DataMember = Me.CurveDBDataSet.GetUserGroupsTable().TableName
+        Me.ResultsBindingSource.DataMember = Me.CurveDBDataSet.GetResultsTable().TableName
         Me.StagesBindingSource.DataSource = Me.CurveDBDataSet
-        Me.StagesBindingSource.DataMember = Me.CurveDBDataSet.GetProgramOptionsTable().TableName
+        Me.StagesBindingSource.DataMember = Me.CurveDBDataSet.GetStagesTable().TableName
         Me.UsersBindingSource.DataSource = Me.CurveDBDataSet
         Me.UsersBindingSource.DataMember = Me.CurveDBDataSet.GetUsersTable().TableName
         Me.WorkoutsBindingSource.DataSource = Me.CurveDBDataSet

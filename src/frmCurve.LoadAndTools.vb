@@ -126,12 +126,11 @@ Partial Public Class frmCurve
         ResultsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         WorkoutsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
         UsersTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
-        ProgramsTableAdapter.Connection.ConnectionString = MyForceDBConnectionString
 
-        ReportsTableAdapter.Fill(CurveDBDataSet1.GetSettingsTable())
+        ReportsTableAdapter.Fill(CurveDBDataSet1.GetReportsTable())
         UsersTableAdapter.Fill(CurveDBDataSet1.GetUsersTable())
-        ProgramsTableAdapter.Fill(CurveDBDataSet1.GetProgramsTable())
-        ResultsTableAdapter.Fill(CurveDBDataSet1.GetUserGroupsTable())
+        WorkoutsTableAdapter.Fill(CurveDBDataSet1.GetProgramsTable())
+        ResultsTableAdapter.Fill(CurveDBDataSet1.GetResultsTable())
         RefUsersProgramsTableAdapter.Fill(CurveDBDataSet1.GetRefUsersProgramsTable())
 
         PopulateNodes(Nothing)
@@ -350,7 +349,7 @@ Partial Public Class frmCurve
   Private Sub ExportResultToFile()
     Try
       ' If no tree node is active, this throws and the error is only logged.
-      Dim resultsrow As CurveDBDataSet.ResultsRow = CurveDBDataSet1.GetUserGroupsTable().FindByrun(CLng(ResultsTree.ActiveNode.DataKey))
+      Dim resultsrow As CurveDBDataSet.ResultsRow = CurveDBDataSet1.GetResultsTable().FindByrun(CLng(ResultsTree.ActiveNode.DataKey))
 
       If resultsrow Is Nothing Then
         Exit Sub

@@ -368,13 +368,10 @@ Partial Public Class frmCurve
     Friend Function g_CurveDB() As CurveDBDataSet
         Return CurveDBDataSet
     End Function
-    Friend Function ProgramsTableAdapter() As Global.WorkoutsTableAdapter
-        Return WorkoutsTableAdapter
-    End Function
     Friend Function GetUsersTableAdapter() As Global.UsersTableAdapter
         Return UsersTableAdapter
     End Function
-    Friend Function GetProgramsAdapter() As Global.ProgramsTableAdapter
+    Friend Function GetProgramsAdapter() As Global.RefUsersProgramsTableAdapter
         Return RefUsersProgramsTableAdapter
     End Function
     Friend Function m_tdaDataResults() As Global.DataResultsTableAdapter

@@ -144,7 +144,7 @@ Partial Public Class frmCurve
 
             Dim ThisResult As CurveDBDataSet.ResultsRow
             Dim unitAnswer As System.Windows.Forms.DialogResult
-            ThisResult = CurveDBDataSet1.GetUserGroupsTable().FindByResultsID(CLng(UltraTree1.ActiveNode.DataKey))
+            ThisResult = CurveDBDataSet1.GetResultsTable().FindByResultsID(CLng(UltraTree1.ActiveNode.DataKey))
 
             'If result record is null then return false
             If ThisResult Is Nothing Then

@@ -40,7 +40,7 @@ Partial Public Class frmCurve
     ''' code read it) and _curveItems and _splitTimes get an entry for the member.
     ''' </summary>
     Private Sub cloneRcSetting()
-        Dim member As CurveDBDataSet.ResultsRow = GetDataSet().GetUserGroupsTable().NewResultsRow()
+        Dim member As CurveDBDataSet.ResultsRow = GetDataSet().GetResultsTable().NewResultsRow()
         member.ResultsID = LoggedInUserId
         member.UserName = GetUserName()
         member.Weight = GetWeightEditor().Value
@@ -151,7 +151,7 @@ Partial Public Class frmCurve
         End Sub
 
         Private Function FindResult(ByVal key As String) As CurveDBDataSet.ResultsRow
-            For Each row As CurveDBDataSet.ResultsRow In _form.GetDataSet().GetUserGroupsTable().Rows
+            For Each row As CurveDBDataSet.ResultsRow In _form.GetDataSet().GetResultsTable().Rows
                 If row.RowState <> DataRowState.Deleted AndAlso Not row.IsDateTimeCompletedNull() AndAlso row.DateTimeCompleted = key Then Return row
             Next
             Return Nothing

@@ -38,7 +38,7 @@ Partial Public Class frmCurve
 
         Try
             'KurvenItem aus DB holen
-            Dim CurveRow As CurveDBDataSet.ResultsRow = GetDataSet().GetUserGroupsTable().FindByResultID(CLng(CurveID.ToString))
+            Dim CurveRow As CurveDBDataSet.ResultsRow = GetDataSet().GetResultsTable().FindByResultID(CLng(CurveID.ToString))
 
             ' An unknown ID leaves both graphs and labels as they were.
             If CurveRow Is Nothing Then Exit Sub
@@ -338,8 +338,8 @@ Partial Public Class frmCurve
         Try
 
             ' Clearing first keeps rows of a previously loaded program out of the view.
-            GetDataSet().GetProgramOptionsTable().Clear()
-            StagesTableAdapter.FillByProgramID(GetDataSet().GetProgramOptionsTable(), ProgramID)
+            GetDataSet().GetStagesTable().Clear()
+            StagesTableAdapter.FillByProgramID(GetDataSet().GetStagesTable(), ProgramID)
 
             Dim dv As DataView = New DataView(GetDataSet().GetTables()(NameLookup.Lookup(-1736414285)))
             dv.RowFilter = NameLookup.Lookup(-1736393163) & ProgramID

@@ -28,7 +28,7 @@ Partial Public Class frmCurve
       keyRows = keyView.FindRows(New Object() {fobKey})
 
       ' initializers
-      Curvedataset().GetProgramOptionsTable().AcceptChanges()
+      Curvedataset().GetStagesTable().AcceptChanges()
       ' MsgBox returns 6 for Yes and 7 for No. The starting 0 matches neither value, so the update
       ' and exit branches run only after the prompt.
       answer = 0
@@ -53,7 +53,7 @@ Partial Public Class frmCurve
 
          ' sets both read and write permissions to true
          Curvedataset().GetProgramsTable().DefaultView.AllowEdit = True
-         Curvedataset().GetProgramOptionsTable().DefaultView.AllowEdit = True
+         Curvedataset().GetStagesTable().DefaultView.AllowEdit = True
 
          ' checks to see if the workout name already exists
          If nameRows.Length <> 0 Or keyRows.Length <> 0 And fobKey <> String.Empty Then
@@ -96,10 +96,10 @@ Partial Public Class frmCurve
                Curvedataset().GetProgramsTable().AcceptChanges()
 
                ' clears the stages table
-               Curvedataset().GetProgramOptionsTable().Clear()
+               Curvedataset().GetStagesTable().Clear()
 
                ' populates the stages table
-               StagesTableAdapter().Fill(Curvedataset().GetProgramOptionsTable(), workoutRow.WorkoutsID)
+               StagesTableAdapter().Fill(Curvedataset().GetStagesTable(), workoutRow.WorkoutsID)
 
                ' deletes all records in stage after finding right program
                Dim childRows() As DataRow
@@ -115,10 +115,10 @@ Partial Public Class frmCurve
 
                ' commits changes
                StageBindingSource().EndEdit()
-               StagesTableAdapter().Update(Curvedataset().GetProgramOptionsTable())
+               StagesTableAdapter().Update(Curvedataset().GetStagesTable())
 
                ' accepts the changes
-               Curvedataset().GetProgramOptionsTable().AcceptChanges()
+               Curvedataset().GetStagesTable().AcceptChanges()
             End If
             ' leaves if overwrite selected as no (i.e doesn't want to overwrite)
             If answer = 7 Then Exit Sub
@@ -159,7 +159,7 @@ Partial Public Class frmCurve
          For Each listItem In listProgEditor.Items
 
             ' gets a new stages row
-            stageRow = Curvedataset().GetProgramOptionsTable().NewStagesRow
+            stageRow = Curvedataset().GetStagesTable().NewStagesRow
             ' The stage rows need the database id, which is read back by name after the insert.
             ' That lookup assumes the name is unique, and the check above enforces this among
             ' loaded rows.
@@ -173,7 +173,7 @@ Partial Public Class frmCurve
             stageRow.sngSpeed = CSng(listProgEditor.Items.Item(itemIndex).SubItems(2).Text)
             stageRow.sngDistance = CSng(listProgEditor.Items.Item(itemIndex).SubItems(3).Text)
             stageRow.Instruction = listProgEditor.Items.Item(itemIndex).SubItems(4).Text
-            Curvedataset().GetProgramOptionsTable().AddStagesRow(stageRow)
+            Curvedataset().GetStagesTable().AddStagesRow(stageRow)
 
             ' releases the row
             stageRow = Nothing
@@ -185,10 +185,10 @@ Partial Public Class frmCurve
          ' Constraints are off only while the stages are written and accepted. If Update throws,
          ' the Catch sets the flag back.
          Curvedataset().EnforceConstraints = False
-         StagesTableAdapter().Update(Curvedataset().GetProgramOptionsTable())
+         StagesTableAdapter().Update(Curvedataset().GetStagesTable())
 
          'accepts the changes following commit of changes
-         Curvedataset().GetProgramOptionsTable().AcceptChanges()
+         Curvedataset().GetStagesTable().AcceptChanges()
          Curvedataset().EnforceConstraints = True
 
          ' initialises the workoutsid to selected program
@@ -265,10 +265,10 @@ Partial Public Class frmCurve
                Curvedataset().GetProgramsTable().AcceptChanges()
                ' Old stages are cleared, refilled for this program and marked deleted. One Update
                ' at the end then sends the deletes and the new inserts together.
-               Curvedataset().GetProgramOptionsTable().Clear()
+               Curvedataset().GetStagesTable().Clear()
 
                ' deletes all child stage rows of the program
-               StagesTableAdapter().Fill(Curvedataset().GetProgramOptionsTable(), workoutRow.WorkoutsID)
+               StagesTableAdapter().Fill(Curvedataset().GetStagesTable(), workoutRow.WorkoutsID)
                Dim oldStageRow As CurveDBDataSet.StagesRow
                Dim childRows() As DataRow
                Dim childIndex As Integer
@@ -282,14 +282,14 @@ Partial Public Class frmCurve
                For Each listItem In listProgEditor.Items
 
                   ' resets the current stages to selected program
-                  stageRow = Curvedataset().GetProgramOptionsTable().NewStagesRow
+                  stageRow = Curvedataset().GetStagesTable().NewStagesRow
                   stageRow.StagesTag = workoutRow.WorkoutsID
                   stageRow.StageNumber = itemIndex + 1
                   stageRow.lngTime = CInt(ParseDuration2(listProgEditor.Items.Item(itemIndex).SubItems(1).Text))
                   stageRow.sngSpeed = CSng(listProgEditor.Items.Item(itemIndex).SubItems(2).Text)
                   stageRow.sngDistance = CSng(listProgEditor.Items.Item(itemIndex).SubItems(3).Text)
                   stageRow.Instruction = listProgEditor.Items.Item(itemIndex).SubItems(4).Text
-                  Curvedataset().GetProgramOptionsTable().AddStagesRow(stageRow)
+                  Curvedataset().GetStagesTable().AddStagesRow(stageRow)
 
                   ' releases the row
                   stageRow = Nothing
@@ -299,10 +299,10 @@ Partial Public Class frmCurve
                ' commits changes
                StageBindingSource().EndEdit()
                Curvedataset().EnforceConstraints = False
-               StagesTableAdapter().Update(Curvedataset().GetProgramOptionsTable())
+               StagesTableAdapter().Update(Curvedataset().GetStagesTable())
 
                ' accepts the changes following commit of changes
-               Curvedataset().GetProgramOptionsTable().AcceptChanges()
+               Curvedataset().GetStagesTable().AcceptChanges()
                Curvedataset().EnforceConstraints = True
 
                'collapses and expands the programs node

@@ -134,14 +134,14 @@ Partial Public Class frmCurve
                 End Sub))
 
             ' With no matching results row the chart is still drawn, but no statistics are stored.
-            If TTMdb.GetUserGroupsTable().FindByResultID(e.Argument.ToString()) Is Nothing Then
+            If TTMdb.GetResultsTable().FindByResultID(e.Argument.ToString()) Is Nothing Then
                 Exit Try
             End If
 
 
             ' ''enter the data into the sql db
             Dim drResult As CurveDBDataSet.ResultsRow
-            drResult = TTMdb.GetUserGroupsTable().FindByResultID(e.Argument.ToString())
+            drResult = TTMdb.GetResultsTable().FindByResultID(e.Argument.ToString())
 
             ''update the average speed and hr on the results table
 
@@ -160,8 +160,8 @@ Partial Public Class frmCurve
             ' The row is written with Update and then marked unchanged, so a later Update does not
             ' send it again.
             Me.ResultsBindingSource.EndEdit()
-            Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
-            TTMdb.GetUserGroupsTable().AcceptChanges()
+            Me.ResultsTableAdapter.Update(TTMdb.GetResultsTable())
+            TTMdb.GetResultsTable().AcceptChanges()
 
 
         Catch ex As Exception
@@ -214,9 +214,9 @@ Partial Public Class frmCurve
 
             Dim drResult As CurveDBDataSet.ResultsRow
 
-            If TTMdb.GetUserGroupsTable().FindByResultID(e.Argument.ToString()) Is Nothing Then Exit Try
+            If TTMdb.GetResultsTable().FindByResultID(e.Argument.ToString()) Is Nothing Then Exit Try
 
-            drResult = TTMdb.GetUserGroupsTable().FindByResultID(e.Argument.ToString())
+            drResult = TTMdb.GetResultsTable().FindByResultID(e.Argument.ToString())
 
 
             m_tdaDataResults.FillBy_Result_ID(m_dtLoadCurveFromResults, nResultToLoadFrom)
@@ -369,13 +369,13 @@ Partial Public Class frmCurve
             tchtResults.Refresh()
 
 
-            If TTMdb.GetUserGroupsTable().FindByResultID(e) Is Nothing Then
+            If TTMdb.GetResultsTable().FindByResultID(e) Is Nothing Then
                 Exit Try
             End If
 
             ' ''enter the data into the sql db
             Dim drResult As CurveDBDataSet.ResultsRow
-            drResult = TTMdb.GetUserGroupsTable().FindByResultID(e)
+            drResult = TTMdb.GetResultsTable().FindByResultID(e)
 
             ''update the average speed and hr on the results table
 
@@ -391,8 +391,8 @@ Partial Public Class frmCurve
 
 
             Me.ResultsBindingSource.EndEdit()
-            Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
-            TTMdb.GetUserGroupsTable().AcceptChanges()
+            Me.ResultsTableAdapter.Update(TTMdb.GetResultsTable())
+            TTMdb.GetResultsTable().AcceptChanges()
 
 
         Catch ex As Exception
@@ -429,9 +429,9 @@ Partial Public Class frmCurve
 
             ' The active tree node's DataKey is used as the ResultID. If no row matches, Delete is
             ' called on Nothing and the exception is logged, leaving the database unchanged.
-            TTMdb.GetUserGroupsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey)).Delete()
+            TTMdb.GetResultsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey)).Delete()
             Me.ResultsBindingSource.EndEdit()
-            Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
+            Me.ResultsTableAdapter.Update(TTMdb.GetResultsTable())
             m_tdaDataResults.FillByClear_Table(TTMdb.GetDataResultsTable())
 
             TTMdb.AcceptChanges()
@@ -464,8 +464,8 @@ Partial Public Class frmCurve
 
                 ' Results changes are saved before the data rows are bulk copied.
                 Me.ResultsBindingSource.EndEdit()
-                Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
-                TTMdb.GetUserGroupsTable().AcceptChanges()
+                Me.ResultsTableAdapter.Update(TTMdb.GetResultsTable())
+                TTMdb.GetResultsTable().AcceptChanges()
 
                 DataResultsTableAdapter.Update(_activeDataRow)
                 ' Once the copy succeeds, the pending table is replaced by an empty one, so the
@@ -517,7 +517,7 @@ Partial Public Class frmCurve
 
         Try
 
-            drResult = TTMdb.GetUserGroupsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey))
+            drResult = TTMdb.GetResultsTable().FindByResultID(CLng(treeUserTree.ActiveNode.DataKey))
             ' Leaving here keeps the arrays and description of the previously loaded result.
             If drResult Is Nothing Then
                 Exit Sub
@@ -591,18 +591,18 @@ Partial Public Class frmCurve
 
             ' Throws when DataResultsId has no row. The Catch logs it, and nothing is written to
             ' the database.
-            TTMdb.GetUserGroupsTable().FindByResultID(DataResultsId).Delete()
+            TTMdb.GetResultsTable().FindByResultID(DataResultsId).Delete()
 
             ' In group mode every row in _resultRows is deleted as well, looked up by its
             ' ResultTables value. _resultRows must therefore be set before this worker runs.
             If GetGroupModeCheckBox.Checked Then
                 For Each drResult In _resultRows
-                    TTMdb.GetUserGroupsTable().FindByResultID(drResult.ResultTables).Delete()
+                    TTMdb.GetResultsTable().FindByResultID(drResult.ResultTables).Delete()
                 Next
             End If
 
             _resultRows = Nothing
-            Me.ResultsTableAdapter.Update(TTMdb.GetUserGroupsTable())
+            Me.ResultsTableAdapter.Update(TTMdb.GetResultsTable())
             TTMdb.AcceptChanges()
             ClearAndBindTables()
 

@@ -146,14 +146,14 @@ Partial Public Class frmCurve
 
             Dim bLagi As CurveDBDataSet.ReportsRow
 
-            bLagi = Me.CurveDataSet.GetSettingsTable.GetRow(0)
+            bLagi = Me.CurveDataSet.GetReportsTable.GetRow(0)
             bLagi.HeaderPath = NameLookup.Lookup(-1736395826) & Me.HeaderPathEditor.Text
             bLagi.FooterPath = NameLookup.Lookup(-1736395826) & Me.FooterPathEditor.Text
             bLagi.Graph = NameLookup.Lookup(-1736395826) & My.Application.Info.DirectoryPath & NameLookup.Lookup(-1736390212)
 
             Me.ReportsBindingSource.EndEdit()
 
-            Me.ReportsTableAdapter.Update(Me.CurveDataSet.GetSettingsTable)
+            Me.ReportsTableAdapter.Update(Me.CurveDataSet.GetReportsTable)
             Me.CurveDataSet.AcceptChanges()
 
 

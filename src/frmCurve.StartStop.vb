@@ -174,7 +174,7 @@ Partial Public Class frmCurve
                                 ResultsControl.Cursor = Cursors.WaitCursor 'display hour glass
                                 frmWaiting.Label1.Text = "Creating graphs. Please be patient..."
                                 Try
-                                    savedResult = CurveDataSet.GetUserGroupsTable().GetMaxIDResults(resultTableId)
+                                    savedResult = CurveDataSet.GetResultsTable().GetMaxIDResults(resultTableId)
                                     If savedResult Is Nothing Then
                                         ResultsControl.Cursor = Cursors.Default
                                         ' With no saved result, the graph step is left and

@@ -107,11 +107,11 @@ Partial Public Class frmCurve
                             Dim wResultsRow As CurveDBDataSet.ResultsRow
                             ' Result IDs are converted to Int64 and workout IDs to Integer, so
                             ' DataKey is converted differently in the two branches.
-                            wResultsRow = g_CurveDB.GetUserGroupsTable.FindByResultID(CType(Me.ultraTreeWorkoutManagement.ActiveNode.DataKey, Int64))
+                            wResultsRow = g_CurveDB.GetResultsTable.FindByResultID(CType(Me.ultraTreeWorkoutManagement.ActiveNode.DataKey, Int64))
                             ' Result names get no duplicate check, unlike workout names.
                             wResultsRow.CustomName = wNameText
                             Me.ResultsBindingSource.EndEdit()
-                            Me.ResultsTableAdapter.Update(g_CurveDB.GetUserGroupsTable)
+                            Me.ResultsTableAdapter.Update(g_CurveDB.GetResultsTable)
                             g_CurveDB.AcceptChanges()
                         Case wWorkoutsKey
                             ' make sure name is unique

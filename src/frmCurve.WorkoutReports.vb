@@ -309,11 +309,11 @@ Partial Public Class frmCurve
 
             Dim rw As CurveDBDataSet.ReportsRow
             Dim dr As CurveDBDataSet.ResultsRow
-            dr = CurveDataSet.GetUserGroupsTable.FindByResultsID(e.ToString)
+            dr = CurveDataSet.GetResultsTable.FindByResultsID(e.ToString)
             ' If no result has this ID, the report row is left untouched.
             If dr Is Nothing Then Exit Sub
             ' All report fields go into the first row of the settings table's default view.
-            rw = CurveDataSet.GetSettingsTable.DefaultView(0).Row
+            rw = CurveDataSet.GetReportsTable.DefaultView(0).Row
 
             rw.UserName = dr.UserName
             rw.CustomName = dr.CustomName
@@ -341,8 +341,8 @@ Partial Public Class frmCurve
             ' EndEdit commits pending binding edits, Update writes the row to the database, and
             ' AcceptChanges then marks it unchanged.
             ReportsBindingSource.EndEdit()
-            ReportsTableAdapter.Update(CurveDataSet.GetSettingsTable)
-            CurveDataSet.GetSettingsTable.AcceptChanges()
+            ReportsTableAdapter.Update(CurveDataSet.GetReportsTable)
+            CurveDataSet.GetReportsTable.AcceptChanges()
 
 
         Catch ex As Exception
@@ -383,7 +383,7 @@ Partial Public Class frmCurve
     Private Sub FillSplitValues()
 
         Dim rw As CurveDBDataSet.ReportsRow
-        rw = CurveDataSet.GetSettingsTable.Item(0)
+        rw = CurveDataSet.GetReportsTable.Item(0)
         Dim z As Integer = 1
         Dim Dist As Integer = 0
         ' Index 0 is never used; slots 1 to 10 hold the splits. If there are fewer splits, or the

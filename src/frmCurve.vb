@@ -135,7 +135,7 @@ Partial Public Class frmCurve
     ''' </summary>
     Friend WithEvents DataResultsTableAdapter As Global.DataResultsTableAdapter
     Friend WithEvents RefUsersProgramsBindingSource As BindingSource
-    Friend WithEvents RefUsersProgramsTableAdapter As Global.ProgramsTableAdapter
+    Friend WithEvents RefUsersProgramsTableAdapter As Global.RefUsersProgramsTableAdapter
     Friend WithEvents ReportsBindingSource As BindingSource
     Friend WithEvents ReportsTableAdapter As Global.ReportsTableAdapter
     Friend WithEvents ResultsBindingSource As BindingSource

@@ -191,7 +191,7 @@ Partial Class frmSaveAs
         '
         'StagesBindingSource
         '
-        Me.StagesBindingSource.DataMember = Me.CurveDBDataSet.GetProgramOptionsTable().TableName
+        Me.StagesBindingSource.DataMember = Me.CurveDBDataSet.GetStagesTable().TableName
         Me.StagesBindingSource.DataSource = Me.CurveDBDataSet
         '
         'StagesTableAdapter

@@ -45,7 +45,7 @@ Public Class frmSaveAs
                 Exit Sub
             End If
             AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramsTable().DefaultView.AllowEdit = True
-            AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.AllowEdit = True
+            AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.AllowEdit = True
             ' FindRows searches the view's sort key, so dv must stay sorted by WorkoutName for
             ' this lookup to match names.
             Dim drv() As DataRowView = dv.FindRows(Me.WorkoutNameTextBox.Text)
@@ -68,20 +68,20 @@ Public Class frmSaveAs
                     AppHost.Forms.MainInstance.CurveDBDataSet.AcceptChanges()
                     WorkoutsTableAdapter.Fill(Me.CurveDBDataSet.GetProgramsTable())
                     'Delete all existing stages assoc. with workout
-                    AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().Clear()
+                    AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().Clear()
                     ' The table was cleared first, so after this fill it holds only the stages
                     ' loaded for this workout.
-                    AppHost.Forms.MainInstance.StagesTableAdapter.Fill(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable(), rw.WorkoutsID)
-                    AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.AllowEdit = True
-                    AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
-                    Dim stageCount As Integer = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.Count
+                    AppHost.Forms.MainInstance.StagesTableAdapter.Fill(AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable(), rw.WorkoutsID)
+                    AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.AllowEdit = True
+                    AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
+                    Dim stageCount As Integer = AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.Count
                     ' stageCount is read before the loop because each Delete drops the row from
                     ' the current-rows view, so Count shrinks and index 0 always holds the next
                     ' stage of this workout.
                     While Index < stageCount
-                        AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.Delete(0)
+                        AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.Delete(0)
                         Index += 1
-                        AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
+                        AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().DefaultView.RowFilter = AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().GetWorkoutIdColumn().ColumnName & " = " & rw.WorkoutsID
                     End While
                 End If
             Else 'workout does not exist
@@ -105,7 +105,7 @@ Public Class frmSaveAs
             For Each itm In AppHost.Forms.MainInstance.listProgEditor.Items
                 ' Stage numbers are 1-based: the first list item gets StageNumber 1. Every stage
                 ' links to the workout through StagesTag.
-                Dim row = AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().NewStagesRow
+                Dim row = AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().NewStagesRow
                 row.StagesTag = rw.WorkoutsID
                 row.StageNumber = Index + 1
                 ' Non-numeric time, speed or distance text makes CInt or CSng throw, which goes to
@@ -113,14 +113,14 @@ Public Class frmSaveAs
                 row.lngTime = CInt(AppHost.Forms.MainInstance.listProgEditor.Items(Index).SubItems(1).Text)
                 row.sngSpeed = CSng(AppHost.Forms.MainInstance.listProgEditor.Items(Index).SubItems(2).Text)
                 row.sngDistance = CSng(AppHost.Forms.MainInstance.listProgEditor.Items(Index).SubItems(4).Text)
-                AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable().AddStagesRow(row)
+                AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable().AddStagesRow(row)
                 row = Nothing
                 Index += 1
             Next
             AppHost.Forms.MainInstance.StagesBindingSource.EndEdit()
             ' This single Update sends both the deletions of the old stages and the inserts of the
             ' new ones.
-            AppHost.Forms.MainInstance.StagesTableAdapter.Update(AppHost.Forms.MainInstance.CurveDBDataSet.GetProgramOptionsTable())
+            AppHost.Forms.MainInstance.StagesTableAdapter.Update(AppHost.Forms.MainInstance.CurveDBDataSet.GetStagesTable())
             AppHost.Forms.MainInstance.CurveDBDataSet.AcceptChanges()
             AppHost.Forms.MainInstance.SelectedWorkoutId = rw.WorkoutsID
             AppHost.Forms.MainInstance.AddUserWorkout(rw.WorkoutsID)

@@ -10,7 +10,7 @@ Public Class DataTests
     Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "curve-" & Guid.NewGuid().ToString("N") & ".db")
     Private ReadOnly _data As New CurveDBDataSet()
 
-    ''' <summary>An adapter pointed at this test's database file, as frmCurve.6 points its adapters.</summary>
+    ''' <summary>An adapter pointed at this test's database file, as frmCurve.LoadAndTools points its adapters.</summary>
     Private Function Adapter(Of A As New)() As A
         Dim made As New A()
         CObj(made).Connection.ConnectionString = "Data Source=" & _file
@@ -36,21 +36,21 @@ Public Class DataTests
         _data.GetProgramsTable().AddWorkoutsRow(workout)
         Adapter(Of WorkoutsTableAdapter)().Update(_data.GetProgramsTable())
         For i = 0 To stageTimes.Length - 1
-            Dim stage = _data.GetProgramOptionsTable().NewStagesRow()
+            Dim stage = _data.GetStagesTable().NewStagesRow()
             stage.StagesTag = workout.WorkoutsID
             stage.StageNumber = i + 1
             stage.lngTime = stageTimes(i)
             stage.sngSpeed = 2.5F
-            _data.GetProgramOptionsTable().AddStagesRow(stage)
+            _data.GetStagesTable().AddStagesRow(stage)
         Next
-        Adapter(Of StagesTableAdapter)().Update(_data.GetProgramOptionsTable())
+        Adapter(Of StagesTableAdapter)().Update(_data.GetStagesTable())
         Return workout
     End Function
 
     <Fact>
     Public Sub EmptyDatabaseFileGetsItsTables()
         File.WriteAllBytes(_file, New Byte() {})
-        Adapter(Of ReportsTableAdapter)().Fill(_data.GetSettingsTable())
+        Adapter(Of ReportsTableAdapter)().Fill(_data.GetReportsTable())
         Dim names As New List(Of String)
         Using connection As New SqliteConnection("Data Source=" & _file)
             connection.Open()
@@ -73,14 +73,14 @@ Public Class DataTests
         link.UsersID = user.UsersID
         link.WorkoutsID = workout.WorkoutsID
         _data.GetRefUsersProgramsTable().Rows.Add(link)
-        Dim programs = Adapter(Of ProgramsTableAdapter)()
+        Dim programs = Adapter(Of RefUsersProgramsTableAdapter)()
         programs.Update(_data.GetRefUsersProgramsTable())
 
-        ' A second data set filled the way frmCurve.6 fills its own sees the same rows.
+        ' A second data set filled the way frmCurve.LoadAndTools fills its own sees the same rows.
         Dim read As New CurveDBDataSet()
         Adapter(Of UsersTableAdapter)().Fill(read.GetUsersTable())
         Adapter(Of WorkoutsTableAdapter)().Fill(read.GetProgramsTable())
-        Adapter(Of StagesTableAdapter)().Fill(read.GetProgramOptionsTable())
+        Adapter(Of StagesTableAdapter)().Fill(read.GetStagesTable())
         programs.Fill(read.GetRefUsersProgramsTable())
         Assert.Equal("Ann", read.GetUsersTable().FindByUsersID(user.UsersID).FirstName)
         Dim readWorkout = read.GetProgramsTable().FindByWorkoutsID(workout.WorkoutsID)
@@ -93,7 +93,7 @@ Public Class DataTests
         readWorkout.Description = "steep"
         readWorkout.GetStagesRows().First(Function(s) s.lngTime = 30).Delete()
         Adapter(Of WorkoutsTableAdapter)().Update(read.GetProgramsTable())
-        Adapter(Of StagesTableAdapter)().Update(read.GetProgramOptionsTable())
+        Adapter(Of StagesTableAdapter)().Update(read.GetStagesTable())
         Assert.Equal("steep", CType(OnlyRow(Adapter(Of WorkoutsTableAdapter)().GetDataByWorkoutsID(workout.WorkoutsID)), CurveDBDataSet.WorkoutsRow).Description)
         Dim stages As New CurveDBDataSet.StagesDataTable()
         Adapter(Of StagesTableAdapter)().Fill(stages, workout.WorkoutsID)
@@ -113,7 +113,7 @@ Public Class DataTests
             link.WorkoutsID = workout.WorkoutsID
             _data.GetRefUsersProgramsTable().Rows.Add(link)
         Next
-        Dim programs = Adapter(Of ProgramsTableAdapter)()
+        Dim programs = Adapter(Of RefUsersProgramsTableAdapter)()
         programs.Update(_data.GetRefUsersProgramsTable())
         Dim workouts = Adapter(Of WorkoutsTableAdapter)()
 
@@ -133,15 +133,15 @@ Public Class DataTests
     Public Sub ResultAndItsSamplesAreWrittenReadBackAndCleared()
         Dim user = AddUser("Ann")
         Dim results = Adapter(Of ResultsTableAdapter)()
-        Dim result = _data.GetUserGroupsTable().NewResultsRow()
+        Dim result = _data.GetResultsTable().NewResultsRow()
         result.ResultsID = user.UsersID
         result.DateTimeCompleted = "01.02.2024 10:11:12"
-        _data.GetUserGroupsTable().AddResultsRow(result)
-        results.Update(_data.GetUserGroupsTable())
+        _data.GetResultsTable().AddResultsRow(result)
+        results.Update(_data.GetResultsTable())
         Assert.Equal(result.ResultTables, results.GetIdByDateTime("01.02.2024 10:11:12").Value)
         Assert.False(results.GetIdByDateTime("never").HasValue)
 
-        ' Samples go in through a table of their own, as frmCurve.25 writes them, in two batches:
+        ' Samples go in through a table of their own, as frmCurve.SerialInput writes them, in two batches:
         ' the second batch's new keys must not clash with those the first got back.
         Dim samples = Adapter(Of DataResultsTableAdapter)()
         For Each count In {3, 5}
@@ -166,10 +166,10 @@ Public Class DataTests
         samples.FillByResultID(read, CInt(result.ResultTables) + 1)
         Assert.Empty(read)
 
-        ' Deleting the result, as frmCurve.26 does, clears its samples.
+        ' Deleting the result, as frmCurve.ResultWorkers does, clears its samples.
         Dim resultId = CInt(result.ResultTables)
-        _data.GetUserGroupsTable().FindByResultID(resultId).Delete()
-        results.Update(_data.GetUserGroupsTable())
+        _data.GetResultsTable().FindByResultID(resultId).Delete()
+        results.Update(_data.GetResultsTable())
         samples.FillByClear_Table(_data.GetDataResultsTable())
         samples.FillBy_Result_ID(read, resultId)
         Assert.Empty(read)
@@ -177,14 +177,14 @@ Public Class DataTests
 
     <Fact>
     Public Sub ReportSettingsAreTheOneRowANewDatabaseHolds()
-        Dim reports = _data.GetSettingsTable()
+        Dim reports = _data.GetReportsTable()
         Adapter(Of ReportsTableAdapter)().Fill(reports)
         Assert.Equal(1, reports.Rows.Count)
         reports.GetRow(0).HeaderPath = "head.rtf"
         Adapter(Of ReportsTableAdapter)().Update(reports)
         Dim read As New CurveDBDataSet()
-        Adapter(Of ReportsTableAdapter)().Fill(read.GetSettingsTable())
-        Assert.Equal({"head.rtf"}, read.GetSettingsTable().Cast(Of CurveDBDataSet.ReportsRow).Select(Function(r) r.HeaderPath))
+        Adapter(Of ReportsTableAdapter)().Fill(read.GetReportsTable())
+        Assert.Equal({"head.rtf"}, read.GetReportsTable().Cast(Of CurveDBDataSet.ReportsRow).Select(Function(r) r.HeaderPath))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

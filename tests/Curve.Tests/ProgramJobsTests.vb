@@ -20,21 +20,21 @@ Public Class ProgramJobsTests
         program.Adapter(Of WorkoutsTableAdapter)().Update(data.GetProgramsTable())
         Dim hills = data.GetProgramsTable().Cast(Of CurveDBDataSet.WorkoutsRow).First()
         For i = 1 To 2
-            Dim stage = data.GetProgramOptionsTable().NewStagesRow()
+            Dim stage = data.GetStagesTable().NewStagesRow()
             stage.StagesTag = hills.WorkoutsID
             stage.StageNumber = i
             stage.lngTime = 60 * i
             stage.sngSpeed = 2.5F
             stage.sngDistance = 100 * i
             stage.Instruction = "go"
-            data.GetProgramOptionsTable().AddStagesRow(stage)
+            data.GetStagesTable().AddStagesRow(stage)
         Next
-        program.Adapter(Of StagesTableAdapter)().Update(data.GetProgramOptionsTable())
+        program.Adapter(Of StagesTableAdapter)().Update(data.GetStagesTable())
         Dim link = data.GetRefUsersProgramsTable().NewRefUsersProgramsRow()
         link.UsersID = user.UsersID
         link.WorkoutsID = hills.WorkoutsID
         data.GetRefUsersProgramsTable().Rows.Add(link)
-        program.Adapter(Of ProgramsTableAdapter)().Update(data.GetRefUsersProgramsTable())
+        program.Adapter(Of RefUsersProgramsTableAdapter)().Update(data.GetRefUsersProgramsTable())
     End Sub
 
     Private Shared Sub ClickTool(curve As frmCurve, key As String)
@@ -115,7 +115,7 @@ Public Class ProgramJobsTests
 
     Private Shared Function StoredLinks(program As RunningProgram) As String()
         Dim links As New CurveDBDataSet.RefUsersProgramsDataTable()
-        program.Adapter(Of ProgramsTableAdapter)().Fill(links)
+        program.Adapter(Of RefUsersProgramsTableAdapter)().Fill(links)
         Return links.Cast(Of CurveDBDataSet.RefUsersProgramsRow).Select(Function(l) l.UsersID & "-" & l.WorkoutsID).OrderBy(Function(l) l).ToArray()
     End Function
 

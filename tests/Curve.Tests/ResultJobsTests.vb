@@ -14,7 +14,7 @@ Public Class ResultJobsTests
     Friend Shared Function SeedResult(program As RunningProgram) As Long
         Dim data As New CurveDBDataSet()
         Dim user = program.AddUser(data)
-        Dim result = data.GetUserGroupsTable().NewResultsRow()
+        Dim result = data.GetResultsTable().NewResultsRow()
         result.ResultsID = user.UsersID
         result.UserName = "Ann Last"
         result.CustomName = "Hills"
@@ -25,8 +25,8 @@ Public Class ResultJobsTests
         Next
         result.DistanceTotal = "1000"
         result.DistanceUnits = "m"
-        data.GetUserGroupsTable().AddResultsRow(result)
-        program.Adapter(Of ResultsTableAdapter)().Update(data.GetUserGroupsTable())
+        data.GetResultsTable().AddResultsRow(result)
+        program.Adapter(Of ResultsTableAdapter)().Update(data.GetResultsTable())
         For i = 1 To 20
             Dim sample = data.GetDataResultsTable().NewDataResultsRow()
             sample.DataResultsID = result.ResultTables

@@ -14,7 +14,7 @@ Public Class RunJobsTests
         Using program As New RunningProgram()
             Dim data As New CurveDBDataSet()
             Dim user = program.AddUser(data)
-            Dim result = data.GetUserGroupsTable().NewResultsRow()
+            Dim result = data.GetResultsTable().NewResultsRow()
             result.ResultsID = user.UsersID
             result.CustomName = "Hills"
             result.DateTimeCompleted = "01.02.2024 10:11:12"
@@ -26,8 +26,8 @@ Public Class RunJobsTests
             result.SpeedUnits = "km/h"
             result.WorkUnits = "kcal"
             result.WeightUnits = "kg"
-            data.GetUserGroupsTable().AddResultsRow(result)
-            program.Adapter(Of ResultsTableAdapter)().Update(data.GetUserGroupsTable())
+            data.GetResultsTable().AddResultsRow(result)
+            program.Adapter(Of ResultsTableAdapter)().Update(data.GetResultsTable())
             ' The unit check's OK saves the settings: the choice stored first keeps the window open.
             program.StoreDatabaseChoice()
 

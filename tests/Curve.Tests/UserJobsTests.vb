@@ -178,14 +178,14 @@ Public Class UserJobsTests
             link.UsersID = StoredUsers(program).Single().UsersID
             link.WorkoutsID = AddWorkout(program, "Hills").WorkoutsID
             links.Rows.Add(link)
-            program.Adapter(Of ProgramsTableAdapter)().Update(links)
+            program.Adapter(Of RefUsersProgramsTableAdapter)().Update(links)
             program.Run(
                 Sub(curve)
                     curve.GetUsersTree().ActiveNode = RunningProgram.UserNode(curve, 0)
                     ClickUsersItem(curve, DeleteUserItem)
                 End Sub)
             Dim results As New CurveDBDataSet.ResultsDataTable(), samples As New CurveDBDataSet.DataResultsDataTable()
-            program.Adapter(Of ProgramsTableAdapter)().Fill(links)
+            program.Adapter(Of RefUsersProgramsTableAdapter)().Fill(links)
             program.Adapter(Of ResultsTableAdapter)().Fill(results)
             program.Adapter(Of DataResultsTableAdapter)().Fill(samples)
             Assert.Equal({0, 0, 0, 0}, {StoredUsers(program).Count, links.Rows.Count, results.Rows.Count, samples.Rows.Count})
