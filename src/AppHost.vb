@@ -72,7 +72,7 @@ Friend NotInheritable Class AppHost
         ''' <summary>
         ''' The "save program as" dialog.
         ''' </summary>
-        Friend ReadOnly Property frmKeypadInput() As frmSaveAs
+        Friend ReadOnly Property frmSaveAs() As frmSaveAs
             Get
                 Return My.Forms.frmSaveAs
             End Get

@@ -163,24 +163,24 @@ Partial Public Class frmCurve
                 'The form will force cancel curve open OR
                 'change current unit to match with saved curve unit.
 
-                ConvertUnitExForm.txtCurSR.Text = nudSampPerSec.Value
+                frmPaceUnitCompare.txtCurSR.Text = nudSampPerSec.Value
                 ' The dialog opens when the saved sample rate or any unit text differs from the
                 ' current one.
-                ConvertUnitExForm.txtCurD.Text = cbDistance.Text
-                ConvertUnitExForm.txtCurS.Text = cbSpeed.Text
-                ConvertUnitExForm.txtCurW.Text = cbWork.Text
-                ConvertUnitExForm.txtCurWe.Text = FirstComboEditor.Text
+                frmPaceUnitCompare.txtCurD.Text = cbDistance.Text
+                frmPaceUnitCompare.txtCurS.Text = cbSpeed.Text
+                frmPaceUnitCompare.txtCurW.Text = cbWork.Text
+                frmPaceUnitCompare.txtCurWe.Text = FirstComboEditor.Text
 
-                ConvertUnitExForm.txtSavedSR.Text = ThisResult.SampPerSecUnit
-                ConvertUnitExForm.txtSavedD.Text = ThisResult.DistanceUnits
-                ConvertUnitExForm.txtSavedS.Text = ThisResult.SpeedUnits
-                ConvertUnitExForm.txtSavedW.Text = ThisResult.WorkUnits
-                ConvertUnitExForm.txtSavedwe.Text = ThisResult.WeightUnits
+                frmPaceUnitCompare.txtSavedSR.Text = ThisResult.SampPerSecUnit
+                frmPaceUnitCompare.txtSavedD.Text = ThisResult.DistanceUnits
+                frmPaceUnitCompare.txtSavedS.Text = ThisResult.SpeedUnits
+                frmPaceUnitCompare.txtSavedW.Text = ThisResult.WorkUnits
+                frmPaceUnitCompare.txtSavedwe.Text = ThisResult.WeightUnits
                 ' ShowDialog throws if the form is already visible, so it is hidden first.
-                ConvertUnitExForm.Visible = False
+                frmPaceUnitCompare.Visible = False
 
                 ' Any result other than OK, including closing the window, cancels the open.
-                unitAnswer = ConvertUnitExForm.ShowDialog()
+                unitAnswer = frmPaceUnitCompare.ShowDialog()
                 If unitAnswer = Windows.Forms.DialogResult.OK Then
 
                     'Match current curve 

@@ -76,7 +76,7 @@ Partial Public Class frmCurve
             End If
 
             ' sets focus back on the program name text box
-            AppHost.Forms.frmKeypadInput.WorkoutNameTextBox.Focus()
+            AppHost.Forms.frmSaveAs.WorkoutNameTextBox.Focus()
 
             ' overwrite existing program
             If answer = 6 Then
@@ -205,7 +205,7 @@ Partial Public Class frmCurve
          DescriptionTextBox().Text = description
 
          'key pad is closed if opened when overwrite, if not open return just passes through
-         AppHost.Forms.frmKeypadInput.Close()
+         AppHost.Forms.frmSaveAs.Close()
 
 
       Catch ex As Exception
@@ -236,8 +236,8 @@ Partial Public Class frmCurve
 
          If WorkoutNameTextBox().Text = String.Empty Then
             ' ShowDialog throws on a form that is already visible, so the keypad is hidden first.
-            AppHost.Forms.frmKeypadInput.Visible = False
-            AppHost.Forms.frmKeypadInput.ShowDialog()
+            AppHost.Forms.frmSaveAs.Visible = False
+            AppHost.Forms.frmSaveAs.ShowDialog()
          Else
             ' get a data row object
             Dim workoutRow As CurveDBDataSet.WorkoutsRow
@@ -248,8 +248,8 @@ Partial Public Class frmCurve
                ' instead of updating.
                Dim workoutsTag As Integer? = WorkoutsTableAdapter().GetWorkoutIdByName(WorkoutNameTextBox().Text)
                If Not workoutsTag.HasValue Then
-                  AppHost.Forms.frmKeypadInput.Visible = False
-                  AppHost.Forms.frmKeypadInput.ShowDialog()
+                  AppHost.Forms.frmSaveAs.Visible = False
+                  AppHost.Forms.frmSaveAs.ShowDialog()
                   Exit Sub
                End If
                ' gets the current selected workout

@@ -54,11 +54,11 @@ Partial Public Class frmCurve
 
                     If IsRecording = True And GetButton1.Enabled = True Then
 
-                        frmLogin.TextBoxName.Text = _currentResult.CustomName
+                        frmSaveWorkout.TextBoxName.Text = _currentResult.CustomName
                         ' Tri-state auto-save: Unchecked asks through the login dialog,
                         ' Indeterminate discards without asking, Checked saves without asking.
                         If GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
-                            loginResult = frmLogin.ShowDialog()
+                            loginResult = frmSaveWorkout.ShowDialog()
                         ElseIf GetAutoSaveCheckBox.CheckState = CheckState.Indeterminate Then
                             loginResult = DialogResult.No
                         Else
@@ -71,9 +71,9 @@ Partial Public Class frmCurve
                             _currentResult.DistanceTotal = Format(Data.MinY, "0.00")
                             _currentResult.TimeTotal = Format(Data.Weight, "0.00")
                             _currentResult.WorkTotal = Format(Data.Offset, "0.00")
-                            _currentResult.Notes = frmLogin.TextBoxNotes.Text
+                            _currentResult.Notes = frmSaveWorkout.TextBoxNotes.Text
                             _currentResult.UserName = userRow.FirstName & " " & userRow.LastName
-                            _currentResult.CustomName = frmLogin.TextBoxName.Text
+                            _currentResult.CustomName = frmSaveWorkout.TextBoxName.Text
                             _currentResult.Weight = CInt(GetWeightEditor.Value)
 
 
@@ -104,8 +104,8 @@ Partial Public Class frmCurve
                                     resultRow.DistanceTotal = Format(_curveItems(rowIndex).MinY, "0.00")
                                     resultRow.TimeTotal = Format(_curveItems(rowIndex).MaxX, "0.00")
                                     resultRow.WorkTotal = Format(_curveItems(rowIndex).Offset, "0.00")
-                                    resultRow.Notes = frmLogin.TextBoxNotes.Text
-                                    resultRow.CustomName = frmLogin.TextBoxName.Text
+                                    resultRow.Notes = frmSaveWorkout.TextBoxNotes.Text
+                                    resultRow.CustomName = frmSaveWorkout.TextBoxName.Text
                                     newRow = _activeDataRow.NewDataResultsRow()
                                     newRow.DataResultsID = _resultRows(rowIndex).ResultTables
                                     newRow.LoggedInUserID = _resultRows(rowIndex).ResultsID
@@ -138,7 +138,7 @@ Partial Public Class frmCurve
                             ' Reports and Excel export run only when auto-save is Unchecked, i.e.
                             ' after the user went through the login dialog. The graph image
                             ' depends only on its own check box.
-                            If frmLogin.CheckBoxReportCreate.Checked = True And GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
+                            If frmSaveWorkout.CheckBoxReportCreate.Checked = True And GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
                                 ResultsControl.Cursor = Cursors.WaitCursor 'display hour glass
                                 frmCrystalReportViewer1.Visible = False
                                 Me.ResultsControl.Tabs("RESULTS").Visible = True
@@ -159,7 +159,7 @@ Partial Public Class frmCurve
 
                             End If
 
-                            If frmLogin.CheckBoxExportToExcel.Checked = True And GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
+                            If frmSaveWorkout.CheckBoxExportToExcel.Checked = True And GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
                                 Me.GetTGraph1.Cursor = Cursors.WaitCursor 'display hour glass
                                 Me.GetTGraph2.Cursor = Cursors.WaitCursor 'display hour glass
                                 frmWaiting.Label1.Text = "Exporting data to Excel. Please be patient..."
@@ -170,7 +170,7 @@ Partial Public Class frmCurve
                                 Me.GetTGraph1.Cursor = Cursors.Default
                                 Me.GetTGraph2.Cursor = Cursors.Default
                             End If
-                            If frmLogin.CheckBoxGraph.Checked = True Then
+                            If frmSaveWorkout.CheckBoxGraph.Checked = True Then
                                 ResultsControl.Cursor = Cursors.WaitCursor 'display hour glass
                                 frmWaiting.Label1.Text = "Creating graphs. Please be patient..."
                                 Try

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The names under which frmCurve's ConfirmWorkoutEdit fills this dialog (as ConvertUnitExForm):
+''' The names under which frmCurve's ConfirmWorkoutEdit fills this dialog:
 ''' Cur = the current settings, Saved = the result's recorded ones. The designer puts the lblRec
 ''' labels under the "Unit Values" heading and the lblCur labels under "Event Values", so the
 ''' current (unit) values go to lblRec and the saved (event) values to lblCur.
@@ -35,11 +35,4 @@ Partial Class frmPaceUnitCompare
     Friend Function txtSavedwe() As Label
         Return lblCurWeight
     End Function
-End Class
-
-''' <summary>
-''' The unit check of a pace workout: frmPaceUnitCompare under the name its caller uses.
-''' </summary>
-Friend Class ConvertUnitExForm
-    Inherits frmPaceUnitCompare
 End Class

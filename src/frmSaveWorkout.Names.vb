@@ -1,5 +1,5 @@
 ''' <summary>
-''' The names under which frmCurve's SaveResults reaches this dialog (as frmLogin).
+''' The names under which frmCurve's SaveResults reaches this dialog.
 ''' </summary>
 Partial Class frmSaveWorkout
     Friend Function TextBoxName() As Infragistics.Win.UltraWinEditors.UltraTextEditor
@@ -17,11 +17,4 @@ Partial Class frmSaveWorkout
     Friend Function CheckBoxGraph() As Infragistics.Win.UltraWinEditors.UltraCheckEditor
         Return chkGenGraph
     End Function
-End Class
-
-''' <summary>
-''' The save-results question of SaveResults: frmSaveWorkout under the name its caller uses.
-''' </summary>
-Friend Class frmLogin
-    Inherits frmSaveWorkout
 End Class

@@ -39,7 +39,7 @@ Public Class RunJobsTests
                     Dim node = RunningProgram.UserNode(curve, 0).Nodes(0).Nodes.Add(result.DateTimeCompleted, result.CustomName)
                     node.DataKey = result.ResultTables
                     curve.GetUsersTree().ActiveNode = node
-                    Dim unitCheck = Global.Curve.My.MyProject.Forms.ConvertUnitExForm
+                    Dim unitCheck = Global.Curve.My.MyProject.Forms.frmPaceUnitCompare
                     AddHandler unitCheck.Shown, Sub()
                                                     shownSaved = unitCheck.txtSavedD.Text
                                                     unitCheck.OK_Button.PerformClick()
