@@ -12,27 +12,27 @@ Partial Public Class frmCurve
         Dim Hundredths As Long
 
         Try
-            ' For example, MaxX = 3725 gives 1, 2 and 5.
-            Minutes = CType(Me.Data.MaxX, Long) \ CType(3600, Long)
-            Seconds = CType(Me.Data.MaxX - Minutes * 3600, Long) \ CType(60, Long)
-            Hundredths = CType(Me.Data.MaxX - Minutes * 3600 - Seconds * 60, Long)
+            ' For example, WholeSeconds = 3725 gives 1, 2 and 5.
+            Minutes = CType(Me.Data.WholeSeconds, Long) \ CType(3600, Long)
+            Seconds = CType(Me.Data.WholeSeconds - Minutes * 3600, Long) \ CType(60, Long)
+            Hundredths = CType(Me.Data.WholeSeconds - Minutes * 3600 - Seconds * 60, Long)
 
             Me.GetGauge6().CircularGauges(NameLookup.Lookup(-1736381566)).Pointers(NameLookup.Lookup(-1736383311)).Value = CDbl(Me.Data.Unit)
             Me.GetGauge6().CircularGauges(NameLookup.Lookup(-1736381534)).Pointers(NameLookup.Lookup(-1736381517)).Value = CType(Hundredths, Double)
-            Me.GetGauge6().NumericIndicators(NameLookup.Lookup(-1736387486)).Value = CType(Me.Data.Weight, Double)
-            If Not (Me.Data.Name Is Nothing) Then
+            Me.GetGauge6().NumericIndicators(NameLookup.Lookup(-1736387486)).Value = CType(Me.Data.ElapsedSeconds, Double)
+            If Not (Me.Data.TimeText Is Nothing) Then
                 ' Name needs at least 8 characters. The characters at positions 2 and 5 are
-                ' replaced. A shorter name throws, which also skips the MinX update.
-                Me.FirstGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).OutOfRangeString = Me.Data.Name.Substring(0, 2) & NameLookup.Lookup(-1736395594) & Me.Data.Name.Substring(3, 2) & NameLookup.Lookup(-1736395594) & Me.Data.Name.Substring(6, 2)
+                ' replaced. A shorter name throws, which also skips the ElapsedMinutes update.
+                Me.FirstGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).OutOfRangeString = Me.Data.TimeText.Substring(0, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(3, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(6, 2)
                 ' A value too large for the indicator makes it show OutOfRangeString instead of a
                 ' number.
                 Me.FirstGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Value = 99999999
             End If
 
-            If Me.Data.MaxX > 0 Then
-                ' For example, MaxX = 150 gives 2.5. This is left unchanged while MaxX is zero or
+            If Me.Data.WholeSeconds > 0 Then
+                ' For example, WholeSeconds = 150 gives 2.5. This is left unchanged while WholeSeconds is zero or
                 ' negative.
-                Me.Data.MinX = (Me.Data.MaxX / 60)
+                Me.Data.ElapsedMinutes = (Me.Data.WholeSeconds / 60)
             End If
 
         Catch exc As System.Exception
@@ -43,7 +43,7 @@ Partial Public Class frmCurve
 
     Private Sub UpdateSpeedGauge()
         Try
-            Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value = CType(Me.Data.MaxY, Double)
+            Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value = CType(Me.Data.Speed, Double)
             ' The pointer and gauge 4 read back the value just set on gauge 5, so all three show
             ' the same figure. The order of these lines matters.
             Me.GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = (Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value)
@@ -64,18 +64,18 @@ Partial Public Class frmCurve
 
                 ' The state changes only when the sign flips, so the sound is not restarted on
                 ' every update. A difference of exactly zero leaves the state as it is.
-                If (Me.Data.MinY - SecondaryWeights(CurrentIndex)) < 0 And Not IsBelowTarget Then
+                If (Me.Data.Distance - SecondaryWeights(CurrentIndex)) < 0 And Not IsBelowTarget Then
                     Me.GetGauge1().StateIndicators(NameLookup.Lookup(-1736383155)).Value = -0.1
                     Me.GetGauge1().Refresh()
 
-                    ' The alert waits until MaxX is above 3. The check further down starts it
+                    ' The alert waits until WholeSeconds is above 3. The check further down starts it
                     ' later if the athlete is still below target by then.
-                    If AudioEnabled And (Me.Data.MaxX > 3) Then
+                    If AudioEnabled And (Me.Data.WholeSeconds > 3) Then
                         My.Computer.Audio.Play(AudioResources.AlertSound(), AudioPlayMode.BackgroundLoop)
                         NegStateWavPlayerActiveFlag = True
                     End If
                     IsBelowTarget = True
-                ElseIf Me.Data.MinY - SecondaryWeights(CurrentIndex) > 0 And IsBelowTarget Then
+                ElseIf Me.Data.Distance - SecondaryWeights(CurrentIndex) > 0 And IsBelowTarget Then
                     Me.GetGauge1().StateIndicators(NameLookup.Lookup(-1736383155)).Value = 0.1
                     Me.GetGauge1().Refresh()
                     If AudioEnabled Then
@@ -86,7 +86,7 @@ Partial Public Class frmCurve
                 End If
                 ' This also restarts the alert if it was stopped while the state stayed below
                 ' target.
-                If AudioEnabled AndAlso (IsBelowTarget And Not NegStateWavPlayerActiveFlag And Me.Data.MaxX > 3) Then
+                If AudioEnabled AndAlso (IsBelowTarget And Not NegStateWavPlayerActiveFlag And Me.Data.WholeSeconds > 3) Then
                     My.Computer.Audio.Play(AudioResources.AlertSound(), AudioPlayMode.BackgroundLoop)
                     NegStateWavPlayerActiveFlag = True
                 End If
@@ -100,9 +100,9 @@ Partial Public Class frmCurve
                 If Me.SecondComboEditor().Text = NameLookup.Lookup(-1736384559) Then
                     ' Pace in minutes per unit is 60 divided by speed per hour. For example, 8
                     ' gives 7.5.
-                    PerfPaceSpeedToDisplay = Format$((60 / (ConfigureUnitsSpeedToMilesPerHrFrom(Format$(Data.MaxY, NameLookup.Lookup(-1736386595))))), NameLookup.Lookup(-1736386991))
+                    PerfPaceSpeedToDisplay = Format$((60 / (ConfigureUnitsSpeedToMilesPerHrFrom(Format$(Data.Speed, NameLookup.Lookup(-1736386595))))), NameLookup.Lookup(-1736386991))
                 Else
-                    PerfPaceSpeedToDisplay = Format$((60 / (ConfigureUnitsSpeedToKilometersPerHrFrom(Format$(Data.MaxY, NameLookup.Lookup(-1736386595))))), NameLookup.Lookup(-1736386991))
+                    PerfPaceSpeedToDisplay = Format$((60 / (ConfigureUnitsSpeedToKilometersPerHrFrom(Format$(Data.Speed, NameLookup.Lookup(-1736386595))))), NameLookup.Lookup(-1736386991))
                 End If
 
                 PerfPaceSpeedToDisplayWhole = CType(Int(PerfPaceSpeedToDisplay), Integer)
@@ -135,7 +135,7 @@ Partial Public Class frmCurve
 
             End If
             '  Finally, record if needed:
-            Me.Data.Zoom = PerfPaceSpeedToDisplay
+            Me.Data.Pace = PerfPaceSpeedToDisplay
 
         Catch exc As System.Exception
             _errorLogger.AppendText(exc.Message, exc.StackTrace, NameLookup.Lookup(-1736378785))
@@ -145,7 +145,7 @@ Partial Public Class frmCurve
 
     Private Sub UpdateHeartRateDisplay()
         Try
-            HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = CType(Me.Data.Order, Double)
+            HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = CType(Me.Data.HeartRate, Double)
         Catch exc As System.Exception
             _errorLogger.AppendText(exc.Message, exc.StackTrace, NameLookup.Lookup(-1736378785))
         End Try

@@ -334,7 +334,7 @@ Partial Public Class frmCurve
 
             Next
 
-            ' Only the first stage fills the labels and StepX.
+            ' Only the first stage fills the labels and TargetSpeed.
             SecondsDT = XmDataView(0).Row
             'Setting ByTime units based on user settings
             If _isTimeBased = True Then
@@ -350,7 +350,7 @@ Partial Public Class frmCurve
 
             GetLabel23.Text = SecondsDT.sngSpeed
 
-            Data.StepX = SecondsDT.sngSpeed
+            Data.TargetSpeed = SecondsDT.sngSpeed
 
             GetLabel22.Text = SecondsDT.Instruction
 

@@ -57,7 +57,7 @@ Partial Public Class frmCurve
 
                     ' Format returns text that is converted back to Double, so the percentage is
                     ' rounded to that format's precision. Example: 30 of 120 gives 25.
-                    CurveProgressPercent = Format(Data.Weight / ParseDuration2(StartDatePicker.Text) * 100, NameLookup.Lookup(-1736386595))
+                    CurveProgressPercent = Format(Data.ElapsedSeconds / ParseDuration2(StartDatePicker.Text) * 100, NameLookup.Lookup(-1736386595))
 
                     ' A NaN result (such as 0 / 0) is detected by its text and takes the same end
                     ' path as reaching the target.
@@ -80,7 +80,7 @@ Partial Public Class frmCurve
                         End If
                     End If
                     ' The end test uses the raw values, not the rounded percentage.
-                    If Data.Weight >= ParseDuration2(StartDatePicker.Text) Then
+                    If Data.ElapsedSeconds >= ParseDuration2(StartDatePicker.Text) Then
 
                         UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
                         If IsCommReady = True Then
@@ -200,14 +200,14 @@ Partial Public Class frmCurve
             End If
             '********************
             If GetTabControl.ActiveTab.Key = NameLookup.Lookup(-1736382159) Then
-                ' Time-based program: progress is Data.MaxX over _totalTime.
+                ' Time-based program: progress is Data.WholeSeconds over _totalTime.
                 If _isTimeBased = True Then
-                    CurveProgressPercent = Format(Data.MaxX / _totalTime * 100, NameLookup.Lookup(-1736386595))
+                    CurveProgressPercent = Format(Data.WholeSeconds / _totalTime * 100, NameLookup.Lookup(-1736386595))
                     ' Series 1 is rebuilt every tick as a two-point horizontal line at the left
-                    ' axis maximum, from x = 0 to Data.MinX.
+                    ' axis maximum, from x = 0 to Data.ElapsedMinutes.
                     GetChart.Series(1).Clear()
                     GetChart.Series(1).Add(0.0, GetChart.Chart.Axes.Left.MaxYValue)
-                    GetChart.Series(1).Add(CDbl(Data.MinX), GetChart.Chart.Axes.Left.MaxYValue)
+                    GetChart.Series(1).Add(CDbl(Data.ElapsedMinutes), GetChart.Chart.Axes.Left.MaxYValue)
 
                     If CurveProgressPercent.ToString = Double.NaN.ToString Then
                         If IsCommReady = True Then
@@ -227,13 +227,13 @@ Partial Public Class frmCurve
 
                     ' PrimaryTotal is the cumulative end of the current segment. Example:
                     ' durations 60 and 120 give 60, then 180. At most one segment is advanced per
-                    ' tick, even if Data.Weight passes several ends.
-                    If PrimaryTotal <= Data.Weight Then
+                    ' tick, even if Data.ElapsedSeconds passes several ends.
+                    If PrimaryTotal <= Data.ElapsedSeconds Then
                         ' Finishing on the last index keeps the CurrentIndex + 1 below inside the
                         ' arrays.
                         If CurrentIndex = UBound(PrimaryValues, 1) Then
                             UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
-                            If AudioEnabled And Data.MaxX > 3 Then
+                            If AudioEnabled And Data.WholeSeconds > 3 Then
                                 My.Computer.Audio.Stop()
                                 NegStateWavPlayerActiveFlag = False
                             End If
@@ -257,9 +257,9 @@ Partial Public Class frmCurve
                         GetLabel24.Text = FormatDuration(CLng(PrimaryValues(CurrentIndex)))
                         GetLabel23.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
                         GetLabel22.Text = Labels(CurrentIndex)
-                        ' StepX takes the rounded value, so it matches the target text in
+                        ' TargetSpeed takes the rounded value, so it matches the target text in
                         ' GetLabel23.
-                        Data.StepX = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
+                        Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
                         UpdateSpeedGauge()
                         ' The next segment's length is added to give its cumulative end, stored as
                         ' Single.
@@ -268,12 +268,12 @@ Partial Public Class frmCurve
                         PlaySelectedSound()
                     End If
                 Else
-                    ' Distance-based program: progress is Data.MinY over _totalRaw, and the marker
-                    ' line ends at Data.MinY.
-                    CurveProgressPercent = Format(Data.MinY / _totalRaw * 100, NameLookup.Lookup(-1736386595))
+                    ' Distance-based program: progress is Data.Distance over _totalRaw, and the marker
+                    ' line ends at Data.Distance.
+                    CurveProgressPercent = Format(Data.Distance / _totalRaw * 100, NameLookup.Lookup(-1736386595))
                     GetChart.Series(1).Clear()
                     GetChart.Series(1).Add(0.0, GetChart.Chart.Axes.Left.MaxYValue)
-                    GetChart.Series(1).Add(CDbl(Data.MinY), GetChart.Chart.Axes.Left.MaxYValue)
+                    GetChart.Series(1).Add(CDbl(Data.Distance), GetChart.Chart.Axes.Left.MaxYValue)
 
                     If CurveProgressPercent.ToString = Double.NaN.ToString Then
                         If IsCommReady = True Then
@@ -293,7 +293,7 @@ Partial Public Class frmCurve
 
                     ' RawValue is the cumulative end of the current segment, in the same way as
                     ' PrimaryTotal above.
-                    If RawValue <= Data.MinY Then
+                    If RawValue <= Data.Distance Then
                         If CurrentIndex = UBound(RawValues, 1) Then
                             UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
                             If AudioEnabled = True Then
@@ -317,7 +317,7 @@ Partial Public Class frmCurve
                         GetLabel24.Text = Format(RawValues(CurrentIndex), NameLookup.Lookup(-1736389706))
                         GetLabel23.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
                         GetLabel22.Text = Labels(CurrentIndex)
-                        Data.MaxY = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
+                        Data.Speed = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
                         UpdateSpeedGauge()
                         ' The running total is rounded to the display format at each step, so it
                         ' matches SecondLabel.
@@ -328,8 +328,8 @@ Partial Public Class frmCurve
                 End If
 
                 ' The flag stops the looping alarm from being restarted on every tick. The alarm
-                ' starts only once Data.MaxX is above 3.
-                If AudioEnabled AndAlso (IsBelowTarget And Not NegStateWavPlayerActiveFlag And Data.MaxX > 3) Then
+                ' starts only once Data.WholeSeconds is above 3.
+                If AudioEnabled AndAlso (IsBelowTarget And Not NegStateWavPlayerActiveFlag And Data.WholeSeconds > 3) Then
                     My.Computer.Audio.Play(AudioResources.AlarmSound, AudioPlayMode.BackgroundLoop)
                     NegStateWavPlayerActiveFlag = True
                 End If
@@ -345,7 +345,7 @@ Partial Public Class frmCurve
                 If GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text) < 0 And Not IsBelowTarget Then
                     GetDeviationGauge.StateIndicators(NameLookup.Lookup(-1736383155)).Value = -0.01
                     GetDeviationGauge.Refresh()
-                    If AudioEnabled And Data.MaxX > 3 Then
+                    If AudioEnabled And Data.WholeSeconds > 3 Then
                         My.Computer.Audio.Play(AudioResources.AlarmSound, AudioPlayMode.BackgroundLoop)
                         NegStateWavPlayerActiveFlag = True
                     End If
@@ -353,7 +353,7 @@ Partial Public Class frmCurve
                 ElseIf GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text) > 0 And IsBelowTarget Then
                     GetDeviationGauge.StateIndicators(NameLookup.Lookup(-1736383155)).Value = 0.01
                     GetDeviationGauge.Refresh()
-                    ' Stopping does not depend on Data.MaxX, unlike starting.
+                    ' Stopping does not depend on Data.WholeSeconds, unlike starting.
                     If AudioEnabled = True Then
                         My.Computer.Audio.Stop()
                         NegStateWavPlayerActiveFlag = False
@@ -362,16 +362,16 @@ Partial Public Class frmCurve
                 End If
 
                 ' Checked again after the state update, so the alarm plays on any tick that ends
-                ' below target with Data.MaxX above 3.
+                ' below target with Data.WholeSeconds above 3.
                 If AudioEnabled = True Then
-                    If IsBelowTarget And Not NegStateWavPlayerActiveFlag And Data.MaxX > 3 Then
+                    If IsBelowTarget And Not NegStateWavPlayerActiveFlag And Data.WholeSeconds > 3 Then
                         My.Computer.Audio.Play(AudioResources.AlarmSound, AudioPlayMode.BackgroundLoop)
                         NegStateWavPlayerActiveFlag = True
                     End If
                 End If
             ElseIf GetTabControl.ActiveTab.Key = NameLookup.Lookup(-1736382195) Then
-                ' Weight-based program: progress is Data.Weight over TotalValue.
-                CurveProgressPercent = Format(Data.Weight / TotalValue * 100, NameLookup.Lookup(-1736386595))
+                ' Here progress is Data.ElapsedSeconds over TotalValue.
+                CurveProgressPercent = Format(Data.ElapsedSeconds / TotalValue * 100, NameLookup.Lookup(-1736386595))
 
                 If CurveProgressPercent.ToString = Double.NaN.ToString Then
                     If IsCommReady = True Then
@@ -389,14 +389,14 @@ Partial Public Class frmCurve
                     End If
                 End If
 
-                ' The run ends once Data.Weight reaches the last entry of PrimaryWeights. Before
+                ' The run ends once Data.ElapsedSeconds reaches the last entry of PrimaryWeights. Before
                 ' it ends, the gauges get a final difference against SecondaryWeights at
                 ' CurrentIndex.
-                If PrimaryWeights(UBound(PrimaryWeights, 1)) <= Data.Weight Then
-                    GetGauge1.LinearGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
-                    GetGauge1.StateIndicators(NameLookup.Lookup(-1736383155)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                If PrimaryWeights(UBound(PrimaryWeights, 1)) <= Data.ElapsedSeconds Then
+                    GetGauge1.LinearGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
+                    GetGauge1.StateIndicators(NameLookup.Lookup(-1736383155)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                     GetGaugePaceDist.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = SecondaryWeights(CurrentIndex)
-                    GetGauge1.NumericIndicators(NameLookup.Lookup(-1736383123)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                    GetGauge1.NumericIndicators(NameLookup.Lookup(-1736383123)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                     UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
                     If AudioEnabled = True Then
                         My.Computer.Audio.Stop()

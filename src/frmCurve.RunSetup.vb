@@ -99,7 +99,7 @@ Partial Public Class frmCurve
         CaloriesPerSample = 0
         Baseline = 0
         CurrentIndex = 0
-        ' Starts at 1, not 0, so the chart loop in OnTimerElapsed adds Weight - 1 points.
+        ' Starts at 1, not 0, so the chart loop in OnTimerElapsed adds ElapsedSeconds - 1 points.
         ElapsedSecondsCounter = 1
         ScaleY = 0
         OffsetX = 0
@@ -107,19 +107,19 @@ Partial Public Class frmCurve
         MeanA = 0
         PreviousTimeSeconds = 0
         MeanB = 0
-        ' Weight = 0 stops chart points from being added until a program sets it again.
+        ' ElapsedSeconds = 0 stops chart points from being added until a program sets it again.
         With Data
-            .Weight = 0
+            .ElapsedSeconds = 0
             .Unit = StringTable.Lookup(-1736377807)
-            .MaxX = 0
-            .MinX = 0
-            .MinY = 0
-            .MaxY = 0
-            .StepY = 0
-            .Zoom = 0
-            .StepX = 0
-            .Offset = 0
-            .Order = 0
+            .WholeSeconds = 0
+            .ElapsedMinutes = 0
+            .Distance = 0
+            .Speed = 0
+            .Mets = 0
+            .Pace = 0
+            .TargetSpeed = 0
+            .Work = 0
+            .HeartRate = 0
         End With
     End Sub
 
@@ -255,10 +255,10 @@ Partial Public Class frmCurve
             End If
 
             If Me.GetTabControl().ActiveTab.Key = StringTable.Lookup(-1736382173) Then
-                ' Adds one point per tick while the counter is below Data.Weight. ResetState
-                ' starts the counter at 1, so Weight = 10 gives 9 points (counter 1 through 9).
-                ' Weight is 0 after ResetState, so no points are added until it is set above 1.1.
-                If ElapsedSecondsCounter < Data.Weight And Data.Weight > 1.1 Then
+                ' Adds one point per tick while the counter is below Data.ElapsedSeconds. ResetState
+                ' starts the counter at 1, so ElapsedSeconds = 10 gives 9 points (counter 1 through 9).
+                ' ElapsedSeconds is 0 after ResetState, so no points are added until it is set above 1.1.
+                If ElapsedSecondsCounter < Data.ElapsedSeconds And Data.ElapsedSeconds > 1.1 Then
                     AddChartPoints(Me.ResultChart())
                     ElapsedSecondsCounter = ElapsedSecondsCounter + 1
                 End If
@@ -279,13 +279,13 @@ Partial Public Class frmCurve
             .AutoRepaint = False
             Dim dateReadingTime As Double
             Dim actualReading As Double
-            dateReadingTime = Data.MinX
+            dateReadingTime = Data.ElapsedMinutes
             actualReading = CDbl(Me.GetGauge4().NumericIndicators(StringTable.Lookup(-1736382619)).Value)
 
-            ' Series 0 gets the live gauge reading and series 1 gets Data.Order, both at the same
+            ' Series 0 gets the live gauge reading and series 1 gets Data.HeartRate, both at the same
             ' x value.
             .Series(0).Add(dateReadingTime, actualReading)
-            actualReading = Data.Order
+            actualReading = Data.HeartRate
             .Series(1).Add(dateReadingTime, actualReading)
 
             .AutoRepaint = True
@@ -448,9 +448,9 @@ Partial Public Class frmCurve
                     Me.SecondLabel().Text = Me.GetLabel24().Text
                     Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
                     Me.GetLabel22().Text = Labels(CurrentIndex)
-                    ' StepX goes through the same format string as Label23, so the gauge uses the
+                    ' TargetSpeed goes through the same format string as Label23, so the gauge uses the
                     ' value shown, not the unrounded one.
-                    Data.StepX = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
+                    Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
                     UpdateSpeedGauge()
                     PrimaryTotal = CSng(PrimaryValues(CurrentIndex))
                 Else
@@ -462,7 +462,7 @@ Partial Public Class frmCurve
                     Me.SecondLabel().Text = Me.GetLabel24().Text
                     Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
                     Me.GetLabel22().Text = Labels(CurrentIndex)
-                    Data.StepX = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
+                    Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
                     UpdateSpeedGauge()
                     RawValue = CSng(RawValues(CurrentIndex))
                 End If

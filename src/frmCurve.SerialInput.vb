@@ -109,26 +109,26 @@ Partial Public Class frmCurve
                                     _frameErrorCount = _pendingBytes(_parseIndex + 10)
                                     _frameErrorCount = _frameErrorCount << 8
                                     _frameErrorCount = _frameErrorCount Or _pendingBytes(_parseIndex + 11)
-                                    ' Data.MaxX keeps only the whole seconds. The group-mode row
+                                    ' Data.WholeSeconds keeps only the whole seconds. The group-mode row
                                     ' below stores this as its time, while the primary row stores
-                                    ' Data.Weight with the fraction.
-                                    Data.MaxX = _frameCounter
+                                    ' Data.ElapsedSeconds with the fraction.
+                                    Data.WholeSeconds = _frameCounter
                                     If _frameErrorCount < &HA Then
-                                        Data.Weight = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395483) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
+                                        Data.ElapsedSeconds = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395483) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
                                         ' The leading zeros added here do not change the number
                                         ' CSng produces, so in every branch Data.Unit starts from
                                         ' the fraction's numeric value.
                                         Data.Unit = Format(CSng(0 & 0 & CUInt(_frameErrorCount)), StringTable.Lookup(-1736382026))
                                     ElseIf _frameErrorCount < &H64 Then
-                                        Data.Weight = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395458) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
+                                        Data.ElapsedSeconds = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395458) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
                                         Data.Unit = Format(CSng(0 & CUInt(_frameErrorCount)), StringTable.Lookup(-1736382026))
                                     Else
-                                        Data.Weight = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395594) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
+                                        Data.ElapsedSeconds = Format(CSng(_frameCounter.ToString + StringTable.Lookup(-1736395594) + _frameErrorCount.ToString), StringTable.Lookup(-1736394014))
                                         Data.Unit = CUInt(_frameErrorCount)
                                     End If
                                     ' The clock text is built from the whole seconds only, so the
                                     ' fraction never shows there.
-                                    Data.Name = Me.FormatDuration(CLng(_frameCounter.ToString))
+                                    Data.TimeText = Me.FormatDuration(CLng(_frameCounter.ToString))
                                     _frameCounter = 0
                                     _frameCounter = _pendingBytes(_parseIndex + 13)
                                     _frameCounter = _frameCounter << 8
@@ -141,8 +141,8 @@ Partial Public Class frmCurve
                                         trailingValue = Format(CSng(_pendingBytes(_parseIndex + 12).ToString + StringTable.Lookup(-1736395594) + _frameCounter.ToString), StringTable.Lookup(-1736395477))
                                     End If
                                     'HeartRate
-                                    Data.Order = CInt(_pendingBytes(_parseIndex + 15).ToString)
-                                    Data.MaxY = ConfigureUnitsSpeed(speedValue)
+                                    Data.HeartRate = CInt(_pendingBytes(_parseIndex + 15).ToString)
+                                    Data.Speed = ConfigureUnitsSpeed(speedValue)
                                     ' PeakValue keeps the running distance before this frame and
                                     ' MaxValue becomes the new total. Baseline accumulates work
                                     ' the same way.
@@ -152,25 +152,25 @@ Partial Public Class frmCurve
                                     ' as a step, and it is set back to the absolute time further
                                     ' down, so that reset must stay after them. Example: last time
                                     ' 10.0 s and this frame at 10.5 s give a step of 0.5 s.
-                                    PreviousTimeSeconds = Data.Weight - PreviousTimeSeconds
+                                    PreviousTimeSeconds = Data.ElapsedSeconds - PreviousTimeSeconds
                                     ' Distance uses the raw frame speed from before
                                     ' ConfigureUnitsSpeed; only the step added to the total passes
                                     ' through ConfigureUnitsDistance. Example: speed 3.0 over a
                                     ' 0.5 s step adds 1.5 before unit conversion.
                                     distanceStep = speedValue * PreviousTimeSeconds
                                     MaxValue = PeakValue + ConfigureUnitsDistance(distanceStep)
-                                    Data.MinY = MaxValue
+                                    Data.Distance = MaxValue
                                     ' UpdateMets runs before the calorie step, which reads
-                                    ' Data.StepY; the rows record Data.StepY as METs.
+                                    ' Data.Mets; the rows record Data.Mets as METs.
                                     UpdateMets()
                                     ' Energy per sample: METs × 3.5 × body mass in kg / 200 gives
                                     ' kcal per minute, /60 turns that into per second, and the
                                     ' step scales it. Pounds become kg with 0.4536. Example: 8
                                     ' METs, 150 lb (68.04 kg), step 0.5 s: 8 × 3.5 × 68.04 / 200 =
                                     ' 9.53 kcal/min, about 0.079 kcal for this sample.
-                                    CaloriesPerSample = Data.StepY * 3.5 * (ConfigureUnitsWeightToPoundsFrom(GetWeightEditor.Value) * 0.4536) / 200 / 60 * PreviousTimeSeconds
+                                    CaloriesPerSample = Data.Mets * 3.5 * (ConfigureUnitsWeightToPoundsFrom(GetWeightEditor.Value) * 0.4536) / 200 / 60 * PreviousTimeSeconds
                                     Baseline = Baseline + ConfigureUnitsWorkFromCaloriesTo(CaloriesPerSample)
-                                    Data.Offset = Baseline
+                                    Data.Work = Baseline
                                     ' Group totals advance only while recording, running and not
                                     ' paused. These are the same conditions as row recording,
                                     ' except for the time check.
@@ -180,47 +180,47 @@ Partial Public Class frmCurve
                                     End If
                                     ' From here on PreviousTimeSeconds is the absolute time again,
                                     ' ready for the next frame's step.
-                                    PreviousTimeSeconds = Data.Weight
+                                    PreviousTimeSeconds = Data.ElapsedSeconds
                                     'Record every row in the OutputTable
-                                    If IsRecording And IsRunning And LastReading < Data.Weight And Not IsPaused Then
+                                    If IsRecording And IsRunning And LastReading < Data.ElapsedSeconds And Not IsPaused Then
                                         Dim dr As CurveDBDataSet.DataResultsRow
                                         dr = _activeDataRow.NewDataResultsRow()
                                         dr.DataResultsID = DataResultsId
                                         dr.LoggedInUserID = LoggedInUserId
-                                        dr.Speed = Data.MaxY
-                                        dr.Time = Data.Weight
-                                        dr.Pace = Data.Zoom
-                                        dr.METs = Data.StepY
-                                        dr.Work = Data.Offset
-                                        dr.Distance = Data.MinY
-                                        dr.HeartRate = Data.Order
+                                        dr.Speed = Data.Speed
+                                        dr.Time = Data.ElapsedSeconds
+                                        dr.Pace = Data.Pace
+                                        dr.METs = Data.Mets
+                                        dr.Work = Data.Work
+                                        dr.Distance = Data.Distance
+                                        dr.HeartRate = Data.HeartRate
                                         If GetTabControl.ActiveTab.Key = StringTable.Lookup(-1736382159) Then
-                                            dr.TargetSpeed = Data.StepX
+                                            dr.TargetSpeed = Data.TargetSpeed
                                         Else
                                             dr.TargetSpeed = 0
                                         End If
                                         _activeDataRow.Rows.Add(dr)
                                         ' In group mode a second row goes under
                                         ' SecondaryDataResultsId for the same frame. Its speed is
-                                        ' Data.MaxY passed through Format, and its work and
+                                        ' Data.Speed passed through Format, and its work and
                                         ' distance come from _curveItems(SampleIndex), not from
                                         ' the totals above.
                                         If GetGroupModeCheckBox.Checked Then
                                             dr = _activeDataRow.NewDataResultsRow()
                                             dr.DataResultsID = SecondaryDataResultsId
                                             dr.LoggedInUserID = LoggedInUserId
-                                            dr.Time = Data.MaxX
-                                            _curveItems(SampleIndex).MaxY = Format(Data.MaxY, StringTable.Lookup(-1736386595))
-                                            dr.Speed = _curveItems(SampleIndex).MaxY
-                                            _curveItems(SampleIndex).Zoom = Data.Zoom
-                                            dr.Pace = Data.Zoom
-                                            _curveItems(SampleIndex).StepY = Data.StepY
-                                            dr.METs = _curveItems(SampleIndex).StepY
-                                            dr.Work = _curveItems(SampleIndex).Offset
-                                            dr.Distance = _curveItems(SampleIndex).MinY
-                                            dr.HeartRate = Data.Order
+                                            dr.Time = Data.WholeSeconds
+                                            _curveItems(SampleIndex).Speed = Format(Data.Speed, StringTable.Lookup(-1736386595))
+                                            dr.Speed = _curveItems(SampleIndex).Speed
+                                            _curveItems(SampleIndex).Pace = Data.Pace
+                                            dr.Pace = Data.Pace
+                                            _curveItems(SampleIndex).Mets = Data.Mets
+                                            dr.METs = _curveItems(SampleIndex).Mets
+                                            dr.Work = _curveItems(SampleIndex).Work
+                                            dr.Distance = _curveItems(SampleIndex).Distance
+                                            dr.HeartRate = Data.HeartRate
                                             If GetTabControl.ActiveTab.Key = StringTable.Lookup(-1736382159) Then
-                                                dr.TargetSpeed = Data.StepX
+                                                dr.TargetSpeed = Data.TargetSpeed
                                             Else
                                                 dr.TargetSpeed = 0
                                             End If
@@ -241,14 +241,14 @@ Partial Public Class frmCurve
                                         ' compared with the time and SecondaryWeights is
                                         ' subtracted from the distance, so the gauges show
                                         ' distance since the current mark.
-                                        If Data.Weight >= PrimaryWeights(CurrentIndex) And CurrentIndex < PrimaryWeights.Length - 1 Then
-                                            GetGauge1.LinearGauges(StringTable.Lookup(-1736383311)).Pointers(StringTable.Lookup(-1736383311)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                                        If Data.ElapsedSeconds >= PrimaryWeights(CurrentIndex) And CurrentIndex < PrimaryWeights.Length - 1 Then
+                                            GetGauge1.LinearGauges(StringTable.Lookup(-1736383311)).Pointers(StringTable.Lookup(-1736383311)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                                             GetGaugePaceDist.NumericIndicators(StringTable.Lookup(-1736382619)).Value = SecondaryWeights(CurrentIndex)
-                                            GetGauge1.NumericIndicators(StringTable.Lookup(-1736383123)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                                            GetGauge1.NumericIndicators(StringTable.Lookup(-1736383123)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                                             CurrentIndex = CurrentIndex + 1
                                         End If
                                     End If
-                                    LastReading = Data.Weight
+                                    LastReading = Data.ElapsedSeconds
                                     ' Together with the loop's own step of one, this moves past
                                     ' all 16 bytes of the frame.
                                     _parseIndex = _parseIndex + 15  'added to verify if it speeds up the serial port
@@ -484,53 +484,53 @@ Partial Public Class frmCurve
             'HeartRate
             If ElapsedTime.TotalSeconds > NextHeartRateChangeTime Then
                 ' Heart rate is a whole number from 68 to 98.
-                Data.Order = CInt(Int((99 - 68) * Rnd() + 68))
+                Data.HeartRate = CInt(Int((99 - 68) * Rnd() + 68))
                 NextHeartRateChangeTime = CSng(Int(3.1 * Rnd()) + 1.1) + ElapsedTime.TotalSeconds
             End If
-            Data.Name = Me.FormatDuration(CLng(ElapsedTime.TotalSeconds))
+            Data.TimeText = Me.FormatDuration(CLng(ElapsedTime.TotalSeconds))
             GetGauge6.CircularGauges(StringTable.Lookup(-1736381566)).Pointers(StringTable.Lookup(-1736383311)).Value = ElapsedTime.Milliseconds
             GetGauge6.CircularGauges(StringTable.Lookup(-1736381534)).Pointers(StringTable.Lookup(-1736381517)).Value = ElapsedTime.Seconds
             GetGauge6.NumericIndicators(StringTable.Lookup(-1736387486)).Value = Format(ElapsedTime.TotalSeconds, StringTable.Lookup(-1736389702))
-            ' The substrings assume Data.Name has two-character fields at positions 0, 3 and 6 and
+            ' The substrings assume Data.TimeText has two-character fields at positions 0, 3 and 6 and
             ' at least 8 characters. A shorter name throws, and the handler reports it.
-            FirstGauge.NumericIndicators(StringTable.Lookup(-1736382619)).OutOfRangeString = Data.Name.Substring(0, 2) & StringTable.Lookup(-1736395594) & Data.Name.Substring(3, 2) & StringTable.Lookup(-1736395594) & Data.Name.Substring(6, 2)
+            FirstGauge.NumericIndicators(StringTable.Lookup(-1736382619)).OutOfRangeString = Data.TimeText.Substring(0, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(3, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(6, 2)
             FirstGauge.NumericIndicators(StringTable.Lookup(-1736382619)).Value = 99999999
-            Data.Weight = CSng(ElapsedTime.TotalSeconds)
-            Data.MinX = CSng(ElapsedTime.TotalMinutes)
-            Data.MaxY = ConfigureUnitsSpeed(OffsetX)
+            Data.ElapsedSeconds = CSng(ElapsedTime.TotalSeconds)
+            Data.ElapsedMinutes = CSng(ElapsedTime.TotalMinutes)
+            Data.Speed = ConfigureUnitsSpeed(OffsetX)
             PeakValue = MaxValue
             ' PreviousTimeSeconds again holds the step until it is reset to the elapsed seconds
             ' below. Example: 12.0 s now and 11.0 s before give a 1.0 s step.
             PreviousTimeSeconds = ElapsedTime.TotalSeconds - PreviousTimeSeconds
-            ' As in the serial path, distance uses the raw OffsetX while Data.MaxY gets the
+            ' As in the serial path, distance uses the raw OffsetX while Data.Speed gets the
             ' converted speed.
             ScaleY = OffsetX * PreviousTimeSeconds
             MaxValue = PeakValue + ConfigureUnitsDistance(ScaleY)
-            Data.MinY = MaxValue
+            Data.Distance = MaxValue
             UpdateMets()
-            CaloriesPerSample = Data.StepY * 3.5 * (ConfigureUnitsWeightToPoundsFrom(GetWeightEditor.Value) * 0.4536) / 200 / 60 * PreviousTimeSeconds
+            CaloriesPerSample = Data.Mets * 3.5 * (ConfigureUnitsWeightToPoundsFrom(GetWeightEditor.Value) * 0.4536) / 200 / 60 * PreviousTimeSeconds
             Baseline = Baseline + ConfigureUnitsWorkFromCaloriesTo(CaloriesPerSample)
-            Data.Offset = Baseline
+            Data.Work = Baseline
             If GetGroupModeCheckBox.Checked And Not IsPaused And IsRecording And IsRunning Then
                 UpdateTimeValues()
                 AccumulateTotals()
             End If
             PreviousTimeSeconds = ElapsedTime.TotalSeconds
             'Record the information into the output table
-            If IsRecording And IsRunning And LastReading < Data.Weight And Not IsPaused Then
+            If IsRecording And IsRunning And LastReading < Data.ElapsedSeconds And Not IsPaused Then
                 Dim dr As CurveDBDataSet.DataResultsRow
                 dr = _activeDataRow.NewDataResultsRow()
                 dr.DataResultsID = DataResultsId
                 dr.LoggedInUserID = LoggedInUserId
-                dr.Speed = Data.MaxY
-                dr.Time = Data.Weight
-                dr.Work = Data.Offset
-                dr.Distance = Data.MinY
-                dr.Pace = Data.Zoom
-                dr.METs = Data.StepY
-                dr.HeartRate = Data.Order
+                dr.Speed = Data.Speed
+                dr.Time = Data.ElapsedSeconds
+                dr.Work = Data.Work
+                dr.Distance = Data.Distance
+                dr.Pace = Data.Pace
+                dr.METs = Data.Mets
+                dr.HeartRate = Data.HeartRate
                 If GetTabControl.ActiveTab.Key = StringTable.Lookup(-1736382159) Then
-                    dr.TargetSpeed = Data.StepX
+                    dr.TargetSpeed = Data.TargetSpeed
                 Else
                     dr.TargetSpeed = 0
                 End If
@@ -540,20 +540,20 @@ Partial Public Class frmCurve
                     dr.DataResultsID = SecondaryDataResultsId
                     dr.LoggedInUserID = LoggedInUserId
                     ' Unlike the serial path, the simulated group row stores the full time from
-                    ' Data.Weight and also sets Brake from Data.Index.
-                    dr.Time = Data.Weight
+                    ' Data.ElapsedSeconds and also sets Brake from Data.Index.
+                    dr.Time = Data.ElapsedSeconds
                     dr.Brake = Data.Index
-                    _curveItems(SampleIndex).MaxY = Format(Data.MaxY, StringTable.Lookup(-1736386595))
-                    dr.Speed = _curveItems(SampleIndex).MaxY
-                    _curveItems(SampleIndex).Zoom = Data.Zoom
-                    dr.Pace = Data.Zoom
-                    _curveItems(SampleIndex).StepY = Data.StepY
-                    dr.METs = _curveItems(SampleIndex).StepY
-                    dr.Work = _curveItems(SampleIndex).Offset
-                    dr.Distance = _curveItems(SampleIndex).MinY
-                    dr.HeartRate = Data.Order
+                    _curveItems(SampleIndex).Speed = Format(Data.Speed, StringTable.Lookup(-1736386595))
+                    dr.Speed = _curveItems(SampleIndex).Speed
+                    _curveItems(SampleIndex).Pace = Data.Pace
+                    dr.Pace = Data.Pace
+                    _curveItems(SampleIndex).Mets = Data.Mets
+                    dr.METs = _curveItems(SampleIndex).Mets
+                    dr.Work = _curveItems(SampleIndex).Work
+                    dr.Distance = _curveItems(SampleIndex).Distance
+                    dr.HeartRate = Data.HeartRate
                     If GetTabControl.ActiveTab.Key = StringTable.Lookup(-1736382159) Then
-                        dr.TargetSpeed = Data.StepX
+                        dr.TargetSpeed = Data.TargetSpeed
                     Else
                         dr.TargetSpeed = 0
                     End If
@@ -566,14 +566,14 @@ Partial Public Class frmCurve
                 ElapsedSecondsCounter = ElapsedSecondsCounter + 1
             End If
             If GetTabControl.ActiveTab.Key = StringTable.Lookup(-1736382195) Then
-                If Data.Weight >= PrimaryWeights(CurrentIndex) And CurrentIndex < PrimaryWeights.Length - 1 Then
-                    GetGauge1.LinearGauges(StringTable.Lookup(-1736383311)).Pointers(StringTable.Lookup(-1736383311)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                If Data.ElapsedSeconds >= PrimaryWeights(CurrentIndex) And CurrentIndex < PrimaryWeights.Length - 1 Then
+                    GetGauge1.LinearGauges(StringTable.Lookup(-1736383311)).Pointers(StringTable.Lookup(-1736383311)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                     GetGaugePaceDist.NumericIndicators(StringTable.Lookup(-1736382619)).Value = SecondaryWeights(CurrentIndex)
-                    GetGauge1.NumericIndicators(StringTable.Lookup(-1736383123)).Value = Data.MinY - SecondaryWeights(CurrentIndex)
+                    GetGauge1.NumericIndicators(StringTable.Lookup(-1736383123)).Value = Data.Distance - SecondaryWeights(CurrentIndex)
                     CurrentIndex = CurrentIndex + 1
                 End If
             End If
-            LastReading = Data.Weight
+            LastReading = Data.ElapsedSeconds
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
         End Try

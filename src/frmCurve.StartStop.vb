@@ -68,9 +68,9 @@ Partial Public Class frmCurve
                         If loginResult = DialogResult.Yes Then
                             userRow = CurveDataSet.GetUsersTable().IfLoggedInUserSelectedReturnUserName(
                                 _currentResult.ResultsID)
-                            _currentResult.DistanceTotal = Format(Data.MinY, "0.00")
-                            _currentResult.TimeTotal = Format(Data.Weight, "0.00")
-                            _currentResult.WorkTotal = Format(Data.Offset, "0.00")
+                            _currentResult.DistanceTotal = Format(Data.Distance, "0.00")
+                            _currentResult.TimeTotal = Format(Data.ElapsedSeconds, "0.00")
+                            _currentResult.WorkTotal = Format(Data.Work, "0.00")
                             _currentResult.Notes = frmSaveWorkout.TextBoxNotes.Text
                             _currentResult.UserName = userRow.FirstName & " " & userRow.LastName
                             _currentResult.CustomName = frmSaveWorkout.TextBoxName.Text
@@ -80,15 +80,15 @@ Partial Public Class frmCurve
                             newRow = _activeDataRow.NewDataResultsRow()
                             newRow.DataResultsID = DataResultsId
                             newRow.LoggedInUserID = LoggedInUserId
-                            newRow.Speed = Format(Data.MaxY, "0.00")
-                            newRow.Time = Data.MaxX
-                            newRow.Pace = Data.Zoom
-                            newRow.METs = Data.StepY
-                            newRow.Work = Data.Offset
-                            newRow.Distance = Data.MinY
-                            newRow.HeartRate = Data.Order
+                            newRow.Speed = Format(Data.Speed, "0.00")
+                            newRow.Time = Data.WholeSeconds
+                            newRow.Pace = Data.Pace
+                            newRow.METs = Data.Mets
+                            newRow.Work = Data.Work
+                            newRow.Distance = Data.Distance
+                            newRow.HeartRate = Data.HeartRate
                             If GetTabControl.ActiveTab.Key = "Start" Then
-                                newRow.TargetSpeed = Data.StepX
+                                newRow.TargetSpeed = Data.TargetSpeed
                             Else
                                 newRow.TargetSpeed = 0
                             End If
@@ -97,20 +97,20 @@ Partial Public Class frmCurve
                             ' Group mode pairs each entry of _resultRows with _curveItems at the
                             ' same position, so _curveItems needs at least as many entries. Each
                             ' member gets one data row with zero readings and the shared time
-                            ' Data.MaxX.
+                            ' Data.WholeSeconds.
                             If GetGroupModeCheckBox.Checked = True Then
                                 rowIndex = 0
                                 For Each resultRow In _resultRows
-                                    resultRow.DistanceTotal = Format(_curveItems(rowIndex).MinY, "0.00")
-                                    resultRow.TimeTotal = Format(_curveItems(rowIndex).MaxX, "0.00")
-                                    resultRow.WorkTotal = Format(_curveItems(rowIndex).Offset, "0.00")
+                                    resultRow.DistanceTotal = Format(_curveItems(rowIndex).Distance, "0.00")
+                                    resultRow.TimeTotal = Format(_curveItems(rowIndex).WholeSeconds, "0.00")
+                                    resultRow.WorkTotal = Format(_curveItems(rowIndex).Work, "0.00")
                                     resultRow.Notes = frmSaveWorkout.TextBoxNotes.Text
                                     resultRow.CustomName = frmSaveWorkout.TextBoxName.Text
                                     newRow = _activeDataRow.NewDataResultsRow()
                                     newRow.DataResultsID = _resultRows(rowIndex).ResultTables
                                     newRow.LoggedInUserID = _resultRows(rowIndex).ResultsID
                                     newRow.Speed = 0
-                                    newRow.Time = Data.MaxX
+                                    newRow.Time = Data.WholeSeconds
                                     newRow.Pace = 0
                                     newRow.METs = 0
                                     newRow.Work = 0
@@ -560,10 +560,10 @@ Partial Public Class frmCurve
             ' Stores the current split as whole-second text, seconds, milliseconds and minutes.
             ' Example: 125.7 s gives a name from 125 s. SampleIndex must be valid in both
             ' _curveItems and _splitTimes.
-            _curveItems(SampleIndex).Name = FormatDuration(CInt(Int(_splitTimes(SampleIndex).TotalSeconds)))
-            _curveItems(SampleIndex).MaxX = CSng(_splitTimes(SampleIndex).TotalSeconds)
+            _curveItems(SampleIndex).TimeText = FormatDuration(CInt(Int(_splitTimes(SampleIndex).TotalSeconds)))
+            _curveItems(SampleIndex).WholeSeconds = CSng(_splitTimes(SampleIndex).TotalSeconds)
             _curveItems(SampleIndex).Unit = _splitTimes(SampleIndex).TotalMilliseconds
-            _curveItems(SampleIndex).MinX = CSng(_splitTimes(SampleIndex).TotalMinutes)
+            _curveItems(SampleIndex).ElapsedMinutes = CSng(_splitTimes(SampleIndex).TotalMinutes)
 
         Catch Quit As Exception
 
@@ -577,7 +577,7 @@ Partial Public Class frmCurve
 
         Try
 
-            GetGauge2.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.MinY, ""))
+            GetGauge2.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.Distance, ""))
 
         Catch Quit As Exception
 
@@ -595,11 +595,11 @@ Partial Public Class frmCurve
             ' Pads to five integer digits, and the next line drops the first two, so the pointer
             ' gets only the last three integer digits. Example: 1234.5 gives "01234.50", then
             ' "234.50". The numeric indicators below get the full value.
-            workText = Format(Data.Offset, "00000.00")
+            workText = Format(Data.Work, "00000.00")
             workText = workText.Remove(0, 2)
             GetGaugeWork.CircularGauges("GC45Speed").Pointers("GC45Speed").Value = CDbl(workText)
-            GetGaugeWork.NumericIndicators("NIRWork").Value = CDbl(Format(Data.Offset, "00000.00"))
-            ledWork.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.Offset, "00000.00"))
+            GetGaugeWork.NumericIndicators("NIRWork").Value = CDbl(Format(Data.Work, "00000.00"))
+            ledWork.NumericIndicators("NISpeedGraph").Value = CDbl(Format(Data.Work, "00000.00"))
 
         Catch Quit As Exception
             _errorLogger.Log(Quit.Message, Quit.StackTrace, "Error")
@@ -621,15 +621,15 @@ Partial Public Class frmCurve
             _distanceTotal = CSng(_splitTimes(SampleIndex).TotalSeconds - _distanceTotal)
             ' Speed in mph times 1/3600 times seconds gives miles for this interval. Example: 6
             ' mph for 0.5 s gives 0.000833 miles.
-            PeakValue = ConfigureUnitsSpeedToMilesPerHrFrom(Data.MaxY) * 0.00027777778F * _distanceTotal
-            PeakValue = ConfigureUnitsDistanceFromMilesTo(PeakValue) + _curveItems(SampleIndex).MinY
-            _curveItems(SampleIndex).MinY = PeakValue
+            PeakValue = ConfigureUnitsSpeedToMilesPerHrFrom(Data.Speed) * 0.00027777778F * _distanceTotal
+            PeakValue = ConfigureUnitsDistanceFromMilesTo(PeakValue) + _curveItems(SampleIndex).Distance
+            _curveItems(SampleIndex).Distance = PeakValue
             ' METs * 3.5 * body mass in kg / 200 gives kcal per minute, then /60 per second, times
             ' the elapsed seconds. Example: 10 METs at 150 lb (68.04 kg) gives 11.91 kcal/min,
             ' 0.198 per second, 0.099 for 0.5 s.
-            CaloriesPerSample = CSng(Data.StepY * 3.5 * CSng(ConfigureUnitsWeightToPoundsFrom(CSng(GetWeightEditor.Value)) * 0.4536) / 200 / 60 * _distanceTotal)
-            CaloriesPerSample = _curveItems(SampleIndex).Offset + ConfigureUnitsWorkFromCaloriesTo(CaloriesPerSample)
-            _curveItems(SampleIndex).Offset = CaloriesPerSample
+            CaloriesPerSample = CSng(Data.Mets * 3.5 * CSng(ConfigureUnitsWeightToPoundsFrom(CSng(GetWeightEditor.Value)) * 0.4536) / 200 / 60 * _distanceTotal)
+            CaloriesPerSample = _curveItems(SampleIndex).Work + ConfigureUnitsWorkFromCaloriesTo(CaloriesPerSample)
+            _curveItems(SampleIndex).Work = CaloriesPerSample
             ' Must stay last: it stores the current split so the next call can compute its
             ' interval.
             _distanceTotal = CSng(_splitTimes(SampleIndex).TotalSeconds)
@@ -654,17 +654,17 @@ Partial Public Class frmCurve
 
 
             ' Converts mph to meters per minute (1 mph is about 26.822 m/min).
-            speedFactor = ConfigureUnitsSpeedToMilesPerHrFrom(Data.MaxY) * 26.822
+            speedFactor = ConfigureUnitsSpeedToMilesPerHrFrom(Data.Speed) * 26.822
 
             ' From 5 mph the running form of the oxygen-cost equation applies, below it the
             ' walking form; the result is divided by 3.5 to give METs. Example: 6 mph gives 160.93
             ' m/min, (3.5 + 32.19 + 14.48) / 3.5 = 14.33 METs; 3 mph gives 7.44 METs.
-            If ConfigureUnitsSpeedToMilesPerHrFrom(Data.MaxY) >= 5 Then
-                Data.StepY = (3.5 + speedFactor * 0.2 + 0.1 * speedFactor * 0.9) / 3.5
+            If ConfigureUnitsSpeedToMilesPerHrFrom(Data.Speed) >= 5 Then
+                Data.Mets = (3.5 + speedFactor * 0.2 + 0.1 * speedFactor * 0.9) / 3.5
             Else
-                Data.StepY = (3.5 + speedFactor * 0.1 + 0.1 * speedFactor * 1.8) / 3.5
+                Data.Mets = (3.5 + speedFactor * 0.1 + 0.1 * speedFactor * 1.8) / 3.5
             End If
-            SecondGauge.NumericIndicators("NISpeedGraph").Value = Data.StepY
+            SecondGauge.NumericIndicators("NISpeedGraph").Value = Data.Mets
 
         Catch Quit As Exception
             _errorLogger.Log(Quit.Message, Quit.StackTrace, "Error")

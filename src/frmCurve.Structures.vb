@@ -40,18 +40,18 @@ Partial Public Class frmCurve
     <StructLayoutAttribute(LayoutKind.Sequential, CharSet:=CharSet.Ansi)> _
     Friend Structure CurveData
         Dim Index As Integer
-        Dim Weight As Single
-        Dim Name As String
+        Dim ElapsedSeconds As Single
+        Dim TimeText As String
         Dim Unit As String
-        Dim MinX As Single
-        Dim MaxX As Single
-        Dim MinY As Single
-        Dim MaxY As Single
-        Dim StepX As Single
-        Dim StepY As Single
-        Dim Zoom As Single
-        Dim Offset As Single
-        Dim Order As Integer
+        Dim ElapsedMinutes As Single
+        Dim WholeSeconds As Single
+        Dim Distance As Single
+        Dim Speed As Single
+        Dim TargetSpeed As Single
+        Dim Mets As Single
+        Dim Pace As Single
+        Dim Work As Single
+        Dim HeartRate As Integer
     End Structure
     Friend Structure UnitSettings
         Dim Key As String

@@ -89,7 +89,7 @@ Partial Public Class frmCurve
             End If
 
             GetLabel23.Text = stage.sngSpeed
-            Data.StepX = stage.sngSpeed
+            Data.TargetSpeed = stage.sngSpeed
 
             GetLabel22.Text = stage.Instruction
 
