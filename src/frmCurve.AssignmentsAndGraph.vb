@@ -322,15 +322,15 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
     Friend Sub UpdateLabels()
 
         Try
-            Me.lblUnitSpeed.Text = "Peak Power: " & Me._unitSettings.Title & " w"
-            Me.FirstLabel().Text = "Peak Power: " & Me._unitSettings.Title & " w"
-            Me.lblUnitWeight.Text = "Peak Power: " & Me._unitSettings.Extension & " w"
-            Me.lblUnitSpeed1.Text = "Peak Power: " & Me._unitSettings.Title & " w"
-            Me.lblUnitWork.Text = "Peak Power: " & Me._unitSettings.Path & " w"
-            Me.lblUnitWork1.Text = "Peak Power: " & Me._unitSettings.Path & " w"
-            Me.FifteenthLabel().Text = "Peak Power: " & Me._unitSettings.Value & " w"
-            Me.lblUnitDistance1.Text = "Peak Power: " & Me._unitSettings.Value & " w"
-            Me.TwelfthLabel().Text = "Peak Power: " & Me._unitSettings.Caption & " w"
+            Me.lblUnitSpeed.Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
+            Me.FirstLabel().Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
+            Me.lblUnitWeight.Text = "Peak Power: " & Me._unitSettings.WeightUnits & " w"
+            Me.lblUnitSpeed1.Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
+            Me.lblUnitWork.Text = "Peak Power: " & Me._unitSettings.WorkUnits & " w"
+            Me.lblUnitWork1.Text = "Peak Power: " & Me._unitSettings.WorkUnits & " w"
+            Me.FifteenthLabel().Text = "Peak Power: " & Me._unitSettings.DistanceUnits & " w"
+            Me.lblUnitDistance1.Text = "Peak Power: " & Me._unitSettings.DistanceUnits & " w"
+            Me.TwelfthLabel().Text = "Peak Power: " & Me._unitSettings.PaceUnits & " w"
 
 
         Catch ex As Exception
@@ -480,8 +480,8 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     ''' <summary>
     ''' Series indexes 0 to 3 must be in the same order in both graphs. Each checkbox also sets one
-    ''' Options flag: power sets ShowGrid, heart rate ShowAxes, cadence SnapToGrid and cruise
-    ''' ShowLabels.
+    ''' Options flag: distance sets ShowDistance, speed ShowSpeed, heart rate ShowHeartRate and
+    ''' target speed ShowTargetSpeed.
     ''' </summary>
     Private Sub OnSeriesOneToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
@@ -489,14 +489,14 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
                 Me.GetTGraph1().Series(0).Visible = True
                 Me.GetTGraph2().Series(0).Visible = True
 
-                Me.Options.ShowGrid = True
+                Me.Options.ShowDistance = True
 
             Else
 
                 Me.GetTGraph1().Series(0).Visible = False
                 Me.GetTGraph2().Series(0).Visible = False
 
-                Me.Options.ShowGrid = False
+                Me.Options.ShowDistance = False
             End If
         Catch ex As Exception
             _errorLogger.LogException(ex.Message, ex.StackTrace, ex.ToString)
@@ -505,8 +505,8 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
     Private Sub OnSeriesTwoToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            ' Before the graph handle exists, this returns early. The heart-rate series and
-            ' ShowAxes then keep their previous state until the box changes again.
+            ' Before the graph handle exists, this returns early. The speed series and
+            ' ShowSpeed then keep their previous state until the box changes again.
             If Me.GetTGraph1().IsHandleCreated = False Then
 
                 Exit Sub
@@ -515,12 +515,12 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
                 Me.GetTGraph1().Series(1).Visible = True
                 Me.GetTGraph2().Series(1).Visible = True
-                Me.Options.ShowAxes = True
+                Me.Options.ShowSpeed = True
 
             Else
                 Me.GetTGraph1().Series(1).Visible = False
                 Me.GetTGraph2().Series(1).Visible = False
-                Me.Options.ShowAxes = False
+                Me.Options.ShowSpeed = False
 
             End If
         Catch ex As Exception
@@ -535,12 +535,12 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
             If Me.chkHeartRate.Checked = True Then
                 Me.GetTGraph1().Series(2).Visible = True
                 Me.GetTGraph2().Series(2).Visible = True
-                Me.Options.SnapToGrid = True
+                Me.Options.ShowHeartRate = True
 
             Else
                 Me.GetTGraph1().Series(2).Visible = False
                 Me.GetTGraph2().Series(2).Visible = False
-                Me.Options.SnapToGrid = False
+                Me.Options.ShowHeartRate = False
 
             End If
         Catch ex As Exception
@@ -554,12 +554,12 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
             If Me.chkTargetSpeed.Checked = True Then
                 Me.GetTGraph1().Series(3).Visible = True
                 Me.GetTGraph2().Series(3).Visible = True
-                Me.Options.ShowLabels = True
+                Me.Options.ShowTargetSpeed = True
 
             Else
                 Me.GetTGraph1().Series(3).Visible = False
                 Me.GetTGraph2().Series(3).Visible = False
-                Me.Options.ShowLabels = False
+                Me.Options.ShowTargetSpeed = False
 
             End If
         Catch ex As Exception

@@ -296,14 +296,14 @@ Partial Public Class frmCurve
 
             ' Each units column takes one fixed UnitSettings member. Keep this pairing unchanged
             ' when units are added or moved.
-            _currentResult.DistanceUnits = _unitSettings.Value
-            _currentResult.PaceUnits = _unitSettings.Caption
-            _currentResult.ForceUnits = _unitSettings.Key
-            _currentResult.PowerUnits = _unitSettings.FileName
-            _currentResult.SpeedUnits = _unitSettings.Title
-            _currentResult.WorkUnits = _unitSettings.Path
-            _currentResult.WeightUnits = _unitSettings.Extension
-            _currentResult.SampPerSecUnit = _unitSettings.Comment
+            _currentResult.DistanceUnits = _unitSettings.DistanceUnits
+            _currentResult.PaceUnits = _unitSettings.PaceUnits
+            _currentResult.ForceUnits = _unitSettings.ForceUnits
+            _currentResult.PowerUnits = _unitSettings.PowerUnits
+            _currentResult.SpeedUnits = _unitSettings.SpeedUnits
+            _currentResult.WorkUnits = _unitSettings.WorkUnits
+            _currentResult.WeightUnits = _unitSettings.WeightUnits
+            _currentResult.SampPerSecUnit = _unitSettings.SampPerSecUnit
 
             curveDataSet.GetResultsTable().Rows.Add(_currentResult)
             ' Pending binding edits are committed first so that Update sends them as well.

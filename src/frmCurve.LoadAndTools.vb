@@ -22,11 +22,11 @@ Partial Public Class frmCurve
 
       NodeSelected = False
 
-      Options.ShowGrid = False
-      Options.ShowAxes = False
+      Options.ShowDistance = False
+      Options.ShowSpeed = False
       Options.ShowLegend = False
-      Options.SnapToGrid = False
-      Options.ShowLabels = False
+      Options.ShowHeartRate = False
+      Options.ShowTargetSpeed = False
       Options.InvertAxes = True
       Options.AutoScale = False
 
@@ -148,7 +148,7 @@ Partial Public Class frmCurve
       LoadSettings()
 
       ' A new programme starts with a weight value of 70.
-      If Units.Extension = "New Programme" Then
+      If Units.WeightUnits = "New Programme" Then
         GetWeightEditor.Value = 70
       End If
 

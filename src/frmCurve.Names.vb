@@ -393,19 +393,19 @@ Partial Public Class frmCurve
     ' frmCurve.UnitConversion reads the unit names through the type; they are the fields of the form's Units.
     Partial Structure UnitSettings
         Friend Shared Function Units_Distance() As String
-            Return My.Forms.frmCurve.Units.Value
+            Return My.Forms.frmCurve.Units.DistanceUnits
         End Function
         Friend Shared Function Units_Speed() As String
-            Return My.Forms.frmCurve.Units.Title
+            Return My.Forms.frmCurve.Units.SpeedUnits
         End Function
         Friend Shared Function Units_Pace() As String
-            Return My.Forms.frmCurve.Units.Caption
+            Return My.Forms.frmCurve.Units.PaceUnits
         End Function
         Friend Shared Function Units_Work() As String
-            Return My.Forms.frmCurve.Units.Path
+            Return My.Forms.frmCurve.Units.WorkUnits
         End Function
         Friend Shared Function Units_Weight() As String
-            Return My.Forms.frmCurve.Units.Extension
+            Return My.Forms.frmCurve.Units.WeightUnits
         End Function
     End Structure
 End Class

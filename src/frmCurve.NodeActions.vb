@@ -386,16 +386,16 @@ Partial Public Class frmCurve
                 ChartTwo.Chart.Axes.Bottom.Title.Text = "Distance "
                 ' Any other setting keeps the axis increment and format from the previous
                 ' plot.
-                If _unitSettings.Value = "1/4" Then
+                If _unitSettings.DistanceUnits = "1/4" Then
                     ChartTwo.Chart.Axes.Bottom.Increment = 0.001
                     ChartTwo.Chart.Axes.Bottom.Labels.ValueFormat = "0.000"
-                ElseIf _unitSettings.Value = "0.005" Then
+                ElseIf _unitSettings.DistanceUnits = "0.005" Then
                     ChartTwo.Chart.Axes.Bottom.Increment = 1
                     ChartTwo.Chart.Axes.Bottom.Labels.ValueFormat = "0.00"
-                ElseIf _unitSettings.Value = "1/5" Then
+                ElseIf _unitSettings.DistanceUnits = "1/5" Then
                     ChartTwo.Chart.Axes.Bottom.Increment = 0.001
                     ChartTwo.Chart.Axes.Bottom.Labels.ValueFormat = "0.000"
-                ElseIf _unitSettings.Value = "1/6" Then
+                ElseIf _unitSettings.DistanceUnits = "1/6" Then
                     ChartTwo.Chart.Axes.Bottom.Increment = 1
                     ChartTwo.Chart.Axes.Bottom.Labels.ValueFormat = "0.00"
                 End If

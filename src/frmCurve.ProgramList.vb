@@ -160,22 +160,22 @@ Partial Public Class frmCurve
             End If
 
             'DataList Settings
-            chkDistance.Checked = Options.ShowGrid
-            chkSpeed.Checked = Options.ShowAxes
-            chkHeartRate.Checked = Options.SnapToGrid
-            chkTargetSpeed.Checked = Options.ShowLabels
+            chkDistance.Checked = Options.ShowDistance
+            chkSpeed.Checked = Options.ShowSpeed
+            chkHeartRate.Checked = Options.ShowHeartRate
+            chkTargetSpeed.Checked = Options.ShowTargetSpeed
 
-            ' Series 0 to 3 follow the ShowGrid, ShowAxes, SnapToGrid and ShowLabels options in
+            ' Series 0 to 3 follow the ShowDistance, ShowSpeed, ShowHeartRate and ShowTargetSpeed options in
             ' that order, on both graphs.
-            GetTGraph1().Series(0).Visible = Options.ShowGrid
-            GetTGraph1().Series(1).Visible = Options.ShowAxes
-            GetTGraph1().Series(2).Visible = Options.SnapToGrid
-            GetTGraph1().Series(3).Visible = Options.ShowLabels
+            GetTGraph1().Series(0).Visible = Options.ShowDistance
+            GetTGraph1().Series(1).Visible = Options.ShowSpeed
+            GetTGraph1().Series(2).Visible = Options.ShowHeartRate
+            GetTGraph1().Series(3).Visible = Options.ShowTargetSpeed
 
-            GetTGraph2().Series(0).Visible = Options.ShowGrid
-            GetTGraph2().Series(1).Visible = Options.ShowAxes
-            GetTGraph2().Series(2).Visible = Options.SnapToGrid
-            GetTGraph2().Series(3).Visible = Options.ShowLabels
+            GetTGraph2().Series(0).Visible = Options.ShowDistance
+            GetTGraph2().Series(1).Visible = Options.ShowSpeed
+            GetTGraph2().Series(2).Visible = Options.ShowHeartRate
+            GetTGraph2().Series(3).Visible = Options.ShowTargetSpeed
 
             'Achse KorrelationsKoeff.
 

@@ -131,12 +131,12 @@ Partial Public Class frmCurve
             workoutRow.Description = description
             workoutRow.CreationDate = Format(Now, "dd/MMM/yy HH:mm:ss").ToString
             workoutRow.ModifyDate = Format(Now, "dd/MMM/yy HH:mm:ss").ToString
-            workoutRow.DistanceUnits = Units.Value
-            workoutRow.PaceUnits = Units.Caption
-            workoutRow.SpeedUnits = Units.Title
-            workoutRow.WorkUnits = Units.Path
+            workoutRow.DistanceUnits = Units.DistanceUnits
+            workoutRow.PaceUnits = Units.PaceUnits
+            workoutRow.SpeedUnits = Units.SpeedUnits
+            workoutRow.WorkUnits = Units.WorkUnits
             workoutRow.FobKey = fobKey
-            workoutRow.WeightUnits = Units.Extension
+            workoutRow.WeightUnits = Units.WeightUnits
 
             ' adds the row to the workout table
             Curvedataset().GetProgramsTable().Rows.Add(workoutRow)

@@ -71,10 +71,10 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396680), Me.GetCountDownCheckBox().Checked.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396713), CInt(Me.GetAutoSaveCheckBox().CheckState))
 
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411705), Me.Options.ShowGrid.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411865), Me.Options.ShowAxes.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736396712), Me.Options.SnapToGrid.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411856), Me.Options.ShowLabels.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411705), Me.Options.ShowDistance.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411865), Me.Options.ShowSpeed.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736396712), Me.Options.ShowHeartRate.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411856), Me.Options.ShowTargetSpeed.ToString)
 
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736396760), "Tool_ToolX", Me.GetToolbarsManager().Toolbars.ToolbarsManager.LockToolbars.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "App", "MaxBtn", Me.exbarNavigationBar.Groups.ExplorerBar.NavigationMaxGroupHeaders)

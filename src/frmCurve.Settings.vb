@@ -37,10 +37,10 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396680), Me.GetCountDownCheckBox.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395228), NameLookup.Lookup(-1736396713), CInt(Me.GetAutoSaveCheckBox.CheckState))
 
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411705), Me.Options.ShowGrid.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411865), Me.Options.ShowAxes.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736396712), Me.Options.SnapToGrid.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411856), Me.Options.ShowLabels.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411705), Me.Options.ShowDistance.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411865), Me.Options.ShowSpeed.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736396712), Me.Options.ShowHeartRate.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395250), NameLookup.Lookup(-1736411856), Me.Options.ShowTargetSpeed.ToString)
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395029), NameLookup.Lookup(-1736395120), My.Forms.frmOptions.OptionGroup.Tag.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395029), NameLookup.Lookup(-1736394897), My.Forms.frmOptions.FirstOptionCheckBox.Checked.ToString)
@@ -95,13 +95,13 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396100), Me.UnitPathTextBox.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), Me.FirstComboEditor.Text)
 
-            Me.Units.Caption = Me.SecondComboEditor.Text
+            Me.Units.PaceUnits = Me.SecondComboEditor.Text
 
-            Me.Units.Extension = Me.FirstComboEditor.Text
-            Me.Units.Value = Me.UnitValueTextBox.Text
-            Me.Units.Title = Me.UnitTitleTextBox.Text
-            Me.Units.Path = Me.UnitPathTextBox.Text
-            Me.Units.Comment = Me.SizingNumericEditor.Text
+            Me.Units.WeightUnits = Me.FirstComboEditor.Text
+            Me.Units.DistanceUnits = Me.UnitValueTextBox.Text
+            Me.Units.SpeedUnits = Me.UnitTitleTextBox.Text
+            Me.Units.WorkUnits = Me.UnitPathTextBox.Text
+            Me.Units.SampPerSecUnit = Me.SizingNumericEditor.Text
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395926), Me.SizingNumericEditor.Value)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395967), CStr(_distanceSetpoint))
@@ -160,7 +160,7 @@ Partial Public Class frmCurve
             UpdateLabels()
 
             If LoggedInUserId = 0 Then
-                If Me.Units.Extension = NameLookup.Lookup(-1736384740) Then
+                If Me.Units.WeightUnits = NameLookup.Lookup(-1736384740) Then
                     Me.GetWeightEditor.Value = 70
                 Else
                     Me.GetWeightEditor.Value = 150
@@ -186,16 +186,16 @@ Partial Public Class frmCurve
                 Me.UnitTitleTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396116), String.Empty)
                 Me.UnitPathTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396100), String.Empty)
                 Me.FirstComboEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), String.Empty)
-                Me.Units.Caption = Me.SecondComboEditor.Text
+                Me.Units.PaceUnits = Me.SecondComboEditor.Text
 
-                Me.Units.Extension = Me.FirstComboEditor.Text
+                Me.Units.WeightUnits = Me.FirstComboEditor.Text
 
-                Me.Units.Value = Me.UnitValueTextBox.Text
-                Me.Units.Title = Me.UnitTitleTextBox.Text
-                Me.Units.Path = Me.UnitPathTextBox.Text
+                Me.Units.DistanceUnits = Me.UnitValueTextBox.Text
+                Me.Units.SpeedUnits = Me.UnitTitleTextBox.Text
+                Me.Units.WorkUnits = Me.UnitPathTextBox.Text
 
                 Me.SizingNumericEditor.Value = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395926), String.Empty)
-                Me.Units.Comment = Me.SizingNumericEditor.Text
+                Me.Units.SampPerSecUnit = Me.SizingNumericEditor.Text
 
 
                 Me.HeaderPathEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394981), String.Empty)

@@ -26,11 +26,11 @@ Partial Public Class frmCurve
     ''' </summary>
     <StructLayoutAttribute(LayoutKind.Sequential, CharSet:=CharSet.Ansi)> _
     Friend Structure DisplayOptions
-        Dim ShowGrid As Boolean
-        Dim ShowAxes As Boolean
-        Dim ShowLabels As Boolean
+        Dim ShowDistance As Boolean
+        Dim ShowSpeed As Boolean
+        Dim ShowTargetSpeed As Boolean
         Dim ShowLegend As Boolean
-        Dim SnapToGrid As Boolean
+        Dim ShowHeartRate As Boolean
         Dim AutoScale As Boolean
         Dim InvertAxes As Boolean
     End Structure
@@ -54,14 +54,14 @@ Partial Public Class frmCurve
         Dim HeartRate As Integer
     End Structure
     Friend Structure UnitSettings
-        Dim Key As String
-        Dim Value As String
-        Dim Title As String
-        Dim Caption As String
-        Dim Path As String
-        Dim FileName As String
-        Dim Extension As String
-        Dim Comment As String
+        Dim ForceUnits As String
+        Dim DistanceUnits As String
+        Dim SpeedUnits As String
+        Dim PaceUnits As String
+        Dim WorkUnits As String
+        Dim PowerUnits As String
+        Dim WeightUnits As String
+        Dim SampPerSecUnit As String
     End Structure
     Private Structure CurvePoint
         Dim Label As String

@@ -24,15 +24,15 @@ Partial Public Class frmCurve
             ' The circular scale maximum follows the unit title, for example 25 for the first
             ' title matched and 12 for two others. An unmatched title leaves the current maximum
             ' unchanged.
-            If (Me._unitSettings.Title = NameLookup.Lookup(-1736386465)) Then
+            If (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386465)) Then
                 CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 25.0
-            ElseIf (Me._unitSettings.Title = NameLookup.Lookup(-1736386514)) Then
+            ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386514)) Then
                 CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 12.0
-            ElseIf (Me._unitSettings.Title = NameLookup.Lookup(-1736386502)) Then
+            ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386502)) Then
                 CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 40.0
-            ElseIf (Me._unitSettings.Title = NameLookup.Lookup(-1736386334)) Then
+            ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386334)) Then
                 CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 12.0
-            ElseIf (Me._unitSettings.Title = NameLookup.Lookup(-1736386540)) Then
+            ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386540)) Then
                 CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 36.0
             End If
 
@@ -49,7 +49,7 @@ Partial Public Class frmCurve
             ' symmetric. Two-decimal units use ±0.05, which gives 11 readable steps of 0.01.
             ' One-decimal units use ±5.0, which gives 101 steps of 0.1. An unmatched value leaves
             ' decimals and ranges as they were.
-            If (Me._unitSettings.Value = NameLookup.Lookup(-1736386350)) Then
+            If (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386350)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 2
@@ -59,7 +59,7 @@ Partial Public Class frmCurve
                 ' whole scale; change them together.
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -0.05
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 0.05
-            ElseIf (Me._unitSettings.Value = NameLookup.Lookup(-1736386394)) Then
+            ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386394)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1
@@ -67,7 +67,7 @@ Partial Public Class frmCurve
                 CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 5.0
-            ElseIf (Me._unitSettings.Value = NameLookup.Lookup(-1736386391)) Then
+            ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386391)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 2
@@ -75,7 +75,7 @@ Partial Public Class frmCurve
                 CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -0.05
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -0.05
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 0.05
-            ElseIf (Me._unitSettings.Value = NameLookup.Lookup(-1736386419)) Then
+            ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386419)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1
@@ -83,7 +83,7 @@ Partial Public Class frmCurve
                 CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 5.0
-            ElseIf (Me._unitSettings.Value = NameLookup.Lookup(-1736386376)) Then
+            ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386376)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1

@@ -369,7 +369,7 @@ Partial Public Class frmCurve
 
         ' Every power unit except the one tested returns the value unchanged. For the tested unit,
         ' 746 × 0.001341 ≈ 1.0.
-        If (Units.FileName = StringTable.Lookup(-1736399836)) Then
+        If (Units.PowerUnits = StringTable.Lookup(-1736399836)) Then
             returnValue = CSng(value * 0.001341)
         Else
             returnValue = value

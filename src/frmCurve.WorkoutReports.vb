@@ -125,16 +125,16 @@ Partial Public Class frmCurve
                 udeDistanceVConstantPower.Chart.Axes.Bottom.Title.Text = "Distance"
                 ' A unit other than these four keeps the increment and label format from the
                 ' previous load.
-                If Units.Value = "Kilometers" Then
+                If Units.DistanceUnits = "Kilometers" Then
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Increment = 0.001
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Labels.ValueFormat = "#.####"
-                ElseIf Units.Value = "Miles" Then
+                ElseIf Units.DistanceUnits = "Miles" Then
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Increment = 1
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Labels.ValueFormat = "#.###0"
-                ElseIf Units.Value = "Meters" Then
+                ElseIf Units.DistanceUnits = "Meters" Then
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Increment = 0.001
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Labels.ValueFormat = "#.####"
-                ElseIf Units.Value = "Yards" Then
+                ElseIf Units.DistanceUnits = "Yards" Then
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Increment = 1
                     udeDistanceVConstantPower.Chart.Axes.Bottom.Labels.ValueFormat = "#.###0"
                 End If
