@@ -323,14 +323,14 @@ ariaType.ActiveNode.Text & " with " & getRows.Rows.Count.ToString & _
 
         Try
             Me.lblUnitSpeed.Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
-            Me.FirstLabel().Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
+            Me.lblUnitSpeed2.Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
             Me.lblUnitWeight.Text = "Peak Power: " & Me._unitSettings.WeightUnits & " w"
             Me.lblUnitSpeed1.Text = "Peak Power: " & Me._unitSettings.SpeedUnits & " w"
             Me.lblUnitWork.Text = "Peak Power: " & Me._unitSettings.WorkUnits & " w"
             Me.lblUnitWork1.Text = "Peak Power: " & Me._unitSettings.WorkUnits & " w"
-            Me.FifteenthLabel().Text = "Peak Power: " & Me._unitSettings.DistanceUnits & " w"
+            Me.lblUnitDistance.Text = "Peak Power: " & Me._unitSettings.DistanceUnits & " w"
             Me.lblUnitDistance1.Text = "Peak Power: " & Me._unitSettings.DistanceUnits & " w"
-            Me.TwelfthLabel().Text = "Peak Power: " & Me._unitSettings.PaceUnits & " w"
+            Me.lblUnitPace.Text = "Peak Power: " & Me._unitSettings.PaceUnits & " w"
 
 
         Catch ex As Exception

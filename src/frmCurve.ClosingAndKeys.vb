@@ -45,13 +45,13 @@ Partial Public Class frmCurve
         If frmNewUserLoaded Or frmSaveAsLoaded Then
             Return
         End If
-        ' A semicolon starts a new fob read: the buffer is cleared and focus moves to FirstGauge.
+        ' A semicolon starts a new fob read: the buffer is cleared and focus moves to ledTime.
         ' Returning here keeps the semicolon itself out of the captured text.
         If key = Keys.OemSemicolon Then
             keyFobTimer.Enabled = True
             _isCapturingInput = True
             _capturedInput = String.Empty
-            FirstGauge.Focus()
+            ledTime.Focus()
             Return
         End If
         ' After any Shift key, later keys are no longer appended, but a following '?' still

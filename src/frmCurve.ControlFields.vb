@@ -31,11 +31,6 @@ Partial Public Class frmCurve
     ''' must marshal to the UI thread with Invoke or BeginInvoke.
     ''' </summary>
     Friend WithEvents RefreshTimer As System.Timers.Timer
-    Friend WithEvents SecondCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents ThirdCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents FourthCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents FifthCheck As System.Windows.Forms.CheckBox
-    Friend WithEvents SixthCheck As System.Windows.Forms.CheckBox
     Friend WithEvents HelpHints As System.Windows.Forms.HelpProvider
     Friend WithEvents ToolTipHints As System.Windows.Forms.ToolTip
     ''' <summary>
@@ -46,19 +41,10 @@ Partial Public Class frmCurve
     ''' ends.
     ''' </summary>
     Friend WithEvents FirstWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents SecondWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents ThirdWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents FourthWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents PathTextEditor As Infragistics.Win.UltraWinEditors.UltraTextEditor
-    Friend WithEvents FirstLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstGauge As Dundas.Gauges.WinControl.GaugeContainer
-    Friend WithEvents StartDatePicker As System.Windows.Forms.DateTimePicker
-    Friend WithEvents SecondLabel As System.Windows.Forms.Label
     Friend WithEvents ThirdLabel As System.Windows.Forms.Label
-    Friend WithEvents FifthWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents SixthWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents SeventhWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents EighthWorker As System.ComponentModel.BackgroundWorker
     ''' <summary>
     ''' SaveDialog and FolderDialog must be shown from the UI thread, which must be STA. Call
     ''' them before starting a worker or from its RunWorkerCompleted handler, never from DoWork.
@@ -66,14 +52,8 @@ Partial Public Class frmCurve
     Friend WithEvents SaveDialog As System.Windows.Forms.SaveFileDialog
     Friend WithEvents FourthLabel As System.Windows.Forms.Label
     Friend WithEvents FifthLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
-    Friend WithEvents SecondCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
     Friend WithEvents SixthLabel As System.Windows.Forms.Label
     Friend WithEvents SeventhLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirdCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
-    Friend WithEvents FourthCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
-    Friend WithEvents FirstNumericEditor As Infragistics.Win.UltraWinEditors.UltraNumericEditor
-    Friend WithEvents FifthCheckEditor As Infragistics.Win.UltraWinEditors.UltraCheckEditor
     Friend WithEvents ResultChart As Steema.TeeChart.TChart
     Friend WithEvents FirstLineSeries As Steema.TeeChart.Styles.FastLine
     Friend WithEvents SecondLineSeries As Steema.TeeChart.Styles.FastLine
@@ -85,21 +65,13 @@ Partial Public Class frmCurve
     ''' This field is Private, unlike its Friend neighbours, so other types in the assembly
     ''' cannot reach it.
     ''' </summary>
-    Private WithEvents SearchTextEditor As Infragistics.Win.UltraWinEditors.UltraTextEditor
     Friend WithEvents FolderDialog As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents SecondGauge As Dundas.Gauges.WinControl.GaugeContainer
     Friend WithEvents NinthLabel As System.Windows.Forms.Label
     Friend WithEvents TenthLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirdGauge As Dundas.Gauges.WinControl.GaugeContainer
     Friend WithEvents EleventhLabel As System.Windows.Forms.Label
-    Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
     Friend WithEvents ThirteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstComboEditor As Infragistics.Win.UltraWinEditors.UltraComboEditor
     Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SecondComboEditor As Infragistics.Win.UltraWinEditors.UltraComboEditor
-    Friend WithEvents FifteenthLabel As System.Windows.Forms.Label
     Friend WithEvents SixteenthLabel As System.Windows.Forms.Label
-    Friend WithEvents SecondNumericEditor As Infragistics.Win.UltraWinEditors.UltraNumericEditor
     Friend WithEvents ResultColumn As System.Windows.Forms.ColumnHeader
     Friend WithEvents DetailsGroup As System.Windows.Forms.GroupBox
     Friend WithEvents SeventeenthLabel As System.Windows.Forms.Label
@@ -109,7 +81,6 @@ Partial Public Class frmCurve
     Friend WithEvents TwentyFirstLabel As System.Windows.Forms.Label
     Friend WithEvents TwentySecondLabel As System.Windows.Forms.Label
     Friend WithEvents TwentyThirdLabel As System.Windows.Forms.Label
-    Friend WithEvents TwentyFourthLabel As System.Windows.Forms.Label
     Friend WithEvents TwentyFifthLabel As System.Windows.Forms.Label
 #End Region
 

@@ -23,10 +23,10 @@ Partial Public Class frmCurve
             If Not (Me.Data.TimeText Is Nothing) Then
                 ' Name needs at least 8 characters. The characters at positions 2 and 5 are
                 ' replaced. A shorter name throws, which also skips the ElapsedMinutes update.
-                Me.FirstGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).OutOfRangeString = Me.Data.TimeText.Substring(0, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(3, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(6, 2)
+                Me.ledTime.NumericIndicators(NameLookup.Lookup(-1736382619)).OutOfRangeString = Me.Data.TimeText.Substring(0, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(3, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(6, 2)
                 ' A value too large for the indicator makes it show OutOfRangeString instead of a
                 ' number.
-                Me.FirstGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Value = 99999999
+                Me.ledTime.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = 99999999
             End If
 
             If Me.Data.WholeSeconds > 0 Then
@@ -94,10 +94,10 @@ Partial Public Class frmCurve
 
             ' Zero speed would divide by zero below, so the pace is shown as 0.
             If Format$(Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value, NameLookup.Lookup(-1736377440)) = 0 Then
-                Me.ThirdGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Value = 0
+                Me.ledPace.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = 0
             Else
 
-                If Me.SecondComboEditor().Text = NameLookup.Lookup(-1736384559) Then
+                If Me.cboPace.Text = NameLookup.Lookup(-1736384559) Then
                     ' Pace in minutes per unit is 60 divided by speed per hour. For example, 8
                     ' gives 7.5.
                     PerfPaceSpeedToDisplay = Format$((60 / (ConfigureUnitsSpeedToMilesPerHrFrom(Format$(Data.Speed, NameLookup.Lookup(-1736386595))))), NameLookup.Lookup(-1736386991))
@@ -126,11 +126,11 @@ Partial Public Class frmCurve
                 ' Above 99.99 only one decimal is shown.
                 If PerfPaceSpeedToDisplay > 99.99 Then
                     ' No need for precision at the level of a second..
-                    Me.ThirdGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
-                    Me.ThirdGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Value = Format$(PerfPaceSpeedToDisplay, NameLookup.Lookup(-1736386991))
+                    Me.ledPace.NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
+                    Me.ledPace.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = Format$(PerfPaceSpeedToDisplay, NameLookup.Lookup(-1736386991))
                 Else
-                    Me.ThirdGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
-                    Me.ThirdGauge().NumericIndicators(NameLookup.Lookup(-1736382619)).Value = Format$(PerfPaceSpeedToDisplay, NameLookup.Lookup(-1736386991))
+                    Me.ledPace.NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
+                    Me.ledPace.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = Format$(PerfPaceSpeedToDisplay, NameLookup.Lookup(-1736386991))
                 End If
 
             End If

@@ -372,7 +372,7 @@ Partial Public Class frmCurve
       If result <> DialogResult.OK Then Exit Sub
 
       ' The worker is started before the modal dialog opens, so it runs while the dialog is shown.
-      EighthWorker.RunWorkerAsync(ResultsTree.ActiveNode.DataKey)
+      BackgroundWorkerExportCSV.RunWorkerAsync(ResultsTree.ActiveNode.DataKey)
 
       frmDownloadDataResults.ToolStripStatusLabel1.Text = "Extracting Samples to local machine database..."
 

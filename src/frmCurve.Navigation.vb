@@ -192,8 +192,8 @@ Partial Public Class frmCurve
 	End Sub
 
 	''' <summary>
-	''' Series order is fixed: 0 follows MainCheckEditor, 1 FourthCheckEditor, 2 SecondCheckEditor,
-	''' 3 FirstCheckEditor. The chart needs at least four series.
+	''' Series order is fixed: 0 follows chkDistanceRep, 1 chkSpeedRep, 2 chkHeartRateRep,
+	''' 3 chkTargetSpeedRep. The chart needs at least four series.
 	''' </summary>
 	Private Sub ExportChartToPng()
 		Try
@@ -203,17 +203,17 @@ Partial Public Class frmCurve
 			Else
 				ultraChart.Series(0).Visible = True
 			End If
-			If FourthCheckEditor.Checked = False Then
+			If chkSpeedRep.Checked = False Then
 				ultraChart.Series(1).Visible = False
 			Else
 				ultraChart.Series(1).Visible = True
 			End If
-			If SecondCheckEditor.Checked = False Then
+			If chkHeartRateRep.Checked = False Then
 				ultraChart.Series(2).Visible = False
 			Else
 				ultraChart.Series(2).Visible = True
 			End If
-			If FirstCheckEditor.Checked = False Then
+			If chkTargetSpeedRep.Checked = False Then
 				ultraChart.Series(3).Visible = False
 			Else
 				ultraChart.Series(3).Visible = True

@@ -157,7 +157,7 @@ Partial Public Class frmCurve
                 ThisResult.DistanceUnits <> cbDistance.Text Or _
                 ThisResult.SpeedUnits <> cbSpeed.Text Or _
                 ThisResult.WorkUnits <> cbWork.Text Or _
-                ThisResult.WeightUnits <> FirstComboEditor.Text Then
+                ThisResult.WeightUnits <> cboWeight.Text Then
 
                 'If unit is different then giving warning by a form.
                 'The form will force cancel curve open OR
@@ -169,7 +169,7 @@ Partial Public Class frmCurve
                 frmPaceUnitCompare.txtCurD.Text = cbDistance.Text
                 frmPaceUnitCompare.txtCurS.Text = cbSpeed.Text
                 frmPaceUnitCompare.txtCurW.Text = cbWork.Text
-                frmPaceUnitCompare.txtCurWe.Text = FirstComboEditor.Text
+                frmPaceUnitCompare.txtCurWe.Text = cboWeight.Text
 
                 frmPaceUnitCompare.txtSavedSR.Text = ThisResult.SampPerSecUnit
                 frmPaceUnitCompare.txtSavedD.Text = ThisResult.DistanceUnits
@@ -188,7 +188,7 @@ Partial Public Class frmCurve
                     cbDistance.Text = ThisResult.DistanceUnits
                     cbSpeed.Text = ThisResult.SpeedUnits
                     cbWork.Text = ThisResult.WorkUnits
-                    FirstComboEditor.Text = ThisResult.WeightUnits
+                    cboWeight.Text = ThisResult.WeightUnits
 
                     ' The adopted settings are saved before the labels are redrawn.
                     SaveReport()
@@ -232,7 +232,7 @@ Partial Public Class frmCurve
             ' The worker is started before the modal progress dialog opens, because ShowDialog
             ' blocks this method until the dialog closes. RunWorkerAsync throws if the worker
             ' is still busy, and the catch only logs it.
-            FourthWorker.RunWorkerAsync()
+            BackgroundWorkerOpenPaceWorkout.RunWorkerAsync()
 
             FormProgressbar.Label1.Text = "Unloading Curve"
             FormProgressbar.ShowDialog()
@@ -339,12 +339,12 @@ Partial Public Class frmCurve
             'Setting ByTime units based on user settings
             If _isTimeBased = True Then
                 GetLabel24.Text = FormatDuration(SecondsDT.lngTime)
-                SecondLabel.Text = GetLabel24.Text
+                lblNextStageTimeDist.Text = GetLabel24.Text
                 GetLabel18.Text = "seconds"
             Else
 
                 GetLabel24.Text = SecondsDT.sngDistance
-                SecondLabel.Text = GetLabel24.Text
+                lblNextStageTimeDist.Text = GetLabel24.Text
                 GetLabel18.Text = "meters"
             End If
 

@@ -348,9 +348,9 @@ Partial Public Class frmCurve
                     ' through Option Strict Off.
                     Dim drWorkout As CurveDBDataSet.WorkoutsRow = Me.mclsCurveDBDataSet.GetProgramsTable().Rows.Find(tmpNode.DataKey)
                     If drWorkout.ProgramType = NameLookup.Lookup(-1736391528) Then
-                        Me.TwentyFourthLabel.Text = NameLookup.Lookup(-1736390113)
+                        Me.lblProgTypeTxt.Text = NameLookup.Lookup(-1736390113)
                     Else
-                        Me.TwentyFourthLabel.Text = NameLookup.Lookup(-1736389910)
+                        Me.lblProgTypeTxt.Text = NameLookup.Lookup(-1736389910)
                     End If
             End Select
 

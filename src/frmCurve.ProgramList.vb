@@ -44,7 +44,7 @@ Partial Public Class frmCurve
             If CurveRow Is Nothing Then Exit Sub
 
             'Worker: Befüllen DB
-            SecondWorker().RunWorkerAsync(CurveID)
+            BackgroundWorkerLoadGraphs.RunWorkerAsync(CurveID)
 
             'Progressbar anzeigen
             AppHost.Forms.ProgressForm.ShowDialog()
@@ -219,7 +219,7 @@ Partial Public Class frmCurve
             AppHost.Forms.ProgressForm.GetStatusLabel().Text = NameLookup.Lookup(-1736393098)
 
             'Worker starten
-            ThirdWorker().RunWorkerAsync()
+            BackgroundWorkerDeleteResult.RunWorkerAsync()
 
             'Progressbar anzeigen
             AppHost.Forms.ProgressForm.ShowDialog()
@@ -567,17 +567,17 @@ Partial Public Class frmCurve
                 ' by the check box.
                 If GetTimeDistCheckBox().Checked = False Then
                     GetTimePicker().Enabled = True
-                    SecondNumericEditor().Enabled = False
+                    txtPEDistance.Enabled = False
                 Else
                     GetTimePicker().Enabled = False
-                    SecondNumericEditor().Enabled = True
+                    txtPEDistance.Enabled = True
                 End If
 
                 ' With several steps selected, the editors end up showing the last one in the
                 ' loop.
                 GetTimePicker().Text = Item.SubItems(1).Text
                 GetFirstNumericEditor().Value = Item.SubItems(2).Text
-                SecondNumericEditor().Text = Item.SubItems(3).Text
+                txtPEDistance.Text = Item.SubItems(3).Text
                 GetCycleEditor().Text = Item.SubItems(4).Text
 
             Next
@@ -587,12 +587,12 @@ Partial Public Class frmCurve
 
                 GetTimePicker().Enabled = False
                 GetFirstNumericEditor().Enabled = False
-                SecondNumericEditor().Enabled = False
+                txtPEDistance.Enabled = False
                 GetCycleEditor().Enabled = False
 
                 GetTimePicker().Text = FormatDuration(0)
                 GetFirstNumericEditor().Value = 0
-                SecondNumericEditor().Value = 0
+                txtPEDistance.Value = 0
                 GetCycleEditor().Text = NameLookup.Lookup(-1736386676)
 
             End If

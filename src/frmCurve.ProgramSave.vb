@@ -600,7 +600,7 @@ Partial Public Class frmCurve
          '  clears various objects
          GetTimePicker().Text = FormatDuration(0)
          txtPESpeed.Value = 0
-         SecondNumericEditor().Value = 0
+         txtPEDistance.Value = 0
          cboPEInstruction.Text = "Disconnected"
          ' Only the first chart series is cleared.
          GetPeChart().Series(0).Clear()

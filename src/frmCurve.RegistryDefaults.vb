@@ -53,8 +53,8 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "Status", Me.GetAutoStartCheckBox().Checked.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, NameLookup.Lookup(-1736395228), "PropertiesProfile", Me.GetGroupModeCheckBox().Checked.ToString)
 
-                Me.SearchTextEditor().Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "Documents", Me.SearchTextEditor().Text)
+                Me.txtExportCsv.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "Documents", Me.txtExportCsv.Text)
 
                 Me.MyForceDBConnectionString = "PROVIDER=MSOLAP;DATA SOURCE=localhost;USER ID=MARSService;PASSWORD=<password>;INITIAL CATALOG=MARSDW"
 
@@ -102,12 +102,12 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Explorer", "Templates", Me.GetExplorerBar1().Groups("Defs").Expanded.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Explorer", "Remote", Me.GetExplorerBar3().Groups("Defs").Expanded.ToString)
 
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "Remote", Me.ThirdCheckEditor().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "Local", Me.FourthCheckEditor().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "None", Me.SecondCheckEditor().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "DefX", Me.FirstCheckEditor().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "DefY", Me.FifthCheckEditor().Checked.ToString)
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", NameLookup.Lookup(-1736377841), Me.FirstNumericEditor().Value.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "Remote", Me.chkDistanceRep.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "Local", Me.chkSpeedRep.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "None", Me.chkHeartRateRep.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "DefX", Me.chkTargetSpeedRep.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "DefY", Me.chkDistSplits.Checked.ToString)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", NameLookup.Lookup(-1736377841), Me.txtDistSplits.Value.ToString)
 
                 SaveReport()
                 Me.Invalidate()

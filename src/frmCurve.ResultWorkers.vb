@@ -111,20 +111,20 @@ Partial Public Class frmCurve
                     End If
 
 
-                    If FourthCheckEditor.Checked = False Then
+                    If chkSpeedRep.Checked = False Then
                         tchtResults.Series(1).Visible = False
                     Else
                         tchtResults.Series(1).Visible = True
                     End If
 
 
-                    If SecondCheckEditor.Checked = False Then
+                    If chkHeartRateRep.Checked = False Then
                         tchtResults.Series(2).Visible = False
                     Else
                         tchtResults.Series(2).Visible = True
                     End If
 
-                    If FirstCheckEditor.Checked = False Then
+                    If chkTargetSpeedRep.Checked = False Then
                         tchtResults.Series(3).Visible = False
                     Else
                         tchtResults.Series(3).Visible = True
@@ -347,20 +347,20 @@ Partial Public Class frmCurve
             End If
 
 
-            If FourthCheckEditor.Checked = False Then
+            If chkSpeedRep.Checked = False Then
                 tchtResults.Series(1).Visible = False
             Else
                 tchtResults.Series(1).Visible = True
             End If
 
 
-            If SecondCheckEditor.Checked = False Then
+            If chkHeartRateRep.Checked = False Then
                 tchtResults.Series(2).Visible = False
             Else
                 tchtResults.Series(2).Visible = True
             End If
 
-            If FirstCheckEditor.Checked = False Then
+            If chkTargetSpeedRep.Checked = False Then
                 tchtResults.Series(3).Visible = False
             Else
                 tchtResults.Series(3).Visible = True

@@ -53,11 +53,11 @@ Partial Public Class frmCurve
             ' tab the checks run in a fixed order, and the first condition met ends the tick
             ' through Exit Sub.
             If GetTabControl.ActiveTab.Key = NameLookup.Lookup(-1736382173) Then
-                If SixthCheck.CheckState = CheckState.Checked Then
+                If chkboxTime.CheckState = CheckState.Checked Then
 
                     ' Format returns text that is converted back to Double, so the percentage is
                     ' rounded to that format's precision. Example: 30 of 120 gives 25.
-                    CurveProgressPercent = Format(Data.ElapsedSeconds / ParseDuration2(StartDatePicker.Text) * 100, NameLookup.Lookup(-1736386595))
+                    CurveProgressPercent = Format(Data.ElapsedSeconds / ParseDuration2(txtboxTime.Text) * 100, NameLookup.Lookup(-1736386595))
 
                     ' A NaN result (such as 0 / 0) is detected by its text and takes the same end
                     ' path as reaching the target.
@@ -80,7 +80,7 @@ Partial Public Class frmCurve
                         End If
                     End If
                     ' The end test uses the raw values, not the rounded percentage.
-                    If Data.ElapsedSeconds >= ParseDuration2(StartDatePicker.Text) Then
+                    If Data.ElapsedSeconds >= ParseDuration2(txtboxTime.Text) Then
 
                         UltraStatusBar1.Panels(NameLookup.Lookup(-1736391751)).ProgressBarInfo.Value = 100
                         If IsCommReady = True Then
@@ -96,7 +96,7 @@ Partial Public Class frmCurve
                     'check for end condition
                 End If
                 '******************
-                If FifthCheck.CheckState = CheckState.Checked Then
+                If chkboxDist.CheckState = CheckState.Checked Then
 
                     CurveProgressPercent = Format(GetGauge2.NumericIndicators(NameLookup.Lookup(-1736382619)).Value / GetNumericEditor1.Value * 100, NameLookup.Lookup(-1736386595))
 
@@ -132,7 +132,7 @@ Partial Public Class frmCurve
                     'check for end condition
                 End If
                 '******************
-                If FourthCheck.CheckState = CheckState.Checked AndAlso GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor2.Text) Then
+                If chkboxSpeed.CheckState = CheckState.Checked AndAlso GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor2.Text) Then
                     If IsCommReady = True Then
                         StartPolling()
                     Else
@@ -145,7 +145,7 @@ Partial Public Class frmCurve
                     Exit Sub
                 End If
                 '******************
-                If ThirdCheck.CheckState = CheckState.Checked Then
+                If chkboxWork.CheckState = CheckState.Checked Then
 
                     CurveProgressPercent = Format(ledWork.NumericIndicators(NameLookup.Lookup(-1736382619)).Value / GetNumericEditor4.Value * 100, NameLookup.Lookup(-1736386595))
 
@@ -184,7 +184,7 @@ Partial Public Class frmCurve
                     'check for end condition
                 End If
                 '******************
-                If SecondCheck.CheckState = CheckState.Checked AndAlso HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor3.Text) Then
+                If chkboxHR.CheckState = CheckState.Checked AndAlso HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value >= CDbl(GetNumericEditor3.Text) Then
 
                     If IsCommReady = True Then
                         StartPolling()
@@ -264,7 +264,7 @@ Partial Public Class frmCurve
                         ' The next segment's length is added to give its cumulative end, stored as
                         ' Single.
                         PrimaryTotal = CSng(PrimaryTotal + PrimaryValues(CurrentIndex))
-                        SecondLabel.Text = FormatDuration(CLng(PrimaryTotal))
+                        lblNextStageTimeDist.Text = FormatDuration(CLng(PrimaryTotal))
                         PlaySelectedSound()
                     End If
                 Else
@@ -320,9 +320,9 @@ Partial Public Class frmCurve
                         Data.Speed = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
                         UpdateSpeedGauge()
                         ' The running total is rounded to the display format at each step, so it
-                        ' matches SecondLabel.
+                        ' matches lblNextStageTimeDist.
                         RawValue = CSng(Format(RawValue + RawValues(CurrentIndex), NameLookup.Lookup(-1736389706)))
-                        SecondLabel.Text = Format(RawValue, NameLookup.Lookup(-1736389706))
+                        lblNextStageTimeDist.Text = Format(RawValue, NameLookup.Lookup(-1736389706))
                         PlaySelectedSound()
                     End If
                 End If

@@ -149,12 +149,12 @@ Partial Public Class frmCurve
             ' Date and numeric editors are only changed while that tab is in view; on other tabs
             ' they keep their state.
             If Me.GetTabControl().Tabs(StringTable.Lookup(-1736382173)).IsInView = True Then
-                Me.SixthCheck().Enabled = False
-                Me.FifthCheck().Enabled = False
-                Me.FourthCheck().Enabled = False
-                Me.ThirdCheck().Enabled = False
-                Me.SecondCheck().Enabled = False
-                Me.StartDatePicker().Enabled = False
+                Me.chkboxTime.Enabled = False
+                Me.chkboxDist.Enabled = False
+                Me.chkboxSpeed.Enabled = False
+                Me.chkboxWork.Enabled = False
+                Me.chkboxHR.Enabled = False
+                Me.txtboxTime.Enabled = False
                 Me.GetNumericEditor1().Enabled = False
                 Me.GetNumericEditor2().Enabled = False
                 Me.GetNumericEditor4().Enabled = False
@@ -188,31 +188,31 @@ Partial Public Class frmCurve
             Me.GetTestLogManager().Enabled = True
 
             If Me.GetTabControl().Tabs(StringTable.Lookup(-1736382173)).IsInView = True Then
-                Me.SixthCheck().Enabled = True
-                Me.FifthCheck().Enabled = True
-                Me.FourthCheck().Enabled = True
-                Me.ThirdCheck().Enabled = True
-                Me.SecondCheck().Enabled = True
+                Me.chkboxTime.Enabled = True
+                Me.chkboxDist.Enabled = True
+                Me.chkboxSpeed.Enabled = True
+                Me.chkboxWork.Enabled = True
+                Me.chkboxHR.Enabled = True
                 ' Each editor is re-enabled only when its check box is checked, so unchecked
                 ' options stay locked.
-                If Me.SixthCheck().CheckState = CheckState.Checked Then
-                    Me.StartDatePicker().Enabled = True
+                If Me.chkboxTime.CheckState = CheckState.Checked Then
+                    Me.txtboxTime.Enabled = True
                 End If
-                If Me.FifthCheck().CheckState = CheckState.Checked Then
+                If Me.chkboxDist.CheckState = CheckState.Checked Then
                     Me.GetNumericEditor1().Enabled = True
                 End If
 
-                If Me.FifthCheck().CheckState = CheckState.Checked Then
+                If Me.chkboxDist.CheckState = CheckState.Checked Then
                     Me.GetNumericEditor1().Enabled = True
                 End If
 
-                If Me.FourthCheck().CheckState = CheckState.Checked Then
+                If Me.chkboxSpeed.CheckState = CheckState.Checked Then
                     Me.GetNumericEditor2().Enabled = True
                 End If
-                If Me.ThirdCheck().CheckState = CheckState.Checked Then
+                If Me.chkboxWork.CheckState = CheckState.Checked Then
                     Me.GetNumericEditor4().Enabled = True
                 End If
-                If Me.SecondCheck().CheckState = CheckState.Checked Then
+                If Me.chkboxHR.CheckState = CheckState.Checked Then
                     Me.txtboxHR.Enabled = True
                 End If
 
@@ -329,8 +329,8 @@ Partial Public Class frmCurve
         Try
             ' RunWorkerAsync throws if the worker is still running, so polling is only started
             ' when idle.
-            If Me.FifthWorker().IsBusy <> True Then
-                Me.FifthWorker().RunWorkerAsync()
+            If Me.BackgroundWorkerStopWorkout.IsBusy <> True Then
+                Me.BackgroundWorkerStopWorkout.RunWorkerAsync()
             End If
         Catch ex As Exception
             ' If starting the poll fails, both ports are closed before the message is shown.
@@ -445,7 +445,7 @@ Partial Public Class frmCurve
                     End If
                     Me.GetLabel21().Text = CStr(CurrentIndex + 1)
                     Me.GetLabel24().Text = Me.FormatDuration(CLng(PrimaryValues(CurrentIndex)))
-                    Me.SecondLabel().Text = Me.GetLabel24().Text
+                    Me.lblNextStageTimeDist.Text = Me.GetLabel24().Text
                     Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
                     Me.GetLabel22().Text = Labels(CurrentIndex)
                     ' TargetSpeed goes through the same format string as Label23, so the gauge uses the
@@ -459,7 +459,7 @@ Partial Public Class frmCurve
                     End If
                     Me.GetLabel21().Text = CStr(CurrentIndex + 1)
                     Me.GetLabel24().Text = Format(RawValues(CurrentIndex), StringTable.Lookup(-1736389706))
-                    Me.SecondLabel().Text = Me.GetLabel24().Text
+                    Me.lblNextStageTimeDist.Text = Me.GetLabel24().Text
                     Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
                     Me.GetLabel22().Text = Labels(CurrentIndex)
                     Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))

@@ -397,7 +397,7 @@ Partial Public Class frmCurve
 #Region "Serial Port Setup textbox Sortcuts"
     Private Sub OnMaskedBoxEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            SecondNumericEditor.SelectAll()
+            txtPEDistance.SelectAll()
         Catch ex As Exception
             _errorLogger.ReportError(ex.Message, ex.StackTrace, StringTable.Lookup(-1736378785))
         End Try
@@ -493,8 +493,8 @@ Partial Public Class frmCurve
             GetGauge6.NumericIndicators(StringTable.Lookup(-1736387486)).Value = Format(ElapsedTime.TotalSeconds, StringTable.Lookup(-1736389702))
             ' The substrings assume Data.TimeText has two-character fields at positions 0, 3 and 6 and
             ' at least 8 characters. A shorter name throws, and the handler reports it.
-            FirstGauge.NumericIndicators(StringTable.Lookup(-1736382619)).OutOfRangeString = Data.TimeText.Substring(0, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(3, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(6, 2)
-            FirstGauge.NumericIndicators(StringTable.Lookup(-1736382619)).Value = 99999999
+            ledTime.NumericIndicators(StringTable.Lookup(-1736382619)).OutOfRangeString = Data.TimeText.Substring(0, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(3, 2) & StringTable.Lookup(-1736395594) & Data.TimeText.Substring(6, 2)
+            ledTime.NumericIndicators(StringTable.Lookup(-1736382619)).Value = 99999999
             Data.ElapsedSeconds = CSng(ElapsedTime.TotalSeconds)
             Data.ElapsedMinutes = CSng(ElapsedTime.TotalMinutes)
             Data.Speed = ConfigureUnitsSpeed(OffsetX)

@@ -49,7 +49,7 @@ Partial Public Class frmCurve
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394981), Me.HeaderPathEditor.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394770), Me.FooterPathEditor.Text)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), Me.SearchTextEditor.Text)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), Me.txtExportCsv.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394767), Me.GetEnableGroupModeCheckBox.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394805), Me.GetAutoStartCheckBox.Checked.ToString)
 
@@ -70,12 +70,12 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394860), Me.GetServerDbRadioButton.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), Me.DbOptionCheckBox.Checked.ToString)
 
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377891), Me.ThirdCheckEditor.Checked.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377944), Me.FourthCheckEditor.Checked.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377873), Me.SecondCheckEditor.Checked.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736378089), Me.FirstCheckEditor.Checked.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377747), Me.FifthCheckEditor.Checked.ToString)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377841), Me.FirstNumericEditor.Value.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377891), Me.chkDistanceRep.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377944), Me.chkSpeedRep.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377873), Me.chkHeartRateRep.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736378089), Me.chkTargetSpeedRep.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377747), Me.chkDistSplits.Checked.ToString)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377841), Me.txtDistSplits.Value.ToString)
 
             If CurrentFilePath <> String.Empty Then
                 _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395130), CurrentFilePath)
@@ -93,11 +93,11 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396065), Me.UnitValueTextBox.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396116), Me.UnitTitleTextBox.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396100), Me.UnitPathTextBox.Text)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), Me.FirstComboEditor.Text)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), Me.cboWeight.Text)
 
-            Me.Units.PaceUnits = Me.SecondComboEditor.Text
+            Me.Units.PaceUnits = Me.cboPace.Text
 
-            Me.Units.WeightUnits = Me.FirstComboEditor.Text
+            Me.Units.WeightUnits = Me.cboWeight.Text
             Me.Units.DistanceUnits = Me.UnitValueTextBox.Text
             Me.Units.SpeedUnits = Me.UnitTitleTextBox.Text
             Me.Units.WorkUnits = Me.UnitPathTextBox.Text
@@ -109,7 +109,7 @@ Partial Public Class frmCurve
 
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394981), Me.HeaderPathEditor.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394770), Me.FooterPathEditor.Text)
-            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), Me.SearchTextEditor.Text)
+            _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), Me.txtExportCsv.Text)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394767), Me.GetEnableGroupModeCheckBox.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394805), Me.GetAutoStartCheckBox.Checked.ToString)
 
@@ -185,10 +185,10 @@ Partial Public Class frmCurve
                 Me.UnitValueTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396065), String.Empty)
                 Me.UnitTitleTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396116), String.Empty)
                 Me.UnitPathTextBox.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396100), String.Empty)
-                Me.FirstComboEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), String.Empty)
-                Me.Units.PaceUnits = Me.SecondComboEditor.Text
+                Me.cboWeight.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396147), String.Empty)
+                Me.Units.PaceUnits = Me.cboPace.Text
 
-                Me.Units.WeightUnits = Me.FirstComboEditor.Text
+                Me.Units.WeightUnits = Me.cboWeight.Text
 
                 Me.Units.DistanceUnits = Me.UnitValueTextBox.Text
                 Me.Units.SpeedUnits = Me.UnitTitleTextBox.Text
@@ -208,7 +208,7 @@ Partial Public Class frmCurve
                 Me.GetServerDbRadioButton.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394860), String.Empty)
                 Me.DbOptionCheckBox.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396699), String.Empty)
 
-                Me.SearchTextEditor.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), String.Empty)
+                Me.txtExportCsv.Text = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394827), String.Empty)
 
                 Me.GetEnableGroupModeCheckBox.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394767), String.Empty)
                 Me.GetAutoStartCheckBox.Checked = _registry.QueryValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736394805), String.Empty)

@@ -176,16 +176,16 @@ Partial Public Class frmCurve
         ' Speed becomes miles per second, so with ParseDuration2 in seconds the product is miles.
         ' For example, 6 mph for 600 s gives 6 / 3600 × 600 = 1 mile.
         ye = (ConfigureUnitsSpeedToMilesPerHrFrom(CType(nvActiveVelEditor.Value, Single)) / 60) / 60 * ParseDuration2(GetTimePicker().Text)
-        secondNumericEditor.Value = Format(ConfigureUnitsDistanceFromMilesTo(ye), StringTable.Lookup(-1736386913))
-        secondNumericEditor.Update()
+        txtPEDistance.Value = Format(ConfigureUnitsDistanceFromMilesTo(ye), StringTable.Lookup(-1736386913))
+        txtPEDistance.Update()
     End Sub
 
     Public Sub CalcStageTimeEditor()
         Dim ye As Single = 0
-        If CType(secondNumericEditor.Value, Single) >= 0.01 Then
+        If CType(txtPEDistance.Value, Single) >= 0.01 Then
             ' Seconds = 3600 / mph × miles, so 1 mile at 6 mph gives 600 s. Distances below 0.01
             ' give a zero time.
-            ye = ((3600 / ConfigureUnitsSpeedToMilesPerHrFrom(CType(nvActiveVelEditor.Value, Single))) * ConfigureUnitsDistanceToMilesFrom(CType(secondNumericEditor.Value, Single)))
+            ye = ((3600 / ConfigureUnitsSpeedToMilesPerHrFrom(CType(nvActiveVelEditor.Value, Single))) * ConfigureUnitsDistanceToMilesFrom(CType(txtPEDistance.Value, Single)))
         Else
             ye = 0
         End If
@@ -210,7 +210,7 @@ Partial Public Class frmCurve
             For Each lv In lis
                 lv.SubItems(1).Text = GetTimePicker().Text
                 lv.SubItems(2).Text = Format(nvActiveVelEditor.Value, StringTable.Lookup(-1736386595))
-                lv.SubItems(3).Text = Format(secondNumericEditor.Value, StringTable.Lookup(-1736386913))
+                lv.SubItems(3).Text = Format(txtPEDistance.Value, StringTable.Lookup(-1736386913))
                 lv.SubItems(4).Text = cboPEInstruction.Text
             Next lv
 

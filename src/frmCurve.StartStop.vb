@@ -178,7 +178,7 @@ Partial Public Class frmCurve
                                     If savedResult Is Nothing Then
                                         ResultsControl.Cursor = Cursors.Default
                                         ' With no saved result, the graph step is left and
-                                        ' EighthWorker is not started.
+                                        ' BackgroundWorkerExportCSV is not started.
                                         Exit Try
                                     End If
                                     If IsValidFileNameOrPath(savedResult.UserName) Then
@@ -195,8 +195,8 @@ Partial Public Class frmCurve
                                     ' <completion time>.png". When the user name fails the path
                                     ' check, only the time is used. Characters '/' and ':' become
                                     ' '_' so the time can be part of a file name.
-                                    SaveDialog.FileName = SearchTextEditor.Text & " Session No. " & SaveDialog.FileName & ".png"
-                                    EighthWorker.RunWorkerAsync(resultTableId)
+                                    SaveDialog.FileName = txtExportCsv.Text & " Session No. " & SaveDialog.FileName & ".png"
+                                    BackgroundWorkerExportCSV.RunWorkerAsync(resultTableId)
                                     ResultsControl.Cursor = Cursors.Default 'display normal cursor
                                 Catch graphError
                                     _errorLogger.Log(graphError.Message, graphError.StackTrace, "Error")
@@ -492,13 +492,13 @@ Partial Public Class frmCurve
             GetGauge1.LinearGauges("GC45Speed").Pointers("GC45Speed").Value = 0.00
             GetGauge1.StateIndicators("SICalibration").Value = 0
             GetGaugePaceDist.NumericIndicators("NISpeedGraph").Value = 0.00
-            FirstGauge.NumericIndicators("NISpeedGraph").Value = Double.NaN
+            ledTime.NumericIndicators("NISpeedGraph").Value = Double.NaN
             GetGauge4.NumericIndicators("NISpeedGraph").Value = 0.00
             ledWork.NumericIndicators("NISpeedGraph").Value = 0.00
             GetGauge2.NumericIndicators("NISpeedGraph").Value = 0.00
             HeartRateGauge.NumericIndicators("NISpeedGraph").Value = 0.00
-            SecondGauge.NumericIndicators("NISpeedGraph").Value = 0.00
-            ThirdGauge.NumericIndicators("NISpeedGraph").Value = 0.00
+            ledMETs.NumericIndicators("NISpeedGraph").Value = 0.00
+            ledPace.NumericIndicators("NISpeedGraph").Value = 0.00
 
             StatusBar.Panels("runtime").ProgressBarInfo.Value = 0
 
@@ -664,7 +664,7 @@ Partial Public Class frmCurve
             Else
                 Data.Mets = (3.5 + speedFactor * 0.1 + 0.1 * speedFactor * 1.8) / 3.5
             End If
-            SecondGauge.NumericIndicators("NISpeedGraph").Value = Data.Mets
+            ledMETs.NumericIndicators("NISpeedGraph").Value = Data.Mets
 
         Catch Quit As Exception
             _errorLogger.Log(Quit.Message, Quit.StackTrace, "Error")

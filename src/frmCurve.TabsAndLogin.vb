@@ -245,40 +245,40 @@ Partial Public Class frmCurve
 
             'Progress Bar control
 
-            If SixthCheck().CheckState = CheckState.Checked Then
+            If chkboxTime.CheckState = CheckState.Checked Then
 
                 ProgressViewCount = ProgressViewCount + 1
 
             End If
 
-            If FifthCheck().CheckState = CheckState.Checked Then
+            If chkboxDist.CheckState = CheckState.Checked Then
 
                 ProgressViewCount = ProgressViewCount + 1
 
             End If
 
-            If ThirdCheck().CheckState = CheckState.Checked Then
+            If chkboxWork.CheckState = CheckState.Checked Then
 
                 ProgressViewCount = ProgressViewCount + 1
 
             End If
 
-            If SecondCheck().CheckState = CheckState.Checked Then
+            If chkboxHR.CheckState = CheckState.Checked Then
 
                 ProgressViewCount = ProgressViewCount + 1
 
             End If
 
-            If FourthCheck().CheckState = CheckState.Checked Then
+            If chkboxSpeed.CheckState = CheckState.Checked Then
 
                 ProgressViewCount = ProgressViewCount + 1
 
             End If
 
             ' The progress panel is shown only when exactly one box is checked and it is
-            ' SixthCheck, FifthCheck or ThirdCheck. For example, only SecondCheck checked gives a
+            ' chkboxTime, chkboxDist or chkboxWork. For example, only chkboxHR checked gives a
             ' count of 1 but still shows the second panel, as do zero checks.
-            If ProgressViewCount = 1 And (SixthCheck().CheckState = CheckState.Checked Or FifthCheck().CheckState = CheckState.Checked Or ThirdCheck().CheckState = CheckState.Checked) Then
+            If ProgressViewCount = 1 And (chkboxTime.CheckState = CheckState.Checked Or chkboxDist.CheckState = CheckState.Checked Or chkboxWork.CheckState = CheckState.Checked) Then
 
                 GetStatusBar().Panels(c.PbHisStatusBarCheckEditor1).Visible = True
 
@@ -304,13 +304,13 @@ Partial Public Class frmCurve
 
         Try
 
-            ' This handler reads SixthCheck. Each check handler enables one editor and then
+            ' This handler reads chkboxTime. Each check handler enables one editor and then
             ' recomputes panel visibility whichever way the box was changed.
-            If SixthCheck().CheckState = CheckState.Checked Then
-                StartDatePicker().Enabled = True
+            If chkboxTime.CheckState = CheckState.Checked Then
+                txtboxTime.Enabled = True
                 UpdatePanelVisibility()
             Else
-                StartDatePicker().Enabled = False
+                txtboxTime.Enabled = False
                 UpdatePanelVisibility()
             End If
 
@@ -325,7 +325,7 @@ Partial Public Class frmCurve
 
         Try
 
-            If FifthCheck().CheckState = CheckState.Checked Then
+            If chkboxDist.CheckState = CheckState.Checked Then
                 GetNumericEditor1().Enabled = True
                 UpdatePanelVisibility()
             Else
@@ -345,7 +345,7 @@ Partial Public Class frmCurve
         Try
 
 
-            If FourthCheck().CheckState = CheckState.Checked Then
+            If chkboxSpeed.CheckState = CheckState.Checked Then
                 GetNumericEditor2().Enabled = True
                 UpdatePanelVisibility()
             Else
@@ -363,7 +363,7 @@ Partial Public Class frmCurve
 
         Try
 
-            If ThirdCheck().CheckState = CheckState.Checked Then
+            If chkboxWork.CheckState = CheckState.Checked Then
                 GetNumericEditor4().Enabled = True
                 UpdatePanelVisibility()
             Else
@@ -380,7 +380,7 @@ Partial Public Class frmCurve
 
 
         Try
-            If SecondCheck().CheckState = CheckState.Checked Then
+            If chkboxHR.CheckState = CheckState.Checked Then
                 GetNumericEditor3().Enabled = True
                 UpdatePanelVisibility()
             Else

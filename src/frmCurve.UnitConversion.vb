@@ -275,7 +275,7 @@ Partial Public Class frmCurve
     Private Sub BrowseFolder(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.EditorButtonEventArgs)
         ' A cancelled dialog leaves the editor as it was.
         If Me.FolderDialog.ShowDialog() = DialogResult.OK Then
-            CType(SearchTextEditor, TextEditorControlBase).Text = FolderDialog.SelectedPath
+            CType(txtExportCsv, TextEditorControlBase).Text = FolderDialog.SelectedPath
         End If
     End Sub
 
@@ -288,14 +288,14 @@ Partial Public Class frmCurve
         If (GetTimeDistCheckBox.Checked = False) Then 'default view
 
             GetTimePicker.Enabled = True
-            CType(SecondNumericEditor, Control).Enabled = False
+            CType(txtPEDistance, Control).Enabled = False
             CType(GetPeChart.Chart.Axes.Bottom.Title, Steema.TeeChart.Drawing.TextShape).Text = StringTable.Lookup(-1736383405)
             GetPeChart.Chart.Axes.Bottom.Increment = 1
             GetPeChart.Chart.Axes.Bottom.Labels.ValueFormat = StringTable.Lookup(-1736377440)
         Else
 
             GetTimePicker.Enabled = False
-            CType(SecondNumericEditor, Control).Enabled = True
+            CType(txtPEDistance, Control).Enabled = True
 
             CType(GetPeChart.Chart.Axes.Bottom.Title, Steema.TeeChart.Drawing.TextShape).Text = StringTable.Lookup(-1736411705)
 

@@ -80,11 +80,11 @@ Partial Public Class frmCurve
             If _isTimeBased = True Then
                 GetLabel24.Text = FormatDuration(stage.lngTime)
 
-                SecondLabel.Text = GetLabel24.Text
+                lblNextStageTimeDist.Text = GetLabel24.Text
                 GetLabel18.Text = "Total Time"
             Else
                 GetLabel24.Text = stage.sngDistance
-                SecondLabel.Text = GetLabel24.Text
+                lblNextStageTimeDist.Text = GetLabel24.Text
                 GetLabel18.Text = "Total Distance"
             End If
 
@@ -356,7 +356,7 @@ Partial Public Class frmCurve
             ' Reset comes first, so the resource and data source set below apply to a fresh
             ' report.
             wbcWork.Reset()
-            If FifthCheckEditor.Checked = True Then
+            If chkDistSplits.Checked = True Then
                 ' ReportPath is cleared so that the embedded resource is the one loaded.
                 wbcWork.LocalReport.ReportPath = String.Empty
                 wbcWork.LocalReport.ReportEmbeddedResource = "Curve.cbsReport.rdlc"
@@ -371,7 +371,7 @@ Partial Public Class frmCurve
 
             wbcWork.LocalReport.DataSources.Add(_reportDataSource)
             ' Split values are filled only with this report layout.
-            If FifthCheckEditor.Checked = True Then
+            If chkDistSplits.Checked = True Then
                 FillSplitValues()
             End If
 
@@ -391,10 +391,10 @@ Partial Public Class frmCurve
         Dim splitValues(10) As Double
         Dim splitNames(10) As Integer
         Try
-            Dist = FirstNumericEditor.Value
+            Dist = txtDistSplits.Value
             Dim i As Integer = 0
             For i = 0 To ReportChart.Series(0).Count - 1
-                If FirstNumericEditor.Value <> 0 Then
+                If txtDistSplits.Value <> 0 Then
                     ' Records one split each time a point's Y value reaches the next multiple of
                     ' the interval. With an interval of 400 and Y values 150, 420, 790, 810, split
                     ' 1 is taken at 420 and split 2 at 810. A single point records at most one
@@ -406,7 +406,7 @@ Partial Public Class frmCurve
                         z = z + 1
 
                         ' z has already moved on, so the next threshold is interval times z.
-                        Dist = FirstNumericEditor.Value * z
+                        Dist = txtDistSplits.Value * z
 
                     End If
                 End If
