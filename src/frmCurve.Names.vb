@@ -26,9 +26,6 @@ Partial Public Class frmCurve
     Friend Function ExplorerBar() As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
         Return exbarNavigationBar
     End Function
-    Friend Function Groups() As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
-        Return exbarNavigationBar
-    End Function
     Friend Function uceData() As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
         Return exbarUsersPane
     End Function
@@ -101,9 +98,6 @@ Partial Public Class frmCurve
     Friend Function GetAmpPort() As AxMSCommLib.AxMSComm
         Return ForceComm
     End Function
-    Friend Function ToolStripSerialPortSetup() As AxMSCommLib.AxMSComm
-        Return ForceComm
-    End Function
     Friend Function GetCommControl() As AxMSCommLib.AxMSComm
         Return ForceComm
     End Function
@@ -155,13 +149,7 @@ Partial Public Class frmCurve
     Friend Function GetTGraph2() As Steema.TeeChart.TChart
         Return TGraph2
     End Function
-    Friend Function ultraChart() As Steema.TeeChart.TChart
-        Return TChartReport
-    End Function
     Friend Function ReportChart() As Steema.TeeChart.TChart
-        Return TChartReport
-    End Function
-    Friend Function TeeChart() As Steema.TeeChart.TChart
         Return TChartReport
     End Function
     Friend Function tchtResults() As Steema.TeeChart.TChart
@@ -179,32 +167,11 @@ Partial Public Class frmCurve
     Friend Function GetPeChart() As Steema.TeeChart.TChart
         Return chtPEChart
     End Function
-    Friend Function wbcWork() As Microsoft.Reporting.WinForms.ReportViewer
-        Return ReportViewer1
-    End Function
-    Friend Function frmCrystalReportViewer1() As Microsoft.Reporting.WinForms.ReportViewer
-        Return ReportViewer1
-    End Function
     Friend Function tabPageGraphFD() As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
         Return tabGraphsPage
     End Function
     Friend Function openProgFileDialog() As OpenFileDialog
         Return openReportFileDialog1
-    End Function
-    Friend Function GetLabel21() As System.Windows.Forms.Label
-        Return lblStageNumber
-    End Function
-    Friend Function GetLabel24() As System.Windows.Forms.Label
-        Return lblStageTimeDist
-    End Function
-    Friend Function GetLabel23() As System.Windows.Forms.Label
-        Return lblStageSpeed
-    End Function
-    Friend Function GetLabel22() As System.Windows.Forms.Label
-        Return lblStageCommand
-    End Function
-    Friend Function GetLabel18() As System.Windows.Forms.Label
-        Return lblTextStageTimeDist
     End Function
     Friend Function GetNumericEditor1() As Infragistics.Win.UltraWinEditors.UltraNumericEditor
         Return txtboxDist

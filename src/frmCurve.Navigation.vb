@@ -199,32 +199,32 @@ Partial Public Class frmCurve
 		Try
 			BindReportData()
 			If chkDistanceRep.Checked = False Then
-				ultraChart.Series(0).Visible = False
+				TChartReport.Series(0).Visible = False
 			Else
-				ultraChart.Series(0).Visible = True
+				TChartReport.Series(0).Visible = True
 			End If
 			If chkSpeedRep.Checked = False Then
-				ultraChart.Series(1).Visible = False
+				TChartReport.Series(1).Visible = False
 			Else
-				ultraChart.Series(1).Visible = True
+				TChartReport.Series(1).Visible = True
 			End If
 			If chkHeartRateRep.Checked = False Then
-				ultraChart.Series(2).Visible = False
+				TChartReport.Series(2).Visible = False
 			Else
-				ultraChart.Series(2).Visible = True
+				TChartReport.Series(2).Visible = True
 			End If
 			If chkTargetSpeedRep.Checked = False Then
-				ultraChart.Series(3).Visible = False
+				TChartReport.Series(3).Visible = False
 			Else
-				ultraChart.Series(3).Visible = True
+				TChartReport.Series(3).Visible = True
 			End If
 			' Refresh so the visibility changes are in effect before the image is exported.
-			ultraChart.Refresh()
-			ultraChart.Export.Image.PNG.GrayScale = False
+			TChartReport.Refresh()
+			TChartReport.Export.Image.PNG.GrayScale = False
 			' The exported image is always 785 x 314 pixels, whatever the on-screen chart size.
-			ultraChart.Export.Image.PNG.Width = 785
-			ultraChart.Export.Image.PNG.Height = 314
-			ultraChart.Export.Image.PNG.Save(My.Application.Info.DirectoryPath + "\ChartTempUnit.png")
+			TChartReport.Export.Image.PNG.Width = 785
+			TChartReport.Export.Image.PNG.Height = 314
+			TChartReport.Export.Image.PNG.Save(My.Application.Info.DirectoryPath + "\ChartTempUnit.png")
 			' The report is refreshed only after the image file has been written.
 			ReportViewer1.RefreshReport()
 		Catch ex As Exception

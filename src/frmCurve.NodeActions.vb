@@ -338,21 +338,21 @@ Partial Public Class frmCurve
             SecondsDT = XmDataView(0).Row
             'Setting ByTime units based on user settings
             If _isTimeBased = True Then
-                GetLabel24.Text = FormatDuration(SecondsDT.lngTime)
-                lblNextStageTimeDist.Text = GetLabel24.Text
-                GetLabel18.Text = "seconds"
+                lblStageTimeDist.Text = FormatDuration(SecondsDT.lngTime)
+                lblNextStageTimeDist.Text = lblStageTimeDist.Text
+                lblTextStageTimeDist.Text = "seconds"
             Else
 
-                GetLabel24.Text = SecondsDT.sngDistance
-                lblNextStageTimeDist.Text = GetLabel24.Text
-                GetLabel18.Text = "meters"
+                lblStageTimeDist.Text = SecondsDT.sngDistance
+                lblNextStageTimeDist.Text = lblStageTimeDist.Text
+                lblTextStageTimeDist.Text = "meters"
             End If
 
-            GetLabel23.Text = SecondsDT.sngSpeed
+            lblStageSpeed.Text = SecondsDT.sngSpeed
 
             Data.TargetSpeed = SecondsDT.sngSpeed
 
-            GetLabel22.Text = SecondsDT.Instruction
+            lblStageCommand.Text = SecondsDT.Instruction
 
             _totalTime = 0
             ' _totalTime is the sum of the rounded Meter values.

@@ -253,12 +253,12 @@ Partial Public Class frmCurve
                         End If
                         CurrentIndex = CurrentIndex + 1
                         ' The segment number is shown 1-based.
-                        GetLabel21.Text = CStr(CurrentIndex + 1)
-                        GetLabel24.Text = FormatDuration(CLng(PrimaryValues(CurrentIndex)))
-                        GetLabel23.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
-                        GetLabel22.Text = Labels(CurrentIndex)
+                        lblStageNumber.Text = CStr(CurrentIndex + 1)
+                        lblStageTimeDist.Text = FormatDuration(CLng(PrimaryValues(CurrentIndex)))
+                        lblStageSpeed.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
+                        lblStageCommand.Text = Labels(CurrentIndex)
                         ' TargetSpeed takes the rounded value, so it matches the target text in
-                        ' GetLabel23.
+                        ' lblStageSpeed.
                         Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
                         UpdateSpeedGauge()
                         ' The next segment's length is added to give its cumulative end, stored as
@@ -313,10 +313,10 @@ Partial Public Class frmCurve
                             Exit Sub
                         End If
                         CurrentIndex = CurrentIndex + 1
-                        GetLabel21.Text = CStr(CurrentIndex + 1)
-                        GetLabel24.Text = Format(RawValues(CurrentIndex), NameLookup.Lookup(-1736389706))
-                        GetLabel23.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
-                        GetLabel22.Text = Labels(CurrentIndex)
+                        lblStageNumber.Text = CStr(CurrentIndex + 1)
+                        lblStageTimeDist.Text = Format(RawValues(CurrentIndex), NameLookup.Lookup(-1736389706))
+                        lblStageSpeed.Text = Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595))
+                        lblStageCommand.Text = Labels(CurrentIndex)
                         Data.Speed = CSng(Format(LabelValues(CurrentIndex), NameLookup.Lookup(-1736386595)))
                         UpdateSpeedGauge()
                         ' The running total is rounded to the display format at each step, so it
@@ -334,15 +334,15 @@ Partial Public Class frmCurve
                     NegStateWavPlayerActiveFlag = True
                 End If
 
-                ' Deviation is measured against the target parsed back from GetLabel23, so it uses
+                ' Deviation is measured against the target parsed back from lblStageSpeed, so it uses
                 ' the rounded, displayed value. Example: 9.5 against 10 gives -0.5.
-                GetDeviationGauge.LinearGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text)
-                GetDeviationGauge.NumericIndicators(NameLookup.Lookup(-1736383123)).Value = GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text)
+                GetDeviationGauge.LinearGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(lblStageSpeed.Text)
+                GetDeviationGauge.NumericIndicators(NameLookup.Lookup(-1736383123)).Value = GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(lblStageSpeed.Text)
 
                 ' The state only changes on crossing: entering below sets -0.01 and may start the
                 ' alarm, rising above sets 0.01 and stops it. A deviation of exactly 0 keeps the
                 ' current state.
-                If GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text) < 0 And Not IsBelowTarget Then
+                If GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(lblStageSpeed.Text) < 0 And Not IsBelowTarget Then
                     GetDeviationGauge.StateIndicators(NameLookup.Lookup(-1736383155)).Value = -0.01
                     GetDeviationGauge.Refresh()
                     If AudioEnabled And Data.WholeSeconds > 3 Then
@@ -350,7 +350,7 @@ Partial Public Class frmCurve
                         NegStateWavPlayerActiveFlag = True
                     End If
                     IsBelowTarget = True
-                ElseIf GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(GetLabel23.Text) > 0 And IsBelowTarget Then
+                ElseIf GetGauge4.NumericIndicators(NameLookup.Lookup(-1736382619)).Value - CDbl(lblStageSpeed.Text) > 0 And IsBelowTarget Then
                     GetDeviationGauge.StateIndicators(NameLookup.Lookup(-1736383155)).Value = 0.01
                     GetDeviationGauge.Refresh()
                     ' Stopping does not depend on Data.WholeSeconds, unlike starting.

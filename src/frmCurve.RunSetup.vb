@@ -443,11 +443,11 @@ Partial Public Class frmCurve
                     If PrimaryValues Is Nothing Then
                         SaveResults()
                     End If
-                    Me.GetLabel21().Text = CStr(CurrentIndex + 1)
-                    Me.GetLabel24().Text = Me.FormatDuration(CLng(PrimaryValues(CurrentIndex)))
-                    Me.lblNextStageTimeDist.Text = Me.GetLabel24().Text
-                    Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
-                    Me.GetLabel22().Text = Labels(CurrentIndex)
+                    Me.lblStageNumber.Text = CStr(CurrentIndex + 1)
+                    Me.lblStageTimeDist.Text = Me.FormatDuration(CLng(PrimaryValues(CurrentIndex)))
+                    Me.lblNextStageTimeDist.Text = Me.lblStageTimeDist.Text
+                    Me.lblStageSpeed.Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
+                    Me.lblStageCommand.Text = Labels(CurrentIndex)
                     ' TargetSpeed goes through the same format string as Label23, so the gauge uses the
                     ' value shown, not the unrounded one.
                     Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
@@ -457,11 +457,11 @@ Partial Public Class frmCurve
                     If RawValues Is Nothing Then
                         SaveResults()
                     End If
-                    Me.GetLabel21().Text = CStr(CurrentIndex + 1)
-                    Me.GetLabel24().Text = Format(RawValues(CurrentIndex), StringTable.Lookup(-1736389706))
-                    Me.lblNextStageTimeDist.Text = Me.GetLabel24().Text
-                    Me.GetLabel23().Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
-                    Me.GetLabel22().Text = Labels(CurrentIndex)
+                    Me.lblStageNumber.Text = CStr(CurrentIndex + 1)
+                    Me.lblStageTimeDist.Text = Format(RawValues(CurrentIndex), StringTable.Lookup(-1736389706))
+                    Me.lblNextStageTimeDist.Text = Me.lblStageTimeDist.Text
+                    Me.lblStageSpeed.Text = Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595))
+                    Me.lblStageCommand.Text = Labels(CurrentIndex)
                     Data.TargetSpeed = CSng(Format(LabelValues(CurrentIndex), StringTable.Lookup(-1736386595)))
                     UpdateSpeedGauge()
                     RawValue = CSng(RawValues(CurrentIndex))

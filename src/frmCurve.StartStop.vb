@@ -140,21 +140,21 @@ Partial Public Class frmCurve
                             ' depends only on its own check box.
                             If frmSaveWorkout.CheckBoxReportCreate.Checked = True And GetAutoSaveCheckBox.CheckState = CheckState.Unchecked Then
                                 ResultsControl.Cursor = Cursors.WaitCursor 'display hour glass
-                                frmCrystalReportViewer1.Visible = False
+                                ReportViewer1.Visible = False
                                 Me.ResultsControl.Tabs("RESULTS").Visible = True
                                 Me.ResultsControl.Tabs("RESULTS").Selected = True
-                                Groups.Groups("RESULTS").Visible = True
+                                exbarNavigationBar.Groups("RESULTS").Visible = True
                                 frmWaiting.Label1.Text = "Creating reports. Please be patient..."
                                 ApplyResultToReport(resultTableId)
-                                TeeChart.Export.Image.PNG.GrayScale = False
+                                TChartReport.Export.Image.PNG.GrayScale = False
                                 ' The image is written before the report is bound and refreshed.
                                 ' Each save overwrites the same file in the application folder.
-                                TeeChart.Export.Image.PNG.Width = 785
-                                TeeChart.Export.Image.PNG.Height = 314
-                                TeeChart.Export.Image.PNG.Save(My.Application.Info.DirectoryPath & "\Graph.png")
+                                TChartReport.Export.Image.PNG.Width = 785
+                                TChartReport.Export.Image.PNG.Height = 314
+                                TChartReport.Export.Image.PNG.Save(My.Application.Info.DirectoryPath & "\Graph.png")
                                 BindReportData()
-                                frmCrystalReportViewer1.Visible = True
-                                frmCrystalReportViewer1.RefreshReport()
+                                ReportViewer1.Visible = True
+                                ReportViewer1.RefreshReport()
                                 ResultsControl.Cursor = Cursors.Default
 
                             End If
@@ -165,7 +165,7 @@ Partial Public Class frmCurve
                                 frmWaiting.Label1.Text = "Exporting data to Excel. Please be patient..."
                                 Me.ResultsControl.Tabs("ViewData").Visible = True
                                 Me.ResultsControl.Tabs("ViewData").Selected = True
-                                Me.Groups.Groups("ViewData").Visible = True
+                                Me.exbarNavigationBar.Groups("ViewData").Visible = True
                                 LoadResultSeries(resultTableId, 0)
                                 Me.GetTGraph1.Cursor = Cursors.Default
                                 Me.GetTGraph2.Cursor = Cursors.Default
@@ -278,8 +278,8 @@ Partial Public Class frmCurve
 
                 IsCommReady = True
 
-                If ToolStripSerialPortSetup.PortOpen = True Then
-                    ToolStripSerialPortSetup.PortOpen = False
+                If ForceComm.PortOpen = True Then
+                    ForceComm.PortOpen = False
                 End If
 
 
@@ -304,11 +304,11 @@ Partial Public Class frmCurve
 
                 ' PortName is read as "COM" plus a number. Example: "COM5" gives port 5. An empty
                 ' or shorter value makes Substring throw.
-                ToolStripSerialPortSetup.CommPort = CShort(_comPortKey.Substring(3))
+                ForceComm.CommPort = CShort(_comPortKey.Substring(3))
 
-                ToolStripSerialPortSetup.InBufferCount = 0
-                ToolStripSerialPortSetup.OutBufferCount = 0
-                ToolStripSerialPortSetup.PortOpen = True
+                ForceComm.InBufferCount = 0
+                ForceComm.OutBufferCount = 0
+                ForceComm.PortOpen = True
                 _pendingBytes = Nothing
                 mybyte = Nothing
 
@@ -337,8 +337,8 @@ Partial Public Class frmCurve
                     IsRecording = True
 
 
-                    Me.Groups.Groups("GroupGraphs").Visible = True
-                    Me.Groups.Groups("GroupGraphs").EnsureGroupInView()
+                    Me.exbarNavigationBar.Groups("GroupGraphs").Visible = True
+                    Me.exbarNavigationBar.Groups("GroupGraphs").EnsureGroupInView()
                     Exit Sub
                 End If
             End If
@@ -355,17 +355,17 @@ Partial Public Class frmCurve
                 Try
 
 
-                If ToolStripSerialPortSetup.PortOpen = False Then
-                    ToolStripSerialPortSetup.PortOpen = True
+                If ForceComm.PortOpen = False Then
+                    ForceComm.PortOpen = True
 
 
                 End If
-                ToolStripSerialPortSetup.Output = RTrim(Chr(CInt("")))
+                ForceComm.Output = RTrim(Chr(CInt("")))
                 Sleep(30)
                 SetSamplesPerSec()
                 _pendingBytes = Nothing
                 mybyte = Nothing
-                ToolStripSerialPortSetup.InBufferCount = 0
+                ForceComm.InBufferCount = 0
                 OpenDevicePort()
                 Exit Sub
                 Catch ex As Exception
@@ -373,8 +373,8 @@ Partial Public Class frmCurve
                     If MSCommSecondary.PortOpen = True Then
                         MSCommSecondary.PortOpen = False
                     End If
-                    If ToolStripSerialPortSetup.PortOpen = True Then
-                        ToolStripSerialPortSetup.PortOpen = False
+                    If ForceComm.PortOpen = True Then
+                        ForceComm.PortOpen = False
                     End If
                     MsgBox("There Was an Error Trying To Open Or Search The Com Port" & Environment.NewLine _
                     & Environment.NewLine & ex.TargetSite.ToString() & " " & ex.Source.ToString())
@@ -384,8 +384,8 @@ Partial Public Class frmCurve
                 End Try
             Else
 
-            If ToolStripSerialPortSetup.PortOpen = True Then
-                ToolStripSerialPortSetup.PortOpen = False
+            If ForceComm.PortOpen = True Then
+                ForceComm.PortOpen = False
                 End If
             End If
 
@@ -436,25 +436,25 @@ Partial Public Class frmCurve
             ' here. Without one, results are saved immediately.
             If IsCommReady = True And (FT_ListDevices(DeviceIndex, DeviceDescription, &H40000001) = 0 Or FT_ListDevices(DeviceIndex, DeviceDescription, &H40000001) = 1) Then
                 Try
-                    If ToolStripSerialPortSetup.PortOpen = False Then
-                        ToolStripSerialPortSetup.PortOpen = True
-                        ToolStripSerialPortSetup.InBufferCount = 0
+                    If ForceComm.PortOpen = False Then
+                        ForceComm.PortOpen = True
+                        ForceComm.InBufferCount = 0
                     End If
                     StartPolling()
                 Catch ex As Exception
                     If MSCommSecondary.PortOpen = True Then
                         MSCommSecondary.PortOpen = False
                     End If
-                    If ToolStripSerialPortSetup.PortOpen = True Then
-                        ToolStripSerialPortSetup.PortOpen = False
+                    If ForceComm.PortOpen = True Then
+                        ForceComm.PortOpen = False
                     End If
                     _errorLogger.Log(ex.Message, ex.StackTrace, "Error")
                 End Try
 
 
             Else
-                If ToolStripSerialPortSetup.PortOpen = True Then
-                    ToolStripSerialPortSetup.PortOpen = False
+                If ForceComm.PortOpen = True Then
+                    ForceComm.PortOpen = False
                 End If
                 ' The timer is stopped before SaveResults, because its modal dialogs still let
                 ' timer ticks run.

@@ -397,21 +397,21 @@ Partial Public Class frmCurve
     Private Sub OnColorTextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' Text that matches none of the constants leaves BackColor unchanged.
-            Select Case GetLabel22().Text
+            Select Case lblStageCommand.Text
                 Case c.cmbBackgroAqua
-                    GetLabel22().BackColor = Color.Aqua
+                    lblStageCommand.BackColor = Color.Aqua
                 Case c.cmbBackgroGreen
-                    GetLabel22().BackColor = Color.Green
+                    lblStageCommand.BackColor = Color.Green
                 Case c.cmbBackgroYellow
-                    GetLabel22().BackColor = Color.Yellow
+                    lblStageCommand.BackColor = Color.Yellow
                 Case c.cmbBackgroDarkOrange
-                    GetLabel22().BackColor = Color.DarkSalmon
+                    lblStageCommand.BackColor = Color.DarkSalmon
                 Case c.cmbBackgroRed
-                    GetLabel22().BackColor = Color.Red
+                    lblStageCommand.BackColor = Color.Red
                 Case c.cmbBackgroGray
-                    GetLabel22().BackColor = Color.SlateGray
+                    lblStageCommand.BackColor = Color.SlateGray
                 Case c.cmbBackgroTransp
-                    GetLabel22().BackColor = Color.Transparent
+                    lblStageCommand.BackColor = Color.Transparent
 
             End Select
 

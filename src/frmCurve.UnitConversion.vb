@@ -866,13 +866,13 @@ Partial Public Class frmCurve
         Try
             ' The player form is shown for every selection except the first case, which also
             ' returns before anything plays.
-            If GetLabel22.Text <> StringTable.Lookup(-1736386676) Then
+            If lblStageCommand.Text <> StringTable.Lookup(-1736386676) Then
                 My.Forms.frmSoundPlayer.Show(Me)
             End If
             ' Stopping first ends any sound that is still playing, even when the selection plays
             ' nothing.
             My.Computer.Audio.Stop()
-            Dim soundName As String = GetLabel22.Text
+            Dim soundName As String = lblStageCommand.Text
             Select Case soundName
                 Case StringTable.Lookup(-1736386676)
                     Return

@@ -78,20 +78,20 @@ Partial Public Class frmCurve
             ' caught and logged, and the chart is left unchanged.
             stage = db(0).Row
             If _isTimeBased = True Then
-                GetLabel24.Text = FormatDuration(stage.lngTime)
+                lblStageTimeDist.Text = FormatDuration(stage.lngTime)
 
-                lblNextStageTimeDist.Text = GetLabel24.Text
-                GetLabel18.Text = "Total Time"
+                lblNextStageTimeDist.Text = lblStageTimeDist.Text
+                lblTextStageTimeDist.Text = "Total Time"
             Else
-                GetLabel24.Text = stage.sngDistance
-                lblNextStageTimeDist.Text = GetLabel24.Text
-                GetLabel18.Text = "Total Distance"
+                lblStageTimeDist.Text = stage.sngDistance
+                lblNextStageTimeDist.Text = lblStageTimeDist.Text
+                lblTextStageTimeDist.Text = "Total Distance"
             End If
 
-            GetLabel23.Text = stage.sngSpeed
+            lblStageSpeed.Text = stage.sngSpeed
             Data.TargetSpeed = stage.sngSpeed
 
-            GetLabel22.Text = stage.Instruction
+            lblStageCommand.Text = stage.Instruction
 
             v = 0
             _totalTime = 0
@@ -276,7 +276,7 @@ Partial Public Class frmCurve
     Private Sub ShowReport()
         Try
             MainTabControl.Cursor = Cursors.WaitCursor
-            wbcWork.Visible = False
+            ReportViewer1.Visible = False
             MainTabControl.Tabs(c.DataTabDataReport).Visible = True
             MainTabControl.Tabs(c.DataTabDataReport).Selected = True
             ExplorerBar.Groups(c.DataTabDataReport).Visible = True
@@ -290,8 +290,8 @@ Partial Public Class frmCurve
             ' shows the current chart.
             ReportChart.Export.Image.PNG.Save(My.Application.Info.DirectoryPath & "\curve.png")
 
-            wbcWork.Visible = True
-            wbcWork.RefreshReport()
+            ReportViewer1.Visible = True
+            ReportViewer1.RefreshReport()
             MainTabControl.Cursor = Cursors.Default
 
 
@@ -355,21 +355,21 @@ Partial Public Class frmCurve
         Try
             ' Reset comes first, so the resource and data source set below apply to a fresh
             ' report.
-            wbcWork.Reset()
+            ReportViewer1.Reset()
             If chkDistSplits.Checked = True Then
                 ' ReportPath is cleared so that the embedded resource is the one loaded.
-                wbcWork.LocalReport.ReportPath = String.Empty
-                wbcWork.LocalReport.ReportEmbeddedResource = "Curve.cbsReport.rdlc"
+                ReportViewer1.LocalReport.ReportPath = String.Empty
+                ReportViewer1.LocalReport.ReportEmbeddedResource = "Curve.cbsReport.rdlc"
             Else
-                wbcWork.LocalReport.ReportPath = String.Empty
-                wbcWork.LocalReport.ReportEmbeddedResource = "Curve.cbsReport.BRIDEZA.rdlc"
+                ReportViewer1.LocalReport.ReportPath = String.Empty
+                ReportViewer1.LocalReport.ReportEmbeddedResource = "Curve.cbsReport.BRIDEZA.rdlc"
             End If
-            wbcWork.LocalReport.EnableExternalImages = True
+            ReportViewer1.LocalReport.EnableExternalImages = True
             ' This name has to match the dataset name inside the report definition.
             _reportDataSource.Name = "dsReporting_dtReportingDS"
             _reportDataSource.Value = ReportsBindingSource
 
-            wbcWork.LocalReport.DataSources.Add(_reportDataSource)
+            ReportViewer1.LocalReport.DataSources.Add(_reportDataSource)
             ' Split values are filled only with this report layout.
             If chkDistSplits.Checked = True Then
                 FillSplitValues()
