@@ -18,14 +18,14 @@ Public NotInheritable Class frmAboutBox
                 ' Gives the instrument time to answer before the input buffer is read.
                 frmCurve.Sleep(150)
                 inBuffer = CType(My.Forms.frmCurve.ForceComm.Input, Byte())
-                ' The firmware text is kept in frmCurve.CurrentFilePath; with no reply it keeps
+                ' The firmware text is kept in frmCurve.FirmwareVersion; with no reply it keeps
                 ' its previous value, which the label then shows.
                 If inBuffer IsNot Nothing Then
-                    My.Forms.frmCurve.CurrentFilePath = String.Empty
+                    My.Forms.frmCurve.FirmwareVersion = String.Empty
                     ' Index 0 is skipped and each later byte becomes one character, so bytes 6,
                     ' 49, 46, 50 give "1.2".
                     For i = 1 To UBound(inBuffer, 1)
-                        My.Forms.frmCurve.CurrentFilePath = My.Forms.frmCurve.CurrentFilePath & CStr(Chr(inBuffer(i)))
+                        My.Forms.frmCurve.FirmwareVersion = My.Forms.frmCurve.FirmwareVersion & Chr(inBuffer(i))
                     Next
                 End If
             End If
@@ -47,7 +47,7 @@ Public NotInheritable Class frmAboutBox
         Me.LabelCompanyName.Text = My.Application.Info.CompanyName
         Me.TextBoxDescription.Text = My.Application.Info.Description
 
-        Me.lblFirmVer.Text = "Firmware: " & My.Forms.frmCurve.CurrentFilePath
+        Me.lblFirmVer.Text = "Firmware: " & My.Forms.frmCurve.FirmwareVersion
     End Sub
 
 
@@ -70,7 +70,7 @@ Public NotInheritable Class frmAboutBox
     Public Sub VisitLink()
         Dim localPlayer As New System.Media.SoundPlayer()
 
-        localPlayer.Stream = CType(AudioResources.GetPandaEyesMidi(), System.IO.Stream)
+        localPlayer.Stream = AudioResources.GetPandaEyesMidi()
         localPlayer.LoadAsync()
         localPlayer.Play()
 

@@ -17,13 +17,13 @@ Public Class frmCountDown
             ' The blocking sound below holds the UI thread, so the zero must be painted first.
             Me.Refresh()                    ' Refresh ... 
             tmrCountDwn.Stop()              ' Stop the timer
-            My.Computer.Audio.Play(CType(AudioResources.GetEmergencyStopWav(), System.IO.Stream), AudioPlayMode.WaitToComplete)
+            My.Computer.Audio.Play(AudioResources.GetEmergencyStopWav(), AudioPlayMode.WaitToComplete)
             Me.Close()
         Else
             ' The label text is the counter; "5" - 1 gives 4 by implicit conversion, so ticks show
             ' 4, 3, 2, 1, then 0.
             txtCount.Text = txtCount.Text - 1
-            My.Computer.Audio.Play(CType(AudioResources.GetBeepHighWav(), System.IO.Stream), AudioPlayMode.Background)
+            My.Computer.Audio.Play(AudioResources.GetBeepHighWav(), AudioPlayMode.Background)
             Me.Refresh()
         End If
 
@@ -38,7 +38,7 @@ Public Class frmCountDown
         txtCount.Text = 5
 
         ' Play a tone to drive the point home
-        My.Computer.Audio.Play(CType(AudioResources.GetBeepHighWav(), System.IO.Stream), AudioPlayMode.WaitToComplete)
+        My.Computer.Audio.Play(AudioResources.GetBeepHighWav(), AudioPlayMode.WaitToComplete)
 
         ' Start the timer when we're loading
         tmrCountDwn.Start()

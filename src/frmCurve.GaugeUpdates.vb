@@ -7,22 +7,22 @@ Partial Public Class frmCurve
     ' Set while the alert sound is looping, reset when it is stopped.
 
     Private Sub UpdateClockGauges()
+        Dim Hours As Long
         Dim Minutes As Long
         Dim Seconds As Long
-        Dim Hundredths As Long
 
         Try
             ' For example, WholeSeconds = 3725 gives 1, 2 and 5.
-            Minutes = CType(Me.Data.WholeSeconds, Long) \ CType(3600, Long)
-            Seconds = CType(Me.Data.WholeSeconds - Minutes * 3600, Long) \ CType(60, Long)
-            Hundredths = CType(Me.Data.WholeSeconds - Minutes * 3600 - Seconds * 60, Long)
+            Hours = CType(Me.Data.WholeSeconds, Long) \ 3600
+            Minutes = CType(Me.Data.WholeSeconds - Hours * 3600, Long) \ 60
+            Seconds = CType(Me.Data.WholeSeconds - Hours * 3600 - Minutes * 60, Long)
 
             Me.GetGauge6().CircularGauges(NameLookup.Lookup(-1736381566)).Pointers(NameLookup.Lookup(-1736383311)).Value = CDbl(Me.Data.Unit)
-            Me.GetGauge6().CircularGauges(NameLookup.Lookup(-1736381534)).Pointers(NameLookup.Lookup(-1736381517)).Value = CType(Hundredths, Double)
-            Me.GetGauge6().NumericIndicators(NameLookup.Lookup(-1736387486)).Value = CType(Me.Data.ElapsedSeconds, Double)
+            Me.GetGauge6().CircularGauges(NameLookup.Lookup(-1736381534)).Pointers(NameLookup.Lookup(-1736381517)).Value = Seconds
+            Me.GetGauge6().NumericIndicators(NameLookup.Lookup(-1736387486)).Value = Me.Data.ElapsedSeconds
             If Not (Me.Data.TimeText Is Nothing) Then
-                ' Name needs at least 8 characters. The characters at positions 2 and 5 are
-                ' replaced. A shorter name throws, which also skips the ElapsedMinutes update.
+                ' TimeText needs at least 8 characters. The characters at positions 2 and 5 are
+                ' replaced. A shorter text throws, which also skips the ElapsedMinutes update.
                 Me.ledTime.NumericIndicators(NameLookup.Lookup(-1736382619)).OutOfRangeString = Me.Data.TimeText.Substring(0, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(3, 2) & NameLookup.Lookup(-1736395594) & Me.Data.TimeText.Substring(6, 2)
                 ' A value too large for the indicator makes it show OutOfRangeString instead of a
                 ' number.
@@ -43,7 +43,7 @@ Partial Public Class frmCurve
 
     Private Sub UpdateSpeedGauge()
         Try
-            Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value = CType(Me.Data.Speed, Double)
+            Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value = Me.Data.Speed
             ' The pointer and gauge 4 read back the value just set on gauge 5, so all three show
             ' the same figure. The order of these lines matters.
             Me.GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Pointers(NameLookup.Lookup(-1736383311)).Value = (Me.GetGauge5().NumericIndicators(NameLookup.Lookup(-1736381471)).Value)
@@ -116,9 +116,9 @@ Partial Public Class frmCurve
                 If PerfPaceSpeedToDisplaySeconds < 10 Then
                     ' The current culture's separator is used so that converting the text back to
                     ' Single parses it correctly.
-                    Str04 = CType(PerfPaceSpeedToDisplayWhole, String) + NumberFormatInfo.CurrentInfo.NumberDecimalSeparator + NameLookup.Lookup(-1736377807) + PerfPaceSpeedToDisplaySeconds
+                    Str04 = PerfPaceSpeedToDisplayWhole + NumberFormatInfo.CurrentInfo.NumberDecimalSeparator + NameLookup.Lookup(-1736377807) + PerfPaceSpeedToDisplaySeconds
                 Else
-                    Str04 = CType(PerfPaceSpeedToDisplayWhole, String) + NumberFormatInfo.CurrentInfo.NumberDecimalSeparator + PerfPaceSpeedToDisplaySeconds
+                    Str04 = PerfPaceSpeedToDisplayWhole + NumberFormatInfo.CurrentInfo.NumberDecimalSeparator + PerfPaceSpeedToDisplaySeconds
                 End If
 
                 PerfPaceSpeedToDisplay = CType(Str04, Single)
@@ -145,7 +145,7 @@ Partial Public Class frmCurve
 
     Private Sub UpdateHeartRateDisplay()
         Try
-            HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = CType(Me.Data.HeartRate, Double)
+            HeartRateGauge.NumericIndicators(NameLookup.Lookup(-1736382619)).Value = Me.Data.HeartRate
         Catch exc As System.Exception
             _errorLogger.AppendText(exc.Message, exc.StackTrace, NameLookup.Lookup(-1736378785))
         End Try
@@ -282,7 +282,7 @@ Partial Public Class frmCurve
     Private Sub OnTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' Any failure is logged here so the timer keeps firing.
-            SaveReport()
+            SaveSettings()
         Catch exc As System.Exception
             _errorLogger.AppendText(exc.Message, exc.StackTrace, NameLookup.Lookup(-1736378785))
         End Try

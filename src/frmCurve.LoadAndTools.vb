@@ -87,7 +87,7 @@ Partial Public Class frmCurve
             ' The loop starts at index 1, so the first received byte is not appended. An empty
             ' array has UBound -1 and adds nothing.
             For cbytecount As Integer = 1 To UBound(mybyte)
-              CurrentFilePath &= Chr(mybyte(cbytecount))
+              FirmwareVersion &= Chr(mybyte(cbytecount))
             Next
           End If
 
@@ -523,10 +523,10 @@ Partial Public Class frmCurve
           frmPropertiesPoints.ShowDialog()
           Exit Select
         Case "Rename RA Node"
-          RemameTreeNode(GetNavigationTree)
+          RenameTreeNode(GetNavigationTree)
           Exit Select
         Case "Rename Results Node"
-          RemameTreeNode(ResultsTree)
+          RenameTreeNode(ResultsTree)
           Exit Select
         Case "SC"
           CleanUnlinkedPrograms()
@@ -537,7 +537,7 @@ Partial Public Class frmCurve
     End Try
   End Sub
 
-  Public Sub RemameTreeNode(ByVal Tree As UltraTree)
+  Public Sub RenameTreeNode(ByVal Tree As UltraTree)
     Try
       If Tree Is Nothing Then Exit Sub
 

@@ -191,7 +191,7 @@ Partial Public Class frmCurve
                     cboWeight.Text = ThisResult.WeightUnits
 
                     ' The adopted settings are saved before the labels are redrawn.
-                    SaveReport()
+                    SaveSettings()
                     UpdateLabels()
                     'returning true after set up current curve setup to saved curve 
                     Return True

@@ -29,8 +29,8 @@ Partial Public Class frmCurve
 
       ' initializers
       Curvedataset().GetStagesTable().AcceptChanges()
-      ' MsgBox returns 6 for Yes and 7 for No. The starting 0 matches neither value, so the update
-      ' and exit branches run only after the prompt.
+      ' The starting 0 matches neither Yes nor No, so the update and exit branches run only after
+      ' the prompt.
       answer = 0
 
       ' loop through all listview rows and populate the stages below
@@ -79,7 +79,7 @@ Partial Public Class frmCurve
             AppHost.Forms.frmSaveAs.WorkoutNameTextBox.Focus()
 
             ' overwrite existing program
-            If answer = 6 Then
+            If answer = MsgBoxResult.Yes Then
 
                ' updates the values in workout row
                workoutRow.Description = description
@@ -121,7 +121,7 @@ Partial Public Class frmCurve
                Curvedataset().GetStagesTable().AcceptChanges()
             End If
             ' leaves if overwrite selected as no (i.e doesn't want to overwrite)
-            If answer = 7 Then Exit Sub
+            If answer = MsgBoxResult.No Then Exit Sub
          Else
 
             ' new program

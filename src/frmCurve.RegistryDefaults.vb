@@ -36,7 +36,7 @@ Partial Public Class frmCurve
                 _registry.CreateKey(ERegistryPossibleRoots.CurrentUser, "Folders")
 
                 'Create Default Folder
-                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "AppPath", Me.CurrentFilePath)
+                _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "MARS", "AppPath", Me.FirmwareVersion)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Uncheck", "FolderType", My.Forms.frmOptions.OptionGroup.Tag.ToString)
 
                 'Create Folder types
@@ -109,7 +109,7 @@ Partial Public Class frmCurve
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", "DefY", Me.chkDistSplits.Checked.ToString)
                 _registry.CreateValue(ERegistryPossibleRoots.CurrentUser, "Folders", NameLookup.Lookup(-1736377841), Me.txtDistSplits.Value.ToString)
 
-                SaveReport()
+                SaveSettings()
                 Me.Invalidate()
             End If
         Catch ex As Exception

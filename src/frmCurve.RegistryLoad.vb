@@ -82,7 +82,7 @@ Partial Public Class frmCurve
             Me.txtDistSplits.Value = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\SettingsForm", "EmailPriority", String.Empty)
             ' In Visual Basic, Nothing = String.Empty is True, so an unassigned path also takes
             ' the stored CurveURL. A path set before loading wins over the stored one.
-            If CurrentFilePath = String.Empty Then CurrentFilePath = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "CurveURL", String.Empty)
+            If FirmwareVersion = String.Empty Then FirmwareVersion = _registry.QueryValue(clsNGSRegistry.ERegistryPossibleRoots.hKeyLocalMachine, "SOFTWARE\NGS\Curve\1.8\TradingToolsForm\MySettings", "CurveURL", String.Empty)
         Catch ex As Exception
             ' Reports the failure first, while ex still describes the value that could not be
             ' applied.

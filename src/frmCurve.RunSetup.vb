@@ -280,7 +280,7 @@ Partial Public Class frmCurve
             Dim dateReadingTime As Double
             Dim actualReading As Double
             dateReadingTime = Data.ElapsedMinutes
-            actualReading = CDbl(Me.GetGauge4().NumericIndicators(StringTable.Lookup(-1736382619)).Value)
+            actualReading = Me.GetGauge4().NumericIndicators(StringTable.Lookup(-1736382619)).Value
 
             ' Series 0 gets the live gauge reading and series 1 gets Data.HeartRate, both at the same
             ' x value.

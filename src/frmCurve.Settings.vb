@@ -77,17 +77,17 @@ Partial Public Class frmCurve
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377747), Me.chkDistSplits.Checked.ToString)
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736395041), NameLookup.Lookup(-1736377841), Me.txtDistSplits.Value.ToString)
 
-            If CurrentFilePath <> String.Empty Then
-                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395130), CurrentFilePath)
+            If FirmwareVersion <> String.Empty Then
+                _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736395130), FirmwareVersion)
             End If
 
-            SaveReport()
+            SaveSettings()
         Catch ex As Exception
             Me._errorLogger.LogError(ex.Message, ex.StackTrace, NameLookup.Lookup(-1736378785))
         End Try
     End Sub
 
-    Private Sub SaveReport()
+    Private Sub SaveSettings()
 
         Try
             _registry.CreateValue(NGSRegistry.clsNGSRegistry.ERegistryPossibleRoots.HKEY_LOCAL_MACHINE, NameLookup.Lookup(-1736390644), NameLookup.Lookup(-1736396065), Me.UnitValueTextBox.Text)

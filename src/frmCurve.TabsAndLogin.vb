@@ -70,10 +70,10 @@ Partial Public Class frmCurve
 
     Private Sub OnSelectedTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs)
         Try
-            ' _currentProgramName still holds the key of the tab being left, because it is only
+            ' _previousTabKey still holds the key of the tab being left, because it is only
             ' updated at the end of this handler. This block therefore runs when the user leaves
             ' the config tab.
-            If _currentProgramName = c.cfTab1 Then
+            If _previousTabKey = c.cfTab1 Then
                 _pendingBytes = Nothing
                 ' Buffered bytes are cleared on both entering and leaving the config tab, so no
                 ' readings carry across the port switch.
@@ -114,7 +114,7 @@ Partial Public Class frmCurve
 
                 ' The report is saved every time the user leaves the config tab, even if the port
                 ' work was skipped or failed.
-                SaveReport()
+                SaveSettings()
 
             End If
 
@@ -201,7 +201,7 @@ Partial Public Class frmCurve
             ' This must remain the last step. The check at the top of the next tab change depends
             ' on it holding the previous tab's key. If an exception occurs earlier in this
             ' handler, the key is not updated.
-            _currentProgramName = e.Tab.Key
+            _previousTabKey = e.Tab.Key
 
         Catch ex As Exception
             _errorLogger.SaveErrors(ex.Message, ex.StackTrace, c.errorMessageField1)

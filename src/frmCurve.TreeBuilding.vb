@@ -25,15 +25,15 @@ Partial Public Class frmCurve
             ' title matched and 12 for two others. An unmatched title leaves the current maximum
             ' unchanged.
             If (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386465)) Then
-                CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 25.0
+                GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 25.0
             ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386514)) Then
-                CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 12.0
+                GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 12.0
             ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386502)) Then
-                CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 40.0
+                GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 40.0
             ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386334)) Then
-                CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 12.0
+                GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 12.0
             ElseIf (Me._unitSettings.SpeedUnits = NameLookup.Lookup(-1736386540)) Then
-                CType(GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.CircularScale).Maximum = 36.0
+                GetGauge5().CircularGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 36.0
             End If
 
         Catch ex As Exception
@@ -53,8 +53,8 @@ Partial Public Class frmCurve
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 2
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Maximum = 0.05
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -0.05
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 0.05
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Minimum = -0.05
                 ' StartValue and EndValue match Minimum and Maximum, so the range always spans the
                 ' whole scale; change them together.
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -0.05
@@ -63,32 +63,32 @@ Partial Public Class frmCurve
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Maximum = 5.0
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Minimum = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 5.0
             ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386391)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 2
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 2
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Maximum = 0.05
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -0.05
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 0.05
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Minimum = -0.05
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -0.05
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 0.05
             ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386419)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Maximum = 5.0
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Minimum = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 5.0
             ElseIf (Me._unitSettings.DistanceUnits = NameLookup.Lookup(-1736386376)) Then
                 GetGauge2().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGaugePaceDist().NumericIndicators(NameLookup.Lookup(-1736382619)).Decimals = 1
                 GetGauge1().NumericIndicators(NameLookup.Lookup(-1736383123)).Decimals = 1
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Maximum = 5.0
-                CType(GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)), Dundas.Gauges.WinControl.LinearScale).Minimum = -5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Maximum = 5.0
+                GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Scales(NameLookup.Lookup(-1736383311)).Minimum = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).StartValue = -5.0
                 GetGauge1().LinearGauges(NameLookup.Lookup(-1736383311)).Ranges(NameLookup.Lookup(-1736383357)).EndValue = 5.0
             End If

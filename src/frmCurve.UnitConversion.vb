@@ -11,11 +11,11 @@ Partial Public Class frmCurve
     ''' </summary>
     Private Sub CommitWorkoutRename(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.NodeEventArgs)
         Try
-            ' _reportHeaderText holds the text that CaptureWorkoutNodeText took when the edit
+            ' _nodeTextBeforeEdit holds the text that CaptureWorkoutNodeText took when the edit
             ' began, so an unchanged name does nothing.
-            If _reportHeaderText <> Me.GetNavigationTree.ActiveNode.Text Then
+            If _nodeTextBeforeEdit <> Me.GetNavigationTree.ActiveNode.Text Then
                 If Me.GetNavigationTree.ActiveNode.Text = String.Empty Then 'do not allow empty
-                    Me.GetNavigationTree.ActiveNode.Text = _reportHeaderText
+                    Me.GetNavigationTree.ActiveNode.Text = _nodeTextBeforeEdit
                     MsgBox(StringTable.Lookup(-1736393815))
                 Else
                     'make sure not a duplicate
@@ -33,7 +33,7 @@ Partial Public Class frmCurve
                             ' node per user. A rename has to find each node under the old name and
                             ' rewrite its key as well as its text, or later lookups by the new
                             ' name miss.
-                            Dim nodeGroupAllWorkout As UltraTreeNode = ultraTreeWorkoutManagement.GetNodeByKey(_reportHeaderText + wUnassigned.UsersID.ToString())
+                            Dim nodeGroupAllWorkout As UltraTreeNode = ultraTreeWorkoutManagement.GetNodeByKey(_nodeTextBeforeEdit + wUnassigned.UsersID.ToString())
                             If Not (nodeGroupAllWorkout Is Nothing) Then
                                 nodeGroupAllWorkout.Text = wNameText
                                 nodeGroupAllWorkout.Key = wNameText + wUnassigned.UsersID.ToString()
@@ -52,7 +52,7 @@ Partial Public Class frmCurve
                         g_CurveDB.AcceptChanges()
                     Else
                         'if not succesful be sure to change name back to what it was
-                        Me.GetNavigationTree.ActiveNode.Text = _reportHeaderText
+                        Me.GetNavigationTree.ActiveNode.Text = _nodeTextBeforeEdit
                         MsgBox(StringTable.Lookup(-1736399764))
                     End If
                 End If
@@ -72,7 +72,7 @@ Partial Public Class frmCurve
         Try
             ' This runs before editing starts. The commit handler compares against this value, so
             ' it has to be captured on every edit.
-            _reportHeaderText = Me.GetNavigationTree.ActiveNode.Text
+            _nodeTextBeforeEdit = Me.GetNavigationTree.ActiveNode.Text
         Catch exp As Exception
             _errorLogger.writeEntry(exp.Message, exp.StackTrace, StringTable.Lookup(-1736378785))
         End Try
@@ -84,9 +84,9 @@ Partial Public Class frmCurve
     ''' </summary>
     Private Sub CommitNodeRename(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.NodeEventArgs)
         Try
-            If _reportHeaderText <> Me.ultraTreeWorkoutManagement.ActiveNode.Text Then
+            If _nodeTextBeforeEdit <> Me.ultraTreeWorkoutManagement.ActiveNode.Text Then
                 If Me.ultraTreeWorkoutManagement.ActiveNode.Text = String.Empty Then 'do not allow empty
-                    Me.ultraTreeWorkoutManagement.ActiveNode.Text = _reportHeaderText
+                    Me.ultraTreeWorkoutManagement.ActiveNode.Text = _nodeTextBeforeEdit
                     MsgBox(StringTable.Lookup(-1736393815))
                 Else
                     Dim wNameText As String = Me.ultraTreeWorkoutManagement.ActiveNode.Text
@@ -130,9 +130,9 @@ Partial Public Class frmCurve
                                 Dim wUnassigned As CurveDBDataSet.UsersRow
                                 For Each wUnassigned In g_CurveDB.GetUsersTable.Rows
                                     ' The keys use the same name-plus-user-ID form as in
-                                    ' CommitWorkoutRename. _reportHeaderText is still the name
+                                    ' CommitWorkoutRename. _nodeTextBeforeEdit is still the name
                                     ' from before the edit.
-                                    Dim nodeGroupAllWorkout As UltraTreeNode = ultraTreeWorkoutManagement.GetNodeByKey(_reportHeaderText + wUnassigned.UsersID.ToString())
+                                    Dim nodeGroupAllWorkout As UltraTreeNode = ultraTreeWorkoutManagement.GetNodeByKey(_nodeTextBeforeEdit + wUnassigned.UsersID.ToString())
                                     If Not (nodeGroupAllWorkout Is Nothing) Then
                                         nodeGroupAllWorkout.Text = wNameText
                                         nodeGroupAllWorkout.Key = wNameText + wUnassigned.UsersID.ToString()
@@ -149,7 +149,7 @@ Partial Public Class frmCurve
                                 g_CurveDB.AcceptChanges()
                             Else
                                 'if not succesful be sure to change name back to what it was
-                                Me.ultraTreeWorkoutManagement.ActiveNode.Text = _reportHeaderText
+                                Me.ultraTreeWorkoutManagement.ActiveNode.Text = _nodeTextBeforeEdit
                                 MsgBox(StringTable.Lookup(-1736399764))
                             End If
                     End Select
@@ -166,7 +166,7 @@ Partial Public Class frmCurve
     ''' </summary>
     Private Sub CaptureResultNodeText(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.CancelableNodeEventArgs)
         Try
-            _reportHeaderText = Me.ultraTreeWorkoutManagement.ActiveNode.Text
+            _nodeTextBeforeEdit = Me.ultraTreeWorkoutManagement.ActiveNode.Text
         Catch exp As Exception
             _errorLogger.writeEntry(exp.Message, exp.StackTrace, StringTable.Lookup(-1736378785))
         End Try
@@ -289,7 +289,7 @@ Partial Public Class frmCurve
 
             GetTimePicker.Enabled = True
             CType(txtPEDistance, Control).Enabled = False
-            CType(GetPeChart.Chart.Axes.Bottom.Title, Steema.TeeChart.Drawing.TextShape).Text = StringTable.Lookup(-1736383405)
+            GetPeChart.Chart.Axes.Bottom.Title.Text = StringTable.Lookup(-1736383405)
             GetPeChart.Chart.Axes.Bottom.Increment = 1
             GetPeChart.Chart.Axes.Bottom.Labels.ValueFormat = StringTable.Lookup(-1736377440)
         Else
@@ -297,7 +297,7 @@ Partial Public Class frmCurve
             GetTimePicker.Enabled = False
             CType(txtPEDistance, Control).Enabled = True
 
-            CType(GetPeChart.Chart.Axes.Bottom.Title, Steema.TeeChart.Drawing.TextShape).Text = StringTable.Lookup(-1736411705)
+            GetPeChart.Chart.Axes.Bottom.Title.Text = StringTable.Lookup(-1736411705)
 
             ' Two of the units get a 0.001 step with a decimal format and two get a step of 1. Any
             ' other unit keeps the step and format left by the previous call.

@@ -445,13 +445,13 @@ Partial Public Class frmCurve
     Private _workoutDataView As System.Data.DataView
     Friend SelectedWorkoutId As Integer
     Private _pendingStageNumber As Integer
-    Friend CurrentFilePath As String
+    Friend FirmwareVersion As String
     Private IsReady As Boolean
     Friend HasPendingEdit As Boolean
     Friend SelectedNodeKey As Integer
     Private _logInForm As frmLogInUser
     Private _isDataLoaded As Boolean
-    Private _currentProgramName As String
+    Private _previousTabKey As String
     Protected theUltraExplorerBarCreationFilter As ExplorerBarCreationFilter
     Private _registry As NGSRegistry.clsNGSRegistry
     Private LastReading As Single
@@ -503,7 +503,7 @@ Partial Public Class frmCurve
     Private _paces As Double()
     Private _heartRateDataSeries As Double()
     Public NegStateWavPlayerActiveFlag As Boolean
-    Private _reportHeaderText As String
+    Private _nodeTextBeforeEdit As String
     Private DeviceDescription As String
     Private DeviceIndex As Integer
     Public mybyte As Byte()

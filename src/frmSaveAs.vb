@@ -51,9 +51,7 @@ Public Class frmSaveAs
             Dim drv() As DataRowView = dv.FindRows(Me.WorkoutNameTextBox.Text)
             If drv.Length <> 0 Then 'workout name already exists
                 Dim boxresult As Integer = MsgBox("Workout name already exists. Do you wish to overwrite the existing workouts?", MsgBoxStyle.YesNo, )
-                ' MsgBoxResult.Yes and DialogResult.Yes both equal 6, which is why the integer
-                ' result can be compared here.
-                If boxresult <> DialogResult.Yes Then
+                If boxresult <> MsgBoxResult.Yes Then
                     Exit Sub
                 Else 'user wants to overwrite workout
                     ' Only description, dates and program type are rewritten; the stored name and
