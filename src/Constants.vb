@@ -40,16 +40,16 @@ Public Module c
     ''' after the marker, and LoginUser splits the name at its first space, so the separator is one.
     ''' </summary>
     Public Const userNameCommaName As String = ":"
-    Public Const frmCurveControlLogicConst10 As String = "User" & userNameCommaName & " "
-    Public Const frmCurveControlSettingsById12 As String = " "
-    Public Const frmCurveControlSettingsById50 As String = "Not found: "
+    Public Const UserStatusPrefix As String = "User" & userNameCommaName & " "
+    Public Const UserNameSeparator As String = " "
+    Public Const NotFoundPrefix As String = "Not found: "
     Public Const defaultValueNothing As String = ""
 
     ''' <summary>The Users view sort: last-name column, then first-name column (FindRows order).</summary>
-    Public ReadOnly dsColeName As String = StringTable.Lookup(-1736419638) & ", " & StringTable.Lookup(-1736419641)
+    Public ReadOnly UsersNameSort As String = StringTable.Lookup(-1736419638) & ", " & StringTable.Lookup(-1736419641)
 
     ''' <summary>The date format the other parts write (ModifyDate in frmCurve.ProgramSave).</summary>
-    Public Const frmCurveControlSettingsByNameFormat19 As String = "dd/MMM/yy HH:mm:ss"
+    Public Const DateTimeFormat As String = "dd/MMM/yy HH:mm:ss"
 End Module
 
 ''' <summary>Type-name prefixes of controls that may not start a drag, and a log location tag.</summary>

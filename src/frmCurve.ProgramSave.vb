@@ -83,7 +83,7 @@ Partial Public Class frmCurve
 
                ' updates the values in workout row
                workoutRow.Description = description
-               workoutRow.ModifyDate = Format(Now, "dd/MMM/yy HH:mm:ss")
+               workoutRow.ModifyDate = Format(Now, c.DateTimeFormat)
                workoutRow.WorkoutName = workoutName
                workoutRow.FobKey = fobKey
                ' EndEdit pushes pending bound edits into the row before it is written.
@@ -129,8 +129,8 @@ Partial Public Class frmCurve
             workoutRow.WorkoutName = workoutName
             workoutRow.ProgramType = CStr(GetTimeDistCheckBox().Checked)
             workoutRow.Description = description
-            workoutRow.CreationDate = Format(Now, "dd/MMM/yy HH:mm:ss").ToString
-            workoutRow.ModifyDate = Format(Now, "dd/MMM/yy HH:mm:ss").ToString
+            workoutRow.CreationDate = Format(Now, c.DateTimeFormat)
+            workoutRow.ModifyDate = Format(Now, c.DateTimeFormat)
             workoutRow.DistanceUnits = Units.DistanceUnits
             workoutRow.PaceUnits = Units.PaceUnits
             workoutRow.SpeedUnits = Units.SpeedUnits
@@ -256,7 +256,7 @@ Partial Public Class frmCurve
                workoutRow = Curvedataset().GetProgramsTable().FindByWorkoutsID(CInt(WorkoutsTableAdapter().GetWorkoutIdByName(WorkoutNameTextBox().Text)))
 
                ' updates the modify date and program type
-               workoutRow.ModifyDate = Format(Now, "dd/MMM/yy HH:mm:ss")
+               workoutRow.ModifyDate = Format(Now, c.DateTimeFormat)
                workoutRow.ProgramType = CStr(GetTimeDistCheckBox().Checked)
                StageBindingSource().EndEdit()
 

@@ -424,7 +424,7 @@ Partial Public Class frmCurve
     Friend Sub ResetSessionState()
         Try
             ' The status text reverts to the bare prefix that the login methods append a name to.
-            GetStatusBar().Panels(0).Text = c.frmCurveControlLogicConst10
+            GetStatusBar().Panels(0).Text = c.UserStatusPrefix
 
             ' The id goes back to 0 until LoginUser or LoadUserData sets a stored UsersID.
             LoggedInUserId = 0
@@ -435,13 +435,13 @@ Partial Public Class frmCurve
         End Try
     End Sub
     Private Sub LoginUser(ByVal name As String)
-        Dim dvCurve As DataView = New DataView(GetDataSet().GetUsersTable(), String.Empty, c.dsColeName, DataViewRowState.CurrentRows)
+        Dim dvCurve As DataView = New DataView(GetDataSet().GetUsersTable(), String.Empty, c.UsersNameSort, DataViewRowState.CurrentRows)
 
         Try
 
             ' The status text is set before the lookup. An unknown name still appears in the
             ' status bar while LoggedInUserId keeps its previous value.
-            GetStatusBar().Panels(0).Text = c.frmCurveControlLogicConst10 & name
+            GetStatusBar().Panels(0).Text = c.UserStatusPrefix & name
 
             ' The name is split at the first space: the text before it is the last name and the
             ' rest is the first name. For example, "A B C" gives LastName "A" and FirstName "B C".
@@ -450,7 +450,7 @@ Partial Public Class frmCurve
             Dim LastName As String = name.Remove(name.IndexOf(" ")).Trim
 
             ' FindRows matches the key values against the view's sort columns in order. The sort
-            ' given by c.dsColeName must therefore list the last-name column before the first-name
+            ' given by c.UsersNameSort must therefore list the last-name column before the first-name
             ' column. Only the first match is used.
             Dim foundRows() As DataRowView = dvCurve.FindRows(New Object() {LastName, FirstName})
 
@@ -462,7 +462,7 @@ Partial Public Class frmCurve
 
             LoggedInUserId = curveRow.UsersID
 
-            curveRow.LastLoggedIn = Format(Now(), c.frmCurveControlSettingsByNameFormat19)
+            curveRow.LastLoggedIn = Format(Now(), c.DateTimeFormat)
 
             lblUserLastLogIn.Text = curveRow.LastLoggedIn
 
@@ -503,7 +503,7 @@ Partial Public Class frmCurve
                     ' The not-found dialog appears only when not capturing and only if it is not
                     ' already open. Focus then returns to the tab control.
                     If captureFormValues = False And My.Forms.frmSelectedUser.Visible = False Then
-                        My.Forms.frmSelectedUser.GetMessageLabel().Text = c.frmCurveControlSettingsById50 & id
+                        My.Forms.frmSelectedUser.GetMessageLabel().Text = c.NotFoundPrefix & id
                         My.Forms.frmSelectedUser.ShowDialog()
                         CType(GetMainTab().Tabs(GetMainTab().SelectedTab.Key).TabControl, Control).Select()
                     End If
@@ -534,8 +534,8 @@ Partial Public Class frmCurve
 
             Else
                 userRow = CType(userTable.Rows(0), CurveDBDataSet.UsersRow)
-                GetStatusBar().Panels(0).Text = c.frmCurveControlLogicConst10 & userRow.LastName & c.frmCurveControlSettingsById12 & userRow.FirstName
-                userRow.LastLoggedIn = Format(Now(), c.frmCurveControlSettingsByNameFormat19)
+                GetStatusBar().Panels(0).Text = c.UserStatusPrefix & userRow.LastName & c.UserNameSeparator & userRow.FirstName
+                userRow.LastLoggedIn = Format(Now(), c.DateTimeFormat)
                 LoggedInUserId = userRow.UsersID
                 lblUserLastLogIn.Text = userRow.LastLoggedIn
                 GetWeightEditor().Value = userRow.Weight

@@ -85,14 +85,14 @@ Public Class UserJobsTests
                 Sub(curve)
                     SwipeFob(curve, user.UsersID)
                     Assert.Equal(user.UsersID, curve.LoggedInUser)
-                    Assert.Equal(c.frmCurveControlLogicConst10 & "Lee Ann", curve.StatusBar.Panels(0).Text)
+                    Assert.Equal(c.UserStatusPrefix & "Lee Ann", curve.StatusBar.Panels(0).Text)
                     Assert.Equal(60, curve.GetWeightEditor().Value)
                     loggedIn = curve.lblUserLastLogIn.Text
                     Assert.NotEqual(String.Empty, loggedIn)
 
                     ClickUsersItem(curve, LogOutItem)
                     Assert.Equal(0, curve.LoggedInUser)
-                    Assert.Equal(c.frmCurveControlLogicConst10, curve.StatusBar.Panels(0).Text)
+                    Assert.Equal(c.UserStatusPrefix, curve.StatusBar.Panels(0).Text)
 
                     ' A second swipe while the first is still being handled is dropped.
                     SwipeFob(curve, bob.UsersID, user.UsersID)
