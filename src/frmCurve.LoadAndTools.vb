@@ -432,7 +432,7 @@ Partial Public Class frmCurve
 
           Exit Select
         Case "SaveSampleAs"
-          DeleteSelectedNode()
+          DeleteSelectedUser()
           Exit Select
         Case "New folder"
           ShowReport()
@@ -452,7 +452,7 @@ Partial Public Class frmCurve
           StartRun()
           Exit Select
         Case "Interrupt run"
-          DeleteSelectedNode2()
+          DeleteSelectedResultNode()
           Exit Select
         Case "Model Sequence"
           CopySelectedItem()

@@ -264,7 +264,7 @@ Partial Public Class frmCurve
 					SelectedNodeKey = CInt(ultraTreeEquip.ActiveNode.DataKey)
 					My.Forms.frmNodeEdit.ShowDialog()
 				Case NameLookup.Lookup(-1736384273)
-					DeleteSelectedNode()
+					DeleteSelectedUser()
 				Case NameLookup.Lookup(-1736380359)
 					StartRun()
 				Case NameLookup.Lookup(-1736380121)
@@ -307,7 +307,7 @@ Partial Public Class frmCurve
 						If (ultraTreeEquip.ActiveNode.Text = NameLookup.Lookup(-1736390409)) Then
 							Exit Sub
 						End If
-						DeleteSelectedNode()
+						DeleteSelectedUser()
 					' A level-2 action depends on which kind of parent it sits under. The parent
 					' key is a prefix plus the parent's DataKey.
 					Case 2
@@ -318,7 +318,7 @@ Partial Public Class frmCurve
 								' Skipped while the node label is being edited, so Delete and
 								' Enter reach the editor instead.
 								If ultraTreeEquip.ActiveNode.IsEditing = False Then
-									DeleteSelectedNode2()
+									DeleteSelectedResultNode()
 								End If
 							Case CO2SS
 								If ultraTreeEquip.ActiveNode.IsEditing = False Then

@@ -11,7 +11,7 @@ Partial Public Class frmCurve
 
 #Region "Form Child Procedures"
 
-    Private Sub DeleteSelectedNode()
+    Private Sub DeleteSelectedUser()
         Dim ThisUser As CurveDBDataSet.UsersRow
         Dim Answer As Microsoft.VisualBasic.MsgBoxResult
         Dim debug As Boolean

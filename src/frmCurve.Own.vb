@@ -12,28 +12,6 @@ Partial Public Class frmCurve
     ''' <summary>The preview of the captured graphs page (frmCurve.Navigation).</summary>
     Friend PrintPreviewDialogFD As New PrintPreviewDialog()
 
-    ' The parts of the form that DisableControls locks for a run and EnableControls frees again
-    ' (frmCurve.RunSetup): the users tree and the pages other than the running program's.
-    Friend Function GetTestLogManager() As Control
-        Return treeUserTree
-    End Function
-
-    Friend Function GetHistoryButton() As Control
-        Return tabGraphsPage
-    End Function
-
-    Friend Function GetSystemSettingsButton() As Control
-        Return tabOptionsPage
-    End Function
-
-    Friend Function GetInstrumentsButton() As Control
-        Return tabProgEditorPage
-    End Function
-
-    Friend Function GetUserPrefButton() As Control
-        Return tabReportsPage
-    End Function
-
     ''' <summary>
     ''' A user who logs in by key fob during a group-mode run joins it: a results row for that user
     ''' goes into _resultRows (ResultsID carries the member's user id, as StopTest and the tree

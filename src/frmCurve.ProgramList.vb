@@ -21,10 +21,6 @@ Partial Public Class frmCurve
 
 #Region "Variablendeklarationen"
 
-    Private Function _chartFourthSeries() As Double()
-        Return _chartTargetSpeeds
-    End Function
-
 #End Region
 
 #Region "START PROG (ListBoxEntry Start / Stop)"
@@ -68,7 +64,7 @@ Partial Public Class frmCurve
                     GetTGraph1().Series(0).Add(_calorieSeries, _chartDistances)
                     GetTGraph1().Series(1).Add(_calorieSeries, _chartSpeeds)
                     GetTGraph1().Series(2).Add(_calorieSeries, _chartHeartRates)
-                    GetTGraph1().Series(3).Add(_calorieSeries, _chartFourthSeries)
+                    GetTGraph1().Series(3).Add(_calorieSeries, _chartTargetSpeeds)
 
                     'Kopfzeile
                     GetUserNameLabel().Text = "UserName: " + CurveRow.UserName
@@ -87,7 +83,7 @@ Partial Public Class frmCurve
                     GetTGraph2().Series(0).Add(_calorieSeries, _chartDistances)
                     GetTGraph2().Series(1).Add(_calorieSeries, _chartSpeeds)
                     GetTGraph2().Series(2).Add(_calorieSeries, _chartHeartRates)
-                    GetTGraph2().Series(3).Add(_calorieSeries, _chartFourthSeries)
+                    GetTGraph2().Series(3).Add(_calorieSeries, _chartTargetSpeeds)
 
                     'Previous Head
                     lblUserNameG2.Text = "UserName: " + CurveRow.UserName
@@ -147,7 +143,7 @@ Partial Public Class frmCurve
                 GetTGraph1().Series(0).Add(_calorieSeries, _chartDistances)
                 GetTGraph1().Series(1).Add(_calorieSeries, _chartSpeeds)
                 GetTGraph1().Series(2).Add(_calorieSeries, _chartHeartRates)
-                GetTGraph1().Series(3).Add(_calorieSeries, _chartFourthSeries)
+                GetTGraph1().Series(3).Add(_calorieSeries, _chartTargetSpeeds)
 
                 ' Each label moves to its "previous" label before being overwritten, so graph 2's
                 ' header follows the curve that was just shifted into it.
@@ -200,7 +196,7 @@ Partial Public Class frmCurve
     ''' <summary>
     ''' Bestehende Kurve in DB löschen
     ''' </summary>
-    Private Sub DeleteSelectedNode2()
+    Private Sub DeleteSelectedResultNode()
 
         Try
 

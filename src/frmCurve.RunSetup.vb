@@ -140,7 +140,7 @@ Partial Public Class frmCurve
             Next
             Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Invalidate()
 
-            Me.GetTestLogManager().Enabled = False
+            Me.treeUserTree.Enabled = False
 
             Me.GetButton1().Enabled = True
             Me.GetGroupModeCheckBox().Enabled = True
@@ -160,10 +160,10 @@ Partial Public Class frmCurve
                 Me.GetNumericEditor4().Enabled = False
                 Me.txtboxHR.Enabled = False
             End If
-            Me.GetHistoryButton().Enabled = False
-            Me.GetSystemSettingsButton().Enabled = False
-            Me.GetInstrumentsButton().Enabled = False
-            Me.GetUserPrefButton().Enabled = False
+            Me.tabGraphsPage.Enabled = False
+            Me.tabOptionsPage.Enabled = False
+            Me.tabProgEditorPage.Enabled = False
+            Me.tabReportsPage.Enabled = False
 
             Me.GetGroupModeCheckBox().Enabled = False
             Me.GetCountDownCheckBox().Enabled = False
@@ -185,7 +185,7 @@ Partial Public Class frmCurve
             Next
             Me.GetExplorerBar().NavigationOverflowButtonAreaUIElement.Invalidate()
 
-            Me.GetTestLogManager().Enabled = True
+            Me.treeUserTree.Enabled = True
 
             If Me.GetTabControl().Tabs(StringTable.Lookup(-1736382173)).IsInView = True Then
                 Me.chkboxTime.Enabled = True
@@ -218,10 +218,10 @@ Partial Public Class frmCurve
 
             End If
 
-            Me.GetHistoryButton().Enabled = True
-            Me.GetSystemSettingsButton().Enabled = True
-            Me.GetInstrumentsButton().Enabled = True
-            Me.GetUserPrefButton().Enabled = True
+            Me.tabGraphsPage.Enabled = True
+            Me.tabOptionsPage.Enabled = True
+            Me.tabProgEditorPage.Enabled = True
+            Me.tabReportsPage.Enabled = True
 
             Me.GetGroupModeCheckBox().Enabled = True
             Me.GetCountDownCheckBox().Enabled = True
