@@ -407,22 +407,17 @@ Partial Public Class frmCurve
           ResetGauges()
           ClearStatusPanel()
 
-          Exit Select
         Case "LAP"
           ShowNewUserForm()
-          Exit Select
         Case "PTA"
           ResetEditor()
-          Exit Select
         Case "Model Sample"
           ResetSessionState()
-          Exit Select
         Case "SA"
           If Not UltraTabControl1.Tabs("SA").Active Then
             UltraTabControl1.Tabs.Item("SA").Visible = True
             UltraTabControl1.Tabs.Item("SA").Selected = True
           End If
-          Exit Select
         Case "DNS"
           ExpandActiveNode()
         Case "SS"
@@ -430,48 +425,33 @@ Partial Public Class frmCurve
           SelectedNodeKey = CInt(ResultsTree.ActiveNode.DataKey)
           frmNodeEdit.ShowDialog()
 
-          Exit Select
         Case "SaveSampleAs"
           DeleteSelectedUser()
-          Exit Select
         Case "New folder"
           ShowReport()
-          Exit Select
         Case "New task"
-          Exit Select
         Case "New Samples"
           OpenResultView(1)
-          Exit Select
         Case "New Models"
           OpenResultView(2)
-          Exit Select
         Case "Rename node"
           ExportResultToFile()
-          Exit Select
         Case "Run"
           StartRun()
-          Exit Select
         Case "Interrupt run"
           DeleteSelectedResultNode()
-          Exit Select
         Case "Model Sequence"
           CopySelectedItem()
-          Exit Select
         Case "Sequence Sample"
           CutItem()
-          Exit Select
         Case "Results Sample"
           PasteItem()
-          Exit Select
         Case "Insert step"
           InsertStepBefore()
-          Exit Select
         Case "Remove step"
           RemoveSelectedStep()
-          Exit Select
         Case "New workout"
           OpenWorkoutNode(GetNavigationTree)
-          Exit Select
         Case "Open workout"
           ShowSelectedWorkout(GetNavigationTree)
           If Not UltraTabControl1.Tabs("Workout").Active Then
@@ -480,16 +460,12 @@ Partial Public Class frmCurve
             Me.UltraExplorerBar1.Groups("Workout").Visible = True
             Me.UltraExplorerBar1.Groups("Workout").EnsureGroupInView()
           End If
-          Exit Select
         Case "Workout properties"
           frmOptions.ShowDialog()
-          Exit Select
         Case "Delete workout"
           DeleteNode(GetNavigationTree)
-          Exit Select
         Case "New result"
           OpenWorkoutNode(ResultsTree)
-          Exit Select
         Case "Open result"
           ShowSelectedWorkout(ResultsTree)
           If Not UltraTabControl1.Tabs("Workout").Active Then
@@ -498,39 +474,28 @@ Partial Public Class frmCurve
             Me.UltraExplorerBar1.Groups("Workout").Visible = True
             Me.UltraExplorerBar1.Groups("Workout").EnsureGroupInView()
           End If
-          Exit Select
         Case "Remove program"
           RemoveUserProgram()
-          Exit Select
         Case "Delete result"
           DeleteNode(ResultsTree)
-          Exit Select
         Case "Help Topics"
           Help.ShowHelp(Me, HelpHints.HelpNamespace, HelpNavigator.Find, String.Empty)
-          Exit Select
         Case "Help"
           Help.ShowHelp(Me, HelpHints.HelpNamespace)
-          Exit Select
         Case "Help Index"
           Help.ShowHelpIndex(Me, HelpHints.HelpNamespace)
-          Exit Select
         Case "Help Contents"
           Help.ShowHelp(Me, HelpHints.HelpNamespace, HelpNavigator.TableOfContents)
           ' This opens the contents and then the keyword index.
           Help.ShowHelp(Me, HelpHints.HelpNamespace, HelpNavigator.KeywordIndex, "Help Contents")
-          Exit Select
         Case "PP"
           frmPropertiesPoints.ShowDialog()
-          Exit Select
         Case "Rename RA Node"
           RenameTreeNode(GetNavigationTree)
-          Exit Select
         Case "Rename Results Node"
           RenameTreeNode(ResultsTree)
-          Exit Select
         Case "SC"
           CleanUnlinkedPrograms()
-          Exit Select
       End Select
     Catch ex As Exception
       _errorLogger.WriteError(ex.Message, ex.StackTrace, "frmCurve")

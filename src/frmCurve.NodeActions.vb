@@ -14,15 +14,12 @@ Partial Public Class frmCurve
     Private Sub DeleteSelectedUser()
         Dim ThisUser As CurveDBDataSet.UsersRow
         Dim Answer As Microsoft.VisualBasic.MsgBoxResult
-        Dim debug As Boolean
         Dim CloseNode As Infragistics.Win.UltraWinTree.UltraTreeNode = Nothing
 
         Try
 
-            If debug = False Then
-                Answer = MsgBox("Do you really want to delete Curve named  " & UltraTree1.ActiveNode.Key & " ?", MsgBoxStyle.YesNo)
-                If Answer = MsgBoxResult.No Then Exit Sub
-            End If
+            Answer = MsgBox("Do you really want to delete Curve named  " & UltraTree1.ActiveNode.Key & " ?", MsgBoxStyle.YesNo)
+            If Answer = MsgBoxResult.No Then Exit Sub
 
             ' No matching row leaves the database and the tree untouched. With no active node
             ' the reference above throws and the catch only logs it.
